@@ -1,0 +1,20 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        frmsplash = New FrmSplash()
+        frmuvod = New FrmUvod()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If components IsNot Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+End Class

@@ -1,0 +1,6 @@
+Imports DLLTOOLS.FileOP
+
+Partial Public Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+End Class
