@@ -1,6 +1,6 @@
 Public Class ClassArrays
 
-    Public Shared Function raditPole2d(ByRef pole As System.Array, ByVal sloupce As String, ByVal typy As String, ByVal smer As String, ByRef ukazatel) As Object
+    Public Shared Function raditPole2d(ByRef pole As System.Array, ByVal sloupce As String, ByVal typy As String, ByVal smer As String, Optional ByRef ukazatel As Object = Nothing) As Object
         Dim vystup(UBound(pole, 1), UBound(pole, 2)) As Object
         ' A single row needs no sorting.
         If sloupce = "" Or UBound(pole, 2) = 0 Then
@@ -94,7 +94,7 @@ serad:
     End Function
 
 
-    Public Shared Function filtrovatPole2d(ByRef pole As System.Array, ByVal sloupce As String, ByVal hodnoty As String, ByRef ukazatel) As Object
+    Public Shared Function filtrovatPole2d(ByRef pole As System.Array, ByVal sloupce As String, ByVal hodnoty As String, Optional ByRef ukazatel As Object = Nothing) As Object
         '' ukazatel tipu textbox
         Dim vystup(UBound(pole, 1), UBound(pole, 2)) As Object
 

@@ -71,11 +71,11 @@ konec:
 
     End Function
 
-    Public Shared Function nacistSoubor(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, ByRef ukazatel) As Object
+    Public Shared Function nacistSoubor(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, ByRef ukazatel As Object) As Object
         Return nacistSouborF(nazevsouboru, hlavicka, datovetypy, odd, sirkapole, "", "", ukazatel)
     End Function
 
-    Shared Function nacistSouborF(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, filtr As String, vyprazdnitsloupce As String, ByRef ukazatel) As Object
+    Shared Function nacistSouborF(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, filtr As String, vyprazdnitsloupce As String, ByRef ukazatel As Object) As Object
         On Error GoTo konec
 
         Dim odssplit(), odsplit(), poleTMS(), nasledorazen, tecky, nenacislo
@@ -349,15 +349,15 @@ konec:
         Return New Object(-1, -1) {}
     End Function
 
-    Public Shared Function zapsatSoubor(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, ByRef uklabeln) As Object
+    Public Shared Function zapsatSoubor(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, Optional ByRef uklabeln As Object = Nothing) As Object
         Return zapsatSouborProvest(pole, nazevsouboru, append, odd, sloupce, hlavicka, datovetypy, "", uklabeln)
     End Function
 
-    Public Shared Function zapsatSouborRozdelit(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, ByRef uklabeln) As Object
+    Public Shared Function zapsatSouborRozdelit(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, Optional ByRef uklabeln As Object = Nothing) As Object
         Return zapsatSouborProvest(pole, nazevsouboru, append, odd, sloupce, hlavicka, datovetypy, rozdelitpodlesloupce, uklabeln)
     End Function
 
-    Private Shared Function zapsatSouborProvest(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, ByRef uklabeln) As Object
+    Private Shared Function zapsatSouborProvest(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, ByRef uklabeln As Object) As Object
 
         Dim poleusl(-1), vyslojdef, radeknove, zapis
         Dim collection As New List(Of String)
@@ -416,8 +416,10 @@ konec:
 
         ctostoubor = nazevsouboru
 
+        ' The header goes out as plain bytes of the default encoding, with no byte-order mark (Mono's
+        ' UTF-8 default would add one), so the first column name still matches when read back.
         If rozpodsl = -1 And (append = False OrElse System.IO.File.Exists(ctostoubor) = False) Then
-            System.IO.File.WriteAllText(ctostoubor, Replace(hlavicka, ";", odd) & vbCrLf, System.Text.Encoding.Default)
+            System.IO.File.WriteAllBytes(ctostoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
         End If
 
         For cisloR = 0 To UBound(pole2d, 2)
@@ -450,7 +452,7 @@ konec:
                     ' Header is written once per file, except when appending to a file that
                     ' already exists.
                     If append = False OrElse System.IO.File.Exists(ctostoubor) = False Then
-                        System.IO.File.WriteAllText(ctostoubor, Replace(hlavicka, ";", odd) & vbCrLf, System.Text.Encoding.Default)
+                        System.IO.File.WriteAllBytes(ctostoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
                     End If
                 End If
 

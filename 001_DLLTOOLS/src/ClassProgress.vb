@@ -77,8 +77,8 @@ Public Class ClassProgress
     End Function
     Public Shared Function zpracProgress(ByVal fazevypoctu As String, ByVal procenta As Double, ByVal text As String,
                                          ByRef ukprogressbar As Object, ByRef uklabel As Object, ByRef uklabelt As Object,
-                                         ByVal logfile As String, ByVal starttime As DateTime,
-                                         ByVal prglognm As String) As String
+                                         Optional ByVal logfile As String = "", Optional ByVal starttime As DateTime = Nothing,
+                                         Optional ByVal prglognm As String = "") As String
         'zpracuje prubeh zobrazeni progressu
         '^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^^
         'vypocet procenta vyslednych procent

@@ -117,7 +117,7 @@ Public Class FrmMsgBox
         End If
     End Sub
 
-    Shared Function zprava(nadpis As String, textzpravy As String, btnno As Boolean, btncancel As Boolean, icon As String, Optional btnyestext As String = "", Optional btnnotext As String = "", Optional btncanceltext As String = "")
+    Shared Function zprava(nadpis As String, textzpravy As String, Optional btnno As Boolean = False, Optional btncancel As Boolean = False, Optional icon As String = "", Optional btnyestext As String = "", Optional btnnotext As String = "", Optional btncanceltext As String = "")
         Return zpravaDialog("MSG",
                             nadpis,
                             textzpravy,

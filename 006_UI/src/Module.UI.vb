@@ -15,7 +15,6 @@ Partial Module ModulePublic
 
     'cesty k referenčním souborům a složkám úloh
 
-    Public ulohacopycompare, sestaveni, ulohasoubory As Object(,)
 
     'Vytvoříme novou úlohu
     Public Sub ulohaNova()

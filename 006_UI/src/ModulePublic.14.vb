@@ -127,7 +127,7 @@ Partial Module ModulePublic
 
     End Sub
 
-    Public Sub infoUlozit(zdialogu As Boolean, souborinfo As String, msgstart As Boolean, msgend As Boolean, ulohaid As String, datum As String, kodstavu As String, text1 As String, text2 As String, text3 As String, text4 As String, text5 As String, text6 As String)
+    Public Sub infoUlozit(zdialogu As Boolean, Optional souborinfo As String = "", Optional msgstart As Boolean = False, Optional msgend As Boolean = False, Optional ulohaid As String = "", Optional datum As String = "", Optional kodstavu As String = "", Optional text1 As String = "", Optional text2 As String = "", Optional text3 As String = "", Optional text4 As String = "", Optional text5 As String = "", Optional text6 As String = "")
         Dim vystup
         Dim radek
         Dim j 'pomocna pro pocitadlo

@@ -7,7 +7,7 @@ Partial Module ModulePublic
     ''' Routes a help request by typ: fixed names first, then the DM prefix, web and mail links, and
     ''' anything else is taken as a help file name.
     ''' </summary>
-    Public Sub napoveda(ByVal typ As String, ByVal nadpis As String)
+    Public Sub napoveda(ByVal typ As String, Optional ByVal nadpis As String = "")
         'Zještění nápovědy k aplikaci
         'typ   ... název scriptu, nebo adresa www
 

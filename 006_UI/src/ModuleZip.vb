@@ -27,7 +27,7 @@ Module ModuleZip
 
         ' Extraction fails if files already exist in the target, so the working folder is cleared
         ' and recreated first.
-        ZipFile.ExtractToDirectory(zipfile, unzipfolder)
+        IO.Compression.ZipFile.ExtractToDirectory(zipfile, unzipfolder)
 
         ClassProgress.zpracProgress(CStr(0), (ukdo), "analýza archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
@@ -73,7 +73,7 @@ ERRHAND:
 
         ' Passing True puts the folder itself at the archive root, which is the single-folder
         ' layout unZip expects.
-        ZipFile.CreateFromDirectory(filefolder, zipfile, CompressionLevel.Optimal, True)
+        IO.Compression.ZipFile.CreateFromDirectory(filefolder, zipfile, CompressionLevel.Optimal, True)
 
         ClassProgress.zpracProgress(CStr(0), (ukdo), "ukládání do archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
