@@ -95,7 +95,7 @@ Public Class ClassMath
     ' y2 : pravostranna hodnota, prislusna hodnote x2
     ' extrapolovatpodx1 : extrapolovat i pro zadane hodnoty menší nez x1
     ' extrapolovat nad x2 : extrapolovat i pro zadane hodnoty vetsi nez x2
-    Public Shared Function interpolovat(x1 As Double, x2 As Double, y1 As Double, y2 As Double, x As Double, extrapolovatpodx1 As Boolean, extrapolovatnadx2 As Boolean)
+    Public Shared Function interpolovat(x1 As Double, x2 As Double, y1 As Double, y2 As Double, x As Double, Optional extrapolovatpodx1 As Boolean = False, Optional extrapolovatnadx2 As Boolean = False)
         Dim y As Object = 0
         '  ošetření krajních splnění rovnosti a hodnot mimo rozsah bez extrapolace
         If x = x1 OrElse (Not extrapolovatpodx1 AndAlso x < x1) Then
