@@ -172,6 +172,7 @@ Partial Class FrmConfig
         Me.BtnSDMT = New System.Windows.Forms.Button()
         Me.BtnSDMS = New System.Windows.Forms.Button()
         Me.BtnDMC = New System.Windows.Forms.Button()
+        Me.BtnSDMC = New System.Windows.Forms.Button()
         Me.BtnDMT = New System.Windows.Forms.Button()
         Me.BtnDMS = New System.Windows.Forms.Button()
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
@@ -1725,7 +1726,7 @@ Partial Class FrmConfig
         Me.DGUlohamenuCol2.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
         Me.DGUlohamenuCol2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.DGUlohamenuCol2.HeaderText = "Nabídka/tlačítko"
-        Me.DGUlohamenuCol2.Items.AddRange(New Object() {"MENUULOHA", "MENUULOHAAKT", "MENUULOHADEAKT", "MENUULOHASPACE1", "MENUULOHACOPY", "MENUULOHADEL", "MENUULOHALOG", "MENUULOHASAVE", "MENUULOHAREFRESH", "MENUULOHASPACE2", "MENUULOHAMOVE", "MENUULOHANEW", "MENUULOHASPACE3", "MENUULOHAEXPIMP", "MENUULOHAEXPIMPEXP", "MENUULOHAEXPIMPIMP", "MENUULOHAEXPIMPSPACE1", "MENUULOHAEXPIMPUPDIMP", "MENUULOHAEXPIMPUPDEXP", "MENUULOHAEXPIMPSPACE2", "MENUULOHAEXPIMPLOG", "MENUULOHAMAIL", "MENUULOHACHECK", "MENUULOHASTD", "MENUULOHADUP", "MENUULOHASESTAVENI", "MENUULOHASPACE4", "MENUULOHAU", "MENUULOHAUADD", "MENUULOHAUDEL", "MENUULOHAUBROWSE", "MENUULOHAUSPACE1", "MENUULOHAUCREATESF", "MENUULOHAUDELSF", "MENUULOHAUSPACE2", "MENUULOHAUOPTSF", "MENUEDIT", "MENURUN", "BTNULOZISTEADD", "BTNULOZISTEDEL", "BTNULOZISTEBROWSE", "BTNULOHA.AKT", "BTNULOHACOPY", "BTNULOHADEL", "BTNULOHAMOVE", "BTNULOHALOG", "BTNULOHAREFRESH", "BTNULOHASAVE"})
+        Me.DGUlohamenuCol2.Items.AddRange(New Object() {"MENUULOHA", "MENUULOHAAKT", "MENUULOHADEAKT", "MENUULOHASPACE1", "MENUULOHACOPY", "MENUULOHADEL", "MENUULOHALOG", "MENUULOHASAVE", "MENUULOHAREFRESH", "MENUULOHASPACE2", "MENUULOHAMOVE", "MENUULOHANEW", "MENUULOHASPACE3", "MENUULOHAEXPIMP", "MENUULOHAEXPIMPEXP", "MENUULOHAEXPIMPIMP", "MENUULOHAEXPIMPSPACE1", "MENUULOHAEXPIMPUPDIMP", "MENUULOHAEXPIMPUPDEXP", "MENUULOHAEXPIMPSPACE2", "MENUULOHAEXPIMPLOG", "MENUULOHAMAIL", "MENUULOHACHECK", "MENUULOHASTD", "MENUULOHADUP", "MENUULOHASESTAVENI", "MENUULOHASPACE4", "MENUULOHAU", "MENUULOHAUADD", "MENUULOHAUDEL", "MENUULOHAUBROWSE", "MENUULOHAUSPACE1", "MENUULOHAUCREATESF", "MENUULOHAUDELSF", "MENUULOHAUSPACE2", "MENUULOHAUOPTSF", "MENUEDIT", "MENURUN", "BTNULOZISTEADD", "BTNULOZISTEDEL", "BTNULOZISTEBROWSE", "BTNULOHAAKT", "BTNULOHACOPY", "BTNULOHADEL", "BTNULOHAMOVE", "BTNULOHALOG", "BTNULOHAREFRESH", "BTNULOHASAVE"})
         Me.DGUlohamenuCol2.MinimumWidth = 6
         Me.DGUlohamenuCol2.Name = "DGUlohamenuCol2"
         Me.DGUlohamenuCol2.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
@@ -1837,6 +1838,7 @@ Partial Class FrmConfig
         'PnlDM
         '
         Me.PnlDM.Controls.Add(Me.BtnSaveCfg)
+        Me.PnlDM.Controls.Add(Me.BtnSDMC)
         Me.PnlDM.Controls.Add(Me.BtnSDMT)
         Me.PnlDM.Controls.Add(Me.BtnSDMS)
         Me.PnlDM.Controls.Add(Me.BtnDMC)
@@ -1852,7 +1854,7 @@ Partial Class FrmConfig
         'BtnSaveCfg
         '
         Me.BtnSaveCfg.Image = CType(resources.GetObject("BtnSaveCfg.Image"), System.Drawing.Image)
-        Me.BtnSaveCfg.Location = New System.Drawing.Point(3, 258)
+        Me.BtnSaveCfg.Location = New System.Drawing.Point(3, 280)
         Me.BtnSaveCfg.Margin = New System.Windows.Forms.Padding(4)
         Me.BtnSaveCfg.Name = "BtnSaveCfg"
         Me.BtnSaveCfg.Size = New System.Drawing.Size(40, 37)
@@ -1881,6 +1883,17 @@ Partial Class FrmConfig
         Me.BtnSDMS.TabIndex = 3
         Me.ToolTip.SetToolTip(Me.BtnSDMS, "Aktuální sestavení - přehled tabulek (uložený stav)")
         Me.BtnSDMS.UseVisualStyleBackColor = True
+        '
+        'BtnSDMC
+        '
+        Me.BtnSDMC.Image = CType(resources.GetObject("BtnDMC.Image"), System.Drawing.Image)
+        Me.BtnSDMC.Location = New System.Drawing.Point(3, 234)
+        Me.BtnSDMC.Margin = New System.Windows.Forms.Padding(4)
+        Me.BtnSDMC.Name = "BtnSDMC"
+        Me.BtnSDMC.Size = New System.Drawing.Size(40, 37)
+        Me.BtnSDMC.TabIndex = 6
+        Me.ToolTip.SetToolTip(Me.BtnSDMC, "Aktuální sestavení - výpis číselníků (uložený stav)")
+        Me.BtnSDMC.UseVisualStyleBackColor = True
         '
         'BtnDMC
         '

@@ -40,6 +40,7 @@ Partial Class FrmConfig
     Friend WithEvents BtnDMS As Button
     Friend WithEvents BtnSDMT As Button
     Friend WithEvents BtnSDMS As Button
+    Friend WithEvents BtnSDMC As Button
     Friend WithEvents ToolTip As ToolTip
     Friend WithEvents BtnSaveCfg As Button
     Friend WithEvents TabSestaveni As TabPage

@@ -98,9 +98,9 @@ Partial Public Class FrmConfig
         vypisDatovehoModelu()
     End Sub
 
-    Private Sub BtnSDMC_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSDMC_Click(sender As Object, e As EventArgs) Handles BtnSDMC.Click
         vmTYP = "C" 'S, T, C
-        vmFILTRSESTAVENI = False 'Y/N
+        vmFILTRSESTAVENI = True 'Y/N
         vmVSECHNYTABULKY = True 'Y/N
         vmSKRYTPOZADI = False 'Y/N
         vypisDatovehoModelu()
@@ -139,6 +139,7 @@ Partial Public Class FrmConfig
         PrintLine(1, "UISTARTDLG#" & CmbUIStartdlg.Text)
         PrintLine(1, "UICOLORVSU#" & CmbUlozisteDef.Text)
         PrintLine(1, "UICHECKWM3#" & CmbCheckWM3.Text)
+        PrintLine(1, "VMPOCETSLOUPCU#" & vmPOCETSLOUPCU)
         FileClose(1)
 
         ' The second file starts with the separator line, followed by the table rows grouped by

@@ -113,7 +113,7 @@ Public Class FrmConfigRow
     End Sub
 
     Private Sub DGRow_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DGRow.CellBeginEdit
-        If DGRow.Rows(e.RowIndex).Cells(0).Value = "Sestavení" Then
-        End If
+        ' The build code changes only in the build grid, which renames its rows with it.
+        If DGRow.Rows(e.RowIndex).Cells(0).Value = "Kód sestavení" Then e.Cancel = True
     End Sub
 End Class

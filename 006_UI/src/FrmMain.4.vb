@@ -143,8 +143,8 @@ Partial Public Class FrmMain
         SaveFileDialog.ShowDialog()
         i = SaveFileDialog.FileName
         ' The result of ShowDialog is not checked. On cancel, FileName keeps the bare preset name,
-        ' which has no "\", so no copy takes place.
-        If i <> "" And InStr(i, "\") > 0 Then
+        ' which has no folder separator, so no copy takes place.
+        If i <> "" And InStr(i, IO.Path.DirectorySeparatorChar) > 0 Then
             ' An existing file at the chosen path is overwritten.
             IO.File.Copy(souborprgcfg, i, True)
             FrmMsgBox.zprava(MyBase.Text, "Soubor s konfiguračními parametry aplikace byl exportován.", False, False, "INFORMATION", "", "", "")
@@ -183,9 +183,9 @@ L0:     FrmMsgBox.zprava(MyBase.Text, "Import souboru nebylo možné provést!",
         SaveFileDialog.DefaultExt = "cfg"
         SaveFileDialog.ShowDialog()
         i = SaveFileDialog.FileName
-        ' As in the program config export, a cancelled dialog leaves a name without "\", so
-        ' nothing is copied.
-        If i <> "" And InStr(i, "\") > 0 Then
+        ' As in the program config export, a cancelled dialog leaves a name without a folder
+        ' separator, so nothing is copied.
+        If i <> "" And InStr(i, IO.Path.DirectorySeparatorChar) > 0 Then
             IO.File.Copy(souboruicfg, i, True)
             FrmMsgBox.zprava(MyBase.Text, "Soubor s lokálními konfiguračními parametry byl exportován.", False, False, "INFORMATION", "", "", "")
         End If

@@ -194,6 +194,8 @@ Public Class FrmViewHtml
     Private Sub WBMenuDInfo_Click(sender As Object, e As EventArgs) Handles WBMenuDInfo.Click
         Dim a As Object
         a = InputBox("Nastavit filtr dat (budou vybrány všechny záznamy obshující zadaný řetězec):", "Filtr", a)
+        ' The page reads the filter from the toolbar box.
+        WBMenuDFiltr.Text = a
         ' Red text marks that a non-empty filter was entered.
         If a <> "" Then
             WBMenuDInfo.ForeColor = Color.Red

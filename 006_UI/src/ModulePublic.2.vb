@@ -759,12 +759,12 @@ Partial Module ModulePublic
                                     End If
 
                                     ' One list item is added per listed table, and only on a full
-                                    ' rebuild. The Tag holds field 6, the same title shown in the
-                                    ' page.
+                                    ' rebuild. The Tag holds the table key (field 1), which
+                                    ' the data view compares with vmTABLE.
                                     If copyleft = True And vmLISTOVANIDATY = False Then
                                         Dim polozka As New ListViewItem
                                         polozka.Text = splt(6) & vbCrLf & splt(5) & Space(100)
-                                        polozka.Tag = splt(6)
+                                        polozka.Tag = splt(1)
                                         polozka.ToolTipText = splt(6) & vbCrLf & splt(5)
                                         polozka.UseItemStyleForSubItems = True
                                         If InStr(sehide, " color: #") > 0 Then

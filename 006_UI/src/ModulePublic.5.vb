@@ -26,12 +26,15 @@ Partial Module ModulePublic
             vmVSECHNYTABULKY = False
             vmSKRYTPOZADI = False
             vypisDatovehoModelu()
-        ElseIf typ = "DAT" Then
+        ElseIf Mid(typ, 1, 3) = "DAT" Then
             vmTYP = "D"
             vmFILTRSESTAVENI = True
             vmVSECHNYTABULKY = False
             vmSKRYTPOZADI = False
             vmTABLE = Mid(typ, 5)
+            ' Paging starts over for the table, as when it is picked in the list.
+            FrmViewHtml.WBMenuDNum.Tag = ""
+            FrmViewHtml.WBMenuDInfo.Tag = ""
             vypisDatovehoModelu()
 
         ElseIf LCase(Mid(typ, 1, 7)) = "http://" Then

@@ -100,7 +100,7 @@ Partial Module ModulePublic
                     Dim odpoved = zpravaInputList(FrmMain.Text, "Soubor projektu WebMap v datech úlohy nebyl nalezen a bude doplněn." & vbNewLine & vbNewLine & vbNewLine & "Nastavení mezí mapy pro zobrazení v editoru dat:" _
                     , webmapdaty, False, True, "INFORMATION")
 
-                    If odpoved = "CANCEL" Then
+                    If Mid(odpoved, 1, 6) = "CANCEL" Then
                         Exit Sub
                     End If
 
