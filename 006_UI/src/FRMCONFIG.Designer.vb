@@ -244,7 +244,7 @@ Partial Class FrmConfig
         Me.DGUlohaCopycompare.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGUlohaCopycompare.Location = New System.Drawing.Point(0, 0)
         Me.DGUlohaCopycompare.Margin = New System.Windows.Forms.Padding(4)
-        Me.DGUlohaCopycompare.Name = "DGUlohaCopycompare"
+        Me.DGUlohaCopycompare.Name = "DGUlohacopycompare"
         Me.DGUlohaCopycompare.RowHeadersWidth = 51
         Me.DGUlohaCopycompare.Size = New System.Drawing.Size(1074, 383)
         Me.DGUlohaCopycompare.TabIndex = 1
@@ -352,7 +352,7 @@ Partial Class FrmConfig
         Me.DGUlohaHelp.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGUlohaHelp.Location = New System.Drawing.Point(0, 0)
         Me.DGUlohaHelp.Margin = New System.Windows.Forms.Padding(4)
-        Me.DGUlohaHelp.Name = "DGUlohaHelp"
+        Me.DGUlohaHelp.Name = "DGUlohahelp"
         Me.DGUlohaHelp.RowHeadersWidth = 51
         Me.DGUlohaHelp.Size = New System.Drawing.Size(1074, 383)
         Me.DGUlohaHelp.TabIndex = 0
@@ -441,7 +441,7 @@ Partial Class FrmConfig
         Me.DGUlohaRun.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGUlohaRun.Location = New System.Drawing.Point(0, 0)
         Me.DGUlohaRun.Margin = New System.Windows.Forms.Padding(4)
-        Me.DGUlohaRun.Name = "DGUlohaRun"
+        Me.DGUlohaRun.Name = "DGUloharun"
         Me.DGUlohaRun.RowHeadersWidth = 51
         Me.DGUlohaRun.Size = New System.Drawing.Size(1074, 383)
         Me.DGUlohaRun.TabIndex = 1
@@ -585,7 +585,7 @@ Partial Class FrmConfig
         Me.DGUlohaEdit.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGUlohaEdit.Location = New System.Drawing.Point(0, 0)
         Me.DGUlohaEdit.Margin = New System.Windows.Forms.Padding(4)
-        Me.DGUlohaEdit.Name = "DGUlohaEdit"
+        Me.DGUlohaEdit.Name = "DGUlohaedit"
         Me.DGUlohaEdit.RowHeadersWidth = 51
         Me.DGUlohaEdit.Size = New System.Drawing.Size(1074, 383)
         Me.DGUlohaEdit.TabIndex = 1
@@ -1703,7 +1703,7 @@ Partial Class FrmConfig
         Me.DGUlohaMenu.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DGUlohaMenu.Location = New System.Drawing.Point(0, 0)
         Me.DGUlohaMenu.Margin = New System.Windows.Forms.Padding(4)
-        Me.DGUlohaMenu.Name = "DGUlohaMenu"
+        Me.DGUlohaMenu.Name = "DGUlohamenu"
         Me.DGUlohaMenu.RowHeadersWidth = 51
         Me.DGUlohaMenu.Size = New System.Drawing.Size(1074, 383)
         Me.DGUlohaMenu.TabIndex = 1

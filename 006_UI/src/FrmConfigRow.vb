@@ -92,8 +92,9 @@ Public Class FrmConfigRow
 
     Private Sub DGRow_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DGRow.CellValueChanged
         ' Counts the semicolon-separated parts of the current cell's value, e.g. "a;b;c" gives 2 +
-        ' 1 = 3; an empty string still gives 1.
-        If DGRow.SelectedCells.Count > 0 Then DGRow.CurrentRow.Cells(2).Value = UBound(Split(DGRow.CurrentCell.Value, ";")) + 1
+        ' 1 = 3; an empty string still gives 1. The count cell's own change is left alone: Mono
+        ' raises the event again for an equal number, which would repeat without end.
+        If e.ColumnIndex <> 2 And DGRow.SelectedCells.Count > 0 Then DGRow.CurrentRow.Cells(2).Value = UBound(Split(DGRow.CurrentCell.Value, ";")) + 1
     End Sub
 
     Private Sub DGRow_KeyUp(sender As Object, e As KeyEventArgs) Handles DGRow.KeyUp
