@@ -229,6 +229,8 @@ chyba:
     Private Sub dgCellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
         cfgsaved = "N"
         Dim dgv As DataGridView = sender
+        ' Mono reads every cell of the new row as empty, so the loop below would never end there.
+        If dgv.Rows(e.RowIndex).IsNewRow Then Exit Sub
         For Each c As DataGridViewCell In dgv.Rows(e.RowIndex).Cells
             ' Checkbox cells hold the strings Y or N; any other value becomes N. That assignment
             ' raises this event again, which then changes nothing.

@@ -159,7 +159,9 @@ Partial Public Class FrmConfig
                             cbc.Items.Add(sestnove)
                         End If
                     Next
-                    For Each dgr As DataGridViewRow In dg.Rows
+                    ' The rows are walked from a copy of the list: Mono's collection may not grow
+                    ' while it is walked.
+                    For Each dgr As DataGridViewRow In dg.Rows.Cast(Of DataGridViewRow).ToList()
                         For Each dgc As DataGridViewCell In dgr.Cells
                             If dgc.GetType = GetType(DataGridViewComboBoxCell) AndAlso dg.Columns(dgc.ColumnIndex).HeaderText = "Sestavení" AndAlso Not dgc.Value Is Nothing AndAlso dgc.Value.ToString.ToUpper = sest.ToUpper Then
                                 ' Each matching row is duplicated with all its cell values, then
