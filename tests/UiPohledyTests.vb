@@ -16,6 +16,13 @@ Public Class UiPohledyTests
         End Get
     End Property
 
+    ''' <summary>Runs a step of a view; a message box it shows fails the test.</summary>
+    Private Shared Sub bezZprav(akce As Action)
+        Dim d As New Dialogy
+        d.spustit(akce)
+        Assert.Empty(d.zpravy)
+    End Sub
+
     Private Function seznam() As String()
         Return pohled.ListViewData.Items.Cast(Of ListViewItem).Select(Function(p) CStr(p.Tag)).ToArray()
     End Function
@@ -31,24 +38,24 @@ Public Class UiPohledyTests
 
     <Fact>
     Public Sub DataModelViewsListTheTablesCodesOrTheBuildsOnes()
-        okno.MenuAdminDMS.PerformClick()
+        bezZprav(Sub() okno.MenuAdminDMS.PerformClick())
         Assert.Equal("Výpis datového modelu - přehled tabulek", pohled.Text)
         Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
         Assert.False(pohled.WBMenuFS.Checked)
 
-        okno.MenuAdminDMT.PerformClick()
+        bezZprav(Sub() okno.MenuAdminDMT.PerformClick())
         Assert.Equal("Výpis datového modelu - tabulky", pohled.Text)
         Assert.True(pohled.WBMenuCD.Enabled)
 
-        okno.MenuAdminDMC.PerformClick()
+        bezZprav(Sub() okno.MenuAdminDMC.PerformClick())
         Assert.Equal("Výpis datového modelu - číselníky", pohled.Text)
         Assert.False(pohled.WBMenuFS.Enabled)
 
-        okno.MenuAdminDMSTC.PerformClick()
+        bezZprav(Sub() okno.MenuAdminDMSTC.PerformClick())
         Assert.Equal("Výpis datového modelu", pohled.Text)
 
         ' the build's own view, from the help menu
-        polozka(okno.MenuNap, "Datový model - přehled tabulek").PerformClick()
+        bezZprav(Sub() polozka(okno.MenuNap, "Datový model - přehled tabulek").PerformClick())
         Assert.True(pohled.WBMenuFS.Checked)
         Assert.False(pohled.WBMenuVT.Checked)
         Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
@@ -65,19 +72,19 @@ Public Class UiPohledyTests
         Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
 
         pohled.ListViewData.Items(1).Selected = True
-        Dialogy.udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        bezZprav(Sub() Dialogy.udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
         Assert.Equal("2500 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/3", pohled.WBMenuDNum.Text)
-        pohled.WBMenuDNext.PerformClick()
+        bezZprav(Sub() pohled.WBMenuDNext.PerformClick())
         Assert.Equal("2/3", pohled.WBMenuDNum.Text)
-        pohled.WBMenuDLast.PerformClick()
+        bezZprav(Sub() pohled.WBMenuDLast.PerformClick())
         Assert.Equal("3/3", pohled.WBMenuDNum.Text)
-        pohled.WBMenuDPrev.PerformClick()
+        bezZprav(Sub() pohled.WBMenuDPrev.PerformClick())
         Assert.Equal("2/3", pohled.WBMenuDNum.Text)
 
         ' field 3 (TYP_JEV) holds V on every other row
         pohled.WBMenuDFiltr.Text = "3:V"
-        pohled.WBMenuDDo.PerformClick()
+        bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
         Assert.Equal("1250 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/2", pohled.WBMenuDNum.Text)
 

@@ -143,6 +143,7 @@ Public MustInherit Class UiSprava
 
     Public Sub New()
         exe = pripravit()
+        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, e) IO.File.AppendAllText("/tmp/fce.log", e.Exception.GetType().Name & ": " & e.Exception.Message & vbLf & New Diagnostics.StackTrace(1, False).ToString() & vbLf)
         okno = hlavniOkno()
         For Each soubor In {"vhbeditor.exe", "webmap.exe", "caspol.exe", "vhbeditor.wm3", "vhbeditor.cf3", "napoveda.pdf", "licence.pdf"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor), True)

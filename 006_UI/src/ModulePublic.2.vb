@@ -626,7 +626,6 @@ Partial Module ModulePublic
                                                     Next
                                                     If firstrowmatch = False And jens_all = False Then html = html & "<TD>" & firstrowkey(ii_page)
                                                 Next
-                                                html = html & "" & Join(polozky, "")
                                                 Dim lineindex As Object = 0
                                                 While Not EOF(2)
                                                     Dim vstup_buffer As Object = LineInput(2)
