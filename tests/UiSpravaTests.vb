@@ -63,7 +63,7 @@ Public Class Dialogy
             casovac.Dispose()
         End Try
         If chyba IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(chyba).Throw()
-        Assert.True(kroky.Count = 0, "dialog nebyl otevřen: " & If(kroky.Count > 0, kroky.Peek().Key, ""))
+        Assert.True(kroky.Count = 0, "dialog nebyl otevřen: " & If(kroky.Count > 0, kroky.Peek().Key, "") & " (zprávy: " & String.Join(" / ", zpravy) & ")")
     End Sub
 
     Private Sub tik(sender As Object, e As EventArgs)
