@@ -71,6 +71,13 @@ Partial Module ModulePublic
         'nastavenipozice - True, pokud se má v případě překrytí s UI UI přesunout tak, aby nebylo spuštěné okno překryto
 
         Dim pr As Process
+        ' Under Mono the program's path goes without quotes and with forward slashes (so that Mono
+        ' finds the program's folder and its .config), and the arguments are split by shell rules
+        ' in which a backslash escapes, so each is doubled to reach the program as written.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            program = Replace(Replace(program, Chr(34), ""), "\", "/")
+            parametry = Replace(parametry, "\", "\\")
+        End If
         pr = Process.Start(program, parametry)
 
         '******************************************************************************************
