@@ -137,18 +137,20 @@ Public Class ClassPrg
 
     Private Shared Sub nastavitPole(ByVal prg As Object, ByVal nazev As String, ByVal hodnota As Object)
         Dim pole As FieldInfo = prg.GetType().GetField(nazev, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
-        If pole IsNot Nothing Then pole.SetValue(prg, hodnota)
+        ' A name that meets a field of another kind (a code row meeting an array) is passed over.
+        If pole IsNot Nothing AndAlso pole.FieldType.IsInstanceOfType(hodnota) Then pole.SetValue(prg, hodnota)
     End Sub
 
     ''' <summary>
     ''' Loads the table that soubor describes ({path, header, types, code}, as nacistKonfiguraci
-    ''' sets it). Throws when prg.cfg has no row for it, when its file is missing, or when it cannot
-    ''' be read.
+    ''' sets it), with sirkapole as ClassIO.nacistSoubor takes it (room for columns the program adds
+    ''' after the header). Throws when prg.cfg has no row for it, when its file is missing, or when
+    ''' it cannot be read.
     ''' </summary>
-    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "") As Object
+    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "", Optional ByVal sirkapole As Integer = -1) As Object
         If soubor Is Nothing OrElse CStr(soubor(0)) = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & soubor(3) & "!")
         If Not File.Exists(soubor(0)) Then Throw New Exception("Tabulka " & soubor(3) & " (soubor " & soubor(0) & ") nebyla nalezena!")
-        Dim tabulka As Object = ClassIO.nacistSouborF(soubor(0), soubor(1), soubor(2), odd, -1, filtr, "", ukazatel)
+        Dim tabulka As Object = ClassIO.nacistSouborF(soubor(0), soubor(1), soubor(2), odd, sirkapole, filtr, "", ukazatel)
         If UBound(tabulka, 1) = -1 Then Throw New Exception("Chyba při načítání tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
         Return tabulka
     End Function
