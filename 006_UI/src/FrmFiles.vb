@@ -88,13 +88,13 @@ Public Class FrmFiles
         Dim velikostVyber As Object = 0
 
         For i As Object = 0 To pocet - 1
-            ' Items are file names relative to the folder held in ChkLstBoxFiles.Tag. Each one
-            ' must exist, or Length throws.
-            Dim f As FileInfo = New FileInfo(dir & "\" & ChkLstBoxFiles.Items(i))
+            ' Items are the names of files in the folder held in ChkLstBoxFiles.Tag or in any of its
+            ' subfolders; each is looked up there, and the first file of that name is measured.
+            Dim f As FileInfo = New FileInfo(Directory.GetFiles(dir, ChkLstBoxFiles.Items(i), SearchOption.AllDirectories)(0))
             velikost += f.Length
         Next
         For i As Object = 0 To pocetVyber - 1
-            Dim f As FileInfo = New FileInfo(dir & "\" & ChkLstBoxFiles.CheckedItems(i))
+            Dim f As FileInfo = New FileInfo(Directory.GetFiles(dir, ChkLstBoxFiles.CheckedItems(i), SearchOption.AllDirectories)(0))
             velikostVyber += f.Length
         Next
 

@@ -230,9 +230,9 @@ L0:     FrmMsgBox.zprava(MyBase.Text, "Import souboru nebylo možné provést!",
         SaveFileDialog.FilterIndex = 0
         SaveFileDialog.ShowDialog()
         i = SaveFileDialog.FileName
-        ' As in the config exports, a cancel leaves the preset name without "\" and nothing is
-        ' copied.
-        If i <> "" And InStr(i, "\") > 0 Then
+        ' As in the config exports, a cancel leaves the preset name without a folder separator
+        ' ("\" on Windows, "/" under Mono) and nothing is copied.
+        If i <> "" And InStr(i, IO.Path.DirectorySeparatorChar) > 0 Then
             ' The log is always read from adresarvar. The selected variant only supplies the
             ' suggested file name.
             IO.File.Copy(adresarvar & "\" & fsouborlog, i, True)

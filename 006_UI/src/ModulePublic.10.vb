@@ -325,13 +325,13 @@ Partial Module ModulePublic
 
             'kontrola stavu aktualiuačních dat
             FileOpen(1, zdrojslozka & "\" & fsouborinfoupd, OpenMode.Input)
-            ' The update info file holds lines "KEY#VALUE". A SESTAV key must match the running
+            ' The update info file holds lines "KEY#VALUE". A SESTAVENI key must match the running
             ' build, and any STAV key requires the target task state zmenydat(11) to be NOVAULOHA,
             ' the state written by COPY and SESTAV. File number 1 is closed before every early
             ' exit.
             Do While Not EOF(1)
                 text = Split(LineInput(1), "#")
-                If text(0) = "SESTAV" And text(1) <> uimode Then
+                If text(0) = "SESTAVENI" And text(1) <> uimode Then
                     FrmMsgBox.zprava((FrmMain.Text), "Aktualizaci/doplnění dat nelze provést, protože aktualizační data nejsou určena pro aktuální sestavení aplikace." & vbCrLf & "Aktuální sestavení aplikace: " & uimode & vbCrLf & "Aktualizační data: " & text(1), False, False, "CRITICAL", "", "", "")
                     FileClose(1)
                     GoTo konec
@@ -522,6 +522,8 @@ Partial Module ModulePublic
                         mail.addAttachment(soubory(i))
                         parBody = parBody & vbCrLf & "# " & Dir(soubory(i))
                     Else
+                        ' A file of a subfolder goes into the same subfolder of the target.
+                        Directory.CreateDirectory(Path.GetDirectoryName(filescmp))
                         File.Copy(soubory(i), filescmp)
                     End If
                     If typ = "IMPUPD" Then
@@ -852,9 +854,9 @@ dalsisoubor:
             End If
         End If
 
-        ' velikostsouboru stays -1 for SESTAV, CHECK and STD, which copy nothing. The final size
-        ' counts only files at the top level of the target.
-        If velikostsouboru <> -1 Then
+        ' velikostsouboru stays -1 for SESTAV, CHECK and STD, which copy nothing, and MAIL has no
+        ' target. The final size counts only files at the top level of the target.
+        If velikostsouboru <> -1 And typ <> "MAIL" Then
             velikostsouboru = 0
             For Each fajl In Directory.GetFiles(adrfiletarget)
                 Dim info As New FileInfo(fajl)
