@@ -3,8 +3,9 @@ Imports Xunit
 Imports UI
 
 ''' <summary>
-''' A prepared exe folder for the UI: the configuration that ships with the program, an empty task
-''' folder and a user folder of its own, set into the module's paths before the main form loads.
+''' A prepared exe folder for the UI: the configuration and sample tables that ship with the
+''' program, an empty task folder and a user folder of its own, set into the module's paths before
+''' the main form loads.
 ''' </summary>
 Public Module UiSlozka
 
@@ -17,6 +18,7 @@ Public Module UiSlozka
         For Each soubor In {"prg.cfg", "ui.cfg"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor))
         Next
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample"), Path.Combine(exe, "sample"))
         adresarexe = exe
         adresardata = exe & "\data"
         adresarsample = exe & "\sample"

@@ -1,0 +1,601 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports UI
+
+''' <summary>
+''' Answers, one after another, the modal dialogs that a job opens, as a user would: a timer of the
+''' test finds the open dialog, fills it and closes it. A dialog that no answer is left for is
+''' cancelled and counted in nazbyt, so no test leaves a dialog open.
+''' </summary>
+Friend Class Dialogy
+    Implements IDisposable
+
+    Private ReadOnly odpovedi As New Queue(Of Action(Of Form))
+    Private ReadOnly zodpovezene As New HashSet(Of Form)
+    Private WithEvents casovac As New Timer With {.Interval = 40}
+    ''' <summary>The texts of the message boxes shown, in order.</summary>
+    Public ReadOnly zpravy As New List(Of String)
+    Public nazbyt As Integer = 0
+
+    Public Sub New(ParamArray odpovedi() As Action(Of Form))
+        For Each odpoved In odpovedi
+            Me.odpovedi.Enqueue(odpoved)
+        Next
+        casovac.Start()
+    End Sub
+
+    Public ReadOnly Property zbyva As Integer
+        Get
+            Return odpovedi.Count
+        End Get
+    End Property
+
+    Private Sub casovac_Tick(sender As Object, e As EventArgs) Handles casovac.Tick
+        Dim dialog As Form = Nothing
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f.Visible AndAlso Not zodpovezene.Contains(f) Then dialog = f
+        Next
+        If dialog Is Nothing Then Exit Sub
+        zodpovezene.Add(dialog)
+        If TypeOf dialog Is DLLTOOLS.FrmMsgBox Then zpravy.Add(prvek(dialog, "LblMsg").Text)
+        If odpovedi.Count > 0 Then
+            odpovedi.Dequeue()(dialog)
+        Else
+            nazbyt += 1
+            dialog.Close()
+        End If
+    End Sub
+
+    Private Shared Function prvek(f As Form, nazev As String) As Control
+        Return f.Controls.Find(nazev, True)(0)
+    End Function
+
+    Private Shared Function tlacitko(nazev As String) As Action(Of Form)
+        Return Sub(f) CType(prvek(f, nazev), Button).PerformClick()
+    End Function
+
+    Public Shared ReadOnly ano As Action(Of Form) = tlacitko("BtnYes")
+    Public Shared ReadOnly ne As Action(Of Form) = tlacitko("BtnNo")
+    Public Shared ReadOnly storno As Action(Of Form) = tlacitko("BtnCancel")
+
+    ''' <summary>An input box: types the text and confirms.</summary>
+    Public Shared Function vstup(text As String) As Action(Of Form)
+        Return Sub(f)
+                   prvek(f, "TxtMsg").Text = text
+                   ano(f)
+               End Sub
+    End Function
+
+    ''' <summary>A list box: picks the item and confirms.</summary>
+    Public Shared Function seznam(polozka As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim cmb As ComboBox = prvek(f, "CmbMsg")
+                   cmb.SelectedIndex = cmb.Items.IndexOf(polozka)
+                   ano(f)
+               End Sub
+    End Function
+
+    ''' <summary>FrmKopieUlohy: the task name (and the task folder, if given), then OK.</summary>
+    Public Shared Function kopie(nazev As String, Optional uloziste As String = Nothing) As Action(Of Form)
+        Return Sub(f)
+                   Dim k As FrmKopieUlohy = f
+                   If uloziste IsNot Nothing Then k.CmbUloziste.SelectedIndex = k.CmbUloziste.Items.IndexOf(uloziste)
+                   k.TextUloha.Text = nazev
+                   k.BtnOk.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>FrmFiles: checks exactly the named files, then clicks OK.</summary>
+    Public Shared Function soubory(ParamArray nazvy() As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim s As FrmFiles = f
+                   For i = 0 To s.ChkLstBoxFiles.Items.Count - 1
+                       s.ChkLstBoxFiles.SetItemChecked(i, nazvy.Contains(s.ChkLstBoxFiles.Items(i)))
+                   Next
+                   kliknout(s.LblCloseOk)
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' A folder or file dialog of the main window: the chosen path, then OK. A file dialog takes the
+    ''' path typed into its file name box (under Mono, its field fileNameComboBox).
+    ''' </summary>
+    Public Shared Function cesta(dialog As CommonDialog, vybrano As String) As Action(Of Form)
+        Return Sub(f)
+                   If TypeOf dialog Is FolderBrowserDialog Then
+                       CType(dialog, FolderBrowserDialog).SelectedPath = vybrano
+                       f.DialogResult = DialogResult.OK
+                   Else
+                       Dim nazev As Control = GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                       nazev.Text = vybrano
+                       CType(f.AcceptButton, Button).PerformClick()
+                   End If
+               End Sub
+    End Function
+
+    ''' <summary>Clicks a label, as the dialogs' OK and Cancel are labels.</summary>
+    Public Shared Sub kliknout(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        casovac.Stop()
+        casovac.Dispose()
+    End Sub
+
+End Class
+
+''' <summary>
+''' Task folders and tasks that a test prepares on disk, and the clicks of the main window.
+''' </summary>
+Friend Module UlohyPriprava
+
+    ''' <summary>
+    ''' A task folder of the test's own with the named tasks, listed and selected in the main
+    ''' window. Each task holds its info file, its log and the sample tables of its build.
+    ''' </summary>
+    Public Function slozkaUloh(okno As FrmMain, ParamArray ulohy() As String) As String
+        Dim slozka As String = Path.Combine(pripravit(), "ulohy-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(slozka)
+        For Each nazev In ulohy
+            uloha(slozka, nazev)
+        Next
+        okno.LstUloziste.Items.Add(slozka).Selected = True
+        Return slozka
+    End Function
+
+    Public Function uloha(slozka As String, nazev As String, Optional sestaveni As String = "VHB", Optional stav As String = "NOVAULOHA") As String
+        Dim adresar As String = Path.Combine(slozka, nazev)
+        Directory.CreateDirectory(adresar)
+        File.WriteAllLines(Path.Combine(adresar, "uloha.inf"), {"ULOHA_ID#" & nazev, "SESTAVENI#" & sestaveni, "DATUM#1. 2. 2024", "STAV#" & stav, "TEXT1#" & nazev, "TEXT2#Labe", "TEXT3#", "TEXT4#", "TEXT5#", "TEXT6#"})
+        File.WriteAllText(Path.Combine(adresar, "uloha.log"), "Nová úloha" & vbCrLf)
+        For Each tabulka In Directory.GetFiles(Path.Combine(pripravit(), "sample", sestaveni))
+            File.Copy(tabulka, Path.Combine(adresar, Path.GetFileName(tabulka)))
+        Next
+        Return adresar
+    End Function
+
+    ''' <summary>Selects the one task in the list of tasks, as a click on it does.</summary>
+    Public Sub vybrat(okno As FrmMain, nazev As String)
+        okno.LstVarianta.SelectedItems.Clear()
+        For Each polozka As ListViewItem In okno.LstVarianta.Items
+            If polozka.Text = nazev Then polozka.Selected = True
+        Next
+        Assert.Equal(nazev, okno.TxtUlohaID.Text)
+    End Sub
+
+    ''' <summary>A click on a menu item that the user can reach.</summary>
+    Public Sub klik(polozka As ToolStripMenuItem)
+        Assert.True(polozka.Enabled AndAlso polozka.Available, polozka.Text)
+        polozka.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job under the answers; each answer is used and nothing else is asked. Returns the
+    ''' texts of the message boxes shown, one a line.
+    ''' </summary>
+    Public Function spustit(uloha As Action, ParamArray odpovedi() As Action(Of Form)) As String
+        Using d As New Dialogy(odpovedi)
+            uloha()
+            Assert.Equal(0, d.zbyva)
+            Assert.Equal(0, d.nazbyt)
+            Return String.Join(vbLf, d.zpravy)
+        End Using
+    End Function
+
+End Module
+
+''' <summary>
+''' After each test the main window starts afresh on the default task folder, so no test sees the
+''' folders, selection or build that another left behind.
+''' </summary>
+Public MustInherit Class UiUlohyTest
+    Implements IDisposable
+
+    Friend ReadOnly okno As FrmMain = hlavniOkno()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        uiadmin = "N"
+        uimode = ""
+        File.Delete(souborset)
+        konfiguraceNacist(False, False, "")
+    End Sub
+
+End Class
+
+Public Class UlozisteTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub TaskFolderIsAddedThenRemovedWithItsEmptyFolder()
+        Dim slozka As String = Path.Combine(pripravit(), "ulohy-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(slozka)
+        spustit(AddressOf okno.BtnUlozisteAdd.PerformClick, Dialogy.cesta(okno.FolderBrowserDialog, slozka))
+        Assert.Equal(slozka, okno.LstUloziste.SelectedItems(0).Text)
+        Assert.Contains("FOLDER#" & slozka, File.ReadAllText(souborset))
+
+        Dim zpravy = spustit(AddressOf okno.BtnUlozisteDel.PerformClick, Dialogy.ano, Dialogy.ano)
+        Assert.Contains("odstaněna", zpravy)
+        Assert.False(Directory.Exists(slozka))
+        Assert.DoesNotContain(slozka, File.ReadAllText(souborset))
+    End Sub
+
+    <Fact>
+    Public Sub FolderListedTwiceIsRefusedAndOneWithTasksStaysOnDisk()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        Dim pocet As Integer = okno.LstUloziste.Items.Count
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaUAdd), Dialogy.cesta(okno.FolderBrowserDialog, slozka), Dialogy.ano)
+        Assert.Contains("již je do seznamu úloh zařazena", zpravy)
+        Assert.Equal(pocet, okno.LstUloziste.Items.Count)
+
+        zpravy = spustit(Sub() klik(okno.MenuUlohaUDel), Dialogy.ano)
+        Assert.Contains("data na disku byla zachována", zpravy)
+        Assert.True(File.Exists(Path.Combine(slozka, "A", "uloha.inf")))
+        Assert.Equal(pocet - 1, okno.LstUloziste.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseOfAFolderGoneFromDiskSaysSo()
+        Dim slozka As String = Path.Combine(pripravit(), "ulohy-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(slozka)
+        Dim polozka As ListViewItem = okno.LstUloziste.Items.Add(slozka)
+        Directory.Delete(slozka)
+        ' Selecting it asks whether to drop it from the list; the user keeps it and browses.
+        Dim zpravy = spustit(Sub() polozka.Selected = True, Dialogy.ne)
+        Assert.Contains("nebyla nalezena", zpravy)
+        zpravy = spustit(AddressOf okno.BtnUlozisteBrowse.PerformClick, Dialogy.ano)
+        Assert.Equal("Složka nebyla nalezena!", zpravy)
+        ' An existing folder goes to the file manager, which this machine lacks: nothing is asked.
+        slozkaUloh(okno)
+        spustit(AddressOf okno.BtnUlozisteBrowse.PerformClick)
+    End Sub
+
+    <Fact>
+    Public Sub SharedFolderIsCreatedOptimisedAndRemoved()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        Dim sdilena As String = Path.Combine(slozka, "_sdilena_data")
+        spustit(Sub() klik(okno.MenuUlohaUCreateSF), Dialogy.ano)
+        Assert.True(Directory.Exists(sdilena))
+
+        ' UTOK is shared: its one copy moves to the shared folder, the same copy in B goes.
+        spustit(Sub() klik(okno.MenuUlohaUOptSF), Dialogy.ano, Dialogy.ano)
+        Assert.True(File.Exists(Path.Combine(sdilena, "utok.txt")))
+        Assert.False(File.Exists(Path.Combine(slozka, "A", "utok.txt")))
+        Assert.False(File.Exists(Path.Combine(slozka, "B", "utok.txt")))
+        Assert.True(File.Exists(Path.Combine(slozka, "B", "prf_jev.txt")))
+
+        ' Removing it first gives each task its copy back.
+        spustit(Sub() klik(okno.MenuUlohaUDelSF), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        Assert.False(Directory.Exists(sdilena))
+        Assert.True(File.Exists(Path.Combine(slozka, "A", "utok.txt")))
+        Assert.True(File.Exists(Path.Combine(slozka, "B", "utok.txt")))
+    End Sub
+
+End Class
+
+Public Class UlohaTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub NewTaskIsMadeFromTheSampleTablesOfTheBuild()
+        Dim slozka As String = slozkaUloh(okno)
+        ' The task is made; the user declines the shared-data folder offered after it.
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("Nova"), Dialogy.ne)
+        Assert.Contains("byla vytvořena", zpravy)
+        Dim adresar As String = Path.Combine(slozka, "Nova")
+        Assert.Equal(File.ReadAllLines(Path.Combine(pripravit(), "sample", "VHB", "prf_jev.txt")), File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt")))
+        Assert.Contains("STAV#NOVAULOHA", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
+        Assert.Contains("SESTAVENI#VHB", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
+        Assert.Contains("Úloha vytvořena", File.ReadAllText(Path.Combine(adresar, "uloha.log")))
+        Assert.Equal("Nova", okno.TxtUlohaID.Text)
+        Assert.Equal("nová úloha", okno.TxtUlohaStav.Text)
+        Assert.False(Directory.Exists(Path.Combine(slozka, "_sdilena_data")))
+    End Sub
+
+    <Fact>
+    Public Sub NewTaskOfATakenOrEmptyNameIsNotMade()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("A"), Dialogy.ano)
+        Assert.Contains("již existuje", zpravy)
+        spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie(""))
+        Assert.Equal({Path.Combine(slozka, "A")}, Directory.GetDirectories(slozka))
+    End Sub
+
+    <Fact>
+    Public Sub CopyTakesTheFilesAndClearsTheOutputColumns()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004;10200001;Úpice;0,8;0,5" & vbCrLf)
+        vybrat(okno, "A")
+        ' The dialog offers the next free name, A_01.
+        Dim zpravy = spustit(AddressOf okno.BtnUlohaCopy.PerformClick, Sub(f) CType(f, FrmKopieUlohy).BtnOk.PerformClick(), Dialogy.ano)
+        Assert.Contains("Úloha A_01 byla vytvořena", zpravy)
+        Dim kopie As String = Path.Combine(slozka, "A_01")
+        Assert.Equal("P004;10200001;Úpice;0,8;", File.ReadAllLines(Path.Combine(kopie, "prf_jev.txt")).Last())
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "utok.txt")), File.ReadAllText(Path.Combine(kopie, "utok.txt")))
+        Assert.Contains("ULOHA_ID#A_01", File.ReadAllLines(Path.Combine(kopie, "uloha.inf")))
+        Assert.Contains("Založeno na úloze: A", File.ReadAllText(Path.Combine(kopie, "uloha.log")))
+        Assert.Equal("A_01", okno.TxtUlohaID.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TaskIsRenamedAndDuplicatedButNotOntoATakenName()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        vybrat(okno, "A")
+        spustit(AddressOf okno.BtnUlohaMove.PerformClick, Dialogy.kopie("C"), Dialogy.ano)
+        Assert.False(Directory.Exists(Path.Combine(slozka, "A")))
+        Assert.True(File.Exists(Path.Combine(slozka, "C", "uloha.inf")))
+        Assert.Equal("C", okno.TxtUlohaID.Text)
+
+        spustit(Sub() klik(okno.MenuUlohaDup), Dialogy.kopie("D"), Dialogy.ano)
+        Assert.True(File.Exists(Path.Combine(slozka, "C", "prf_jev.txt")))
+        Assert.True(File.Exists(Path.Combine(slozka, "D", "prf_jev.txt")))
+
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("B"), Dialogy.ano)
+        Assert.Contains("již existuje", zpravy)
+        Assert.True(Directory.Exists(Path.Combine(slozka, okno.TxtUlohaID.Text)))
+    End Sub
+
+    <Fact>
+    Public Sub TaskIsDeletedAndTheListRefreshedFromDisk()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        vybrat(okno, "A")
+        spustit(AddressOf okno.BtnUlohaDel.PerformClick, Dialogy.ano, Dialogy.ano)
+        Assert.False(Directory.Exists(Path.Combine(slozka, "A")))
+        Assert.Equal({"B"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+
+        uloha(slozka, "E")
+        spustit(AddressOf okno.BtnUlohaRefresh.PerformClick)
+        Assert.Equal({"B", "E"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+        Assert.Equal("B", okno.TxtUlohaID.Text)
+    End Sub
+
+    <Fact>
+    Public Sub InfoTextsAreEditedAndSaved()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        vybrat(okno, "A")
+        okno.TxtUlohaT3.Text = "1990-2020"
+        okno.TxtUlohaT6.Text = "první řádek" & vbCrLf & "druhý # řádek"
+        Dim zpravy = spustit(AddressOf okno.BtnUlohaSave.PerformClick, Dialogy.ano)
+        Assert.Contains("uloženy", zpravy)
+        Dim info As String() = File.ReadAllLines(Path.Combine(slozka, "A", "uloha.inf"))
+        Assert.Contains("TEXT3#1990-2020", info)
+        Assert.Contains("TEXT6#první řádek~druhý   řádek", info)
+        Assert.Contains("TEXT2#Labe", info)
+    End Sub
+
+    <Fact>
+    Public Sub LogIsShownAndACopyOfItSaved()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        vybrat(okno, "A")
+        Dim obsah As String = ""
+        spustit(AddressOf okno.BtnUlohaLog.PerformClick, Sub(f)
+                                                              obsah = f.Controls.Find("TextView", True)(0).Text
+                                                              f.Close()
+                                                          End Sub)
+        Assert.Contains("Nová úloha", obsah)
+        Dim kopie As String = Path.Combine(slozka, "kopie.log")
+        spustit(Sub() klik(okno.MenuUlohaExpimpLog), Dialogy.cesta(okno.SaveFileDialog, kopie), Dialogy.ano)
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "uloha.log")), File.ReadAllText(kopie))
+    End Sub
+
+End Class
+
+Public Class UlohaZamekTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub WithLocksTheTaskIsUnlockedForEditsAndLockedAgainWithThemSaved()
+        uilocks = "Y"
+        Dim slozka As String = slozkaUloh(okno, "A")
+        vybrat(okno, "A")
+        Dim info As String = Path.Combine(slozka, "A", "uloha.inf")
+        Assert.False(okno.TxtUlohaT1.Enabled)
+        Dim zpravy = spustit(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
+        Assert.Contains("odemknuta", zpravy)
+        Assert.True(okno.TxtUlohaT1.Enabled)
+        ' While unlocked the UI holds the info file: no other may take it whole.
+        Assert.Throws(Of IOException)(Sub() File.Open(info, FileMode.Open, FileAccess.Read, FileShare.None).Close())
+
+        okno.TxtUlohaT1.Text = "Labe - Děčín"
+        zpravy = spustit(Sub() klik(okno.MenuUlohaDeakt), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        Assert.Contains("Uložit změny", zpravy)
+        Assert.Contains("zamknuta", zpravy)
+        Assert.Contains("TEXT1#Labe - Děčín", File.ReadAllLines(info))
+        Assert.False(okno.TxtUlohaT1.Enabled)
+        File.Open(info, FileMode.Open, FileAccess.Read, FileShare.None).Close()
+    End Sub
+
+    <Fact>
+    Public Sub TaskOpenElsewhereStaysLocked()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        Using jinde As FileStream = File.Open(Path.Combine(slozka, "B", "uloha.inf"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            vybrat(okno, "B")
+            Assert.False(okno.MenuUlohaDel.Enabled)
+            Assert.False(okno.TxtUlohaT1.Enabled)
+            Dim zpravy = spustit(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
+            Assert.Contains("otevřena jiným uživatelem", zpravy)
+        End Using
+    End Sub
+
+End Class
+
+Public Class ExportImportTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub TaskIsExportedToAFolderAndImportedBackUnderANewName()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        Dim cil As String = slozkaUloh(okno)
+        Dim export As String = Path.Combine(cil, "A-export")
+        okno.LstUloziste.Items.Cast(Of ListViewItem).First(Function(p) p.Text = slozka).Selected = True
+        vybrat(okno, "A")
+        spustit(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A-export"), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.ano)
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(export, "prf_jev.txt")))
+
+        ' The folder name is taken in the task folder, so the import is refused, then made as B.
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, Path.Combine(slozka, "A")), Dialogy.vstup("A"), Dialogy.ano)
+        Assert.Contains("již existuje", zpravy)
+        spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, export), Dialogy.vstup("B"), Dialogy.ano)
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "utok.txt")), File.ReadAllText(Path.Combine(slozka, "B", "utok.txt")))
+        Assert.Equal("B", okno.TxtUlohaID.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TaskIsExportedToAZipAndImportedFromIt()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        vybrat(okno, "A")
+        Dim zip As String = Path.Combine(slozka, "A.zip")
+        spustit(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A"), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.SaveFileDialog, zip), Dialogy.ano)
+        Using archiv = IO.Compression.ZipFile.OpenRead(zip)
+            Assert.Contains("A/prf_jev.txt", archiv.Entries.Select(Function(p) p.FullName.Replace("\", "/")))
+        End Using
+
+        spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.OpenFileDialog, zip), Dialogy.vstup("Z"), Dialogy.ano)
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "Z", "prf_jev.txt")))
+        Assert.Empty(Directory.GetFiles(adresartmp, "*", SearchOption.AllDirectories))
+    End Sub
+
+    ''' <summary>The administrator's item that makes an update set.</summary>
+    Private Sub aktualizacniSada(nazev As String, cil As String, ParamArray soubory() As String)
+        uiadmin = "Y"
+        menuUlohaItemsSet(okno.MenuUloha)
+        spustit(Sub() klik(okno.MenuUlohaExpimpUpdExp), Dialogy.vstup(nazev), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.soubory(soubory), Dialogy.ano)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSetIsMadeOfChosenFilesAndImportedIntoATask()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004;10200001;Úpice;0,8;0,5" & vbCrLf)
+        vybrat(okno, "A")
+        Dim cil As String = Path.Combine(pripravit(), "sady-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cil)
+        aktualizacniSada("A-upd", cil, "prf_jev.txt")
+        Dim sada As String = Path.Combine(cil, "A-upd")
+        Assert.Equal({"aktualizace.inf", "prf_jev.txt", "uloha.log"}, Directory.GetFiles(sada).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Assert.Contains("SESTAVENI#VHB", File.ReadAllLines(Path.Combine(sada, "aktualizace.inf")))
+        Assert.Equal("P004;10200001;Úpice;0,8;", File.ReadAllLines(Path.Combine(sada, "prf_jev.txt")).Last())
+
+        vybrat(okno, "B")
+        spustit(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
+        Assert.Equal(File.ReadAllText(Path.Combine(sada, "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "B", "prf_jev.txt")))
+        Assert.Contains("TEXT1#B + A", File.ReadAllLines(Path.Combine(slozka, "B", "uloha.inf")))
+        Assert.Contains("Aktualizace/doplnění dat úlohy úspěšně dokončeno", File.ReadAllText(Path.Combine(slozka, "B", "uloha.log")))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSetOfAnotherBuildIsRefused()
+        Dim slozka As String = slozkaUloh(okno, "B")
+        Dim sada As String = uloha(slozka, "JAK-upd", "JAK")
+        File.WriteAllLines(Path.Combine(sada, "aktualizace.inf"), {"ULOHA_ID#JAK-upd", "SESTAVENI#JAK", "UPDATE#REWRITEFILES"})
+        File.WriteAllText(Path.Combine(sada, "prf_jev.txt"), "PRFJEV_ID;UTOK_ID" & vbCrLf)
+        vybrat(okno, "B")
+        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
+        Assert.Contains("nejsou určena pro aktuální sestavení", zpravy)
+        Assert.Equal(File.ReadAllText(Path.Combine(pripravit(), "sample", "VHB", "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "B", "prf_jev.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FilesOfATaskWithASubfolderAreMailedAndMadeAnUpdateSetOf()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        Directory.CreateDirectory(Path.Combine(slozka, "A", "mapy"))
+        File.WriteAllText(Path.Combine(slozka, "A", "mapy", "oblast.txt"), "mapa")
+        vybrat(okno, "A")
+        Dim outbox As String = Path.Combine(slozka, "outbox")
+        Environment.SetEnvironmentVariable("MAPIMAIL_OUTBOX", outbox)
+        spustit(Sub() klik(okno.MenuUlohaMail), Dialogy.soubory("uloha.inf", "oblast.txt"))
+        Dim zprava As String = Directory.GetDirectories(outbox).Single()
+        Assert.Equal({"message.txt", "oblast.txt", "uloha.inf"}, Directory.GetFiles(zprava).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Assert.Contains("Subject: VHB - úloha: A", File.ReadAllText(Path.Combine(zprava, "message.txt")))
+
+        aktualizacniSada("A-upd", slozka, "oblast.txt")
+        Assert.Equal("mapa", File.ReadAllText(Path.Combine(slozka, "A-upd", "mapy", "oblast.txt")))
+    End Sub
+
+End Class
+
+Public Class StrukturaTabulekTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub CheckReportsTheDefectsAndStandardisingMendsThem()
+        Dim slozka As String = slozkaUloh(okno, "A")
+        Dim adresar As String = Path.Combine(slozka, "A")
+        File.WriteAllText(Path.Combine(adresar, "prf_jev.txt"), "PRFJEV_ID;NAVIC;UTOK_ID;NAZ_PRF;Q_PRUM" & vbCrLf & "P001;x;10100001;Špindlerův Mlýn;1,52" & vbCrLf)
+        File.Delete(Path.Combine(adresar, "utok.txt"))
+        vybrat(okno, "A")
+        spustit(Sub() klik(okno.MenuUlohaCheck), Dialogy.ano)
+        Dim log As String = File.ReadAllText(Path.Combine(adresar, "uloha.log"))
+        Assert.Contains("sloupec k doplnění: Q_BIL", log)
+        Assert.Contains("nedefinovaný sloupec k odstranění: NAVIC", log)
+        Assert.Contains("tabulka UTOK (soubor utok.txt)", log)
+        Assert.Contains("nalezeno 3 chyb v 2 tabulkách", log)
+        Assert.False(File.Exists(Path.Combine(adresar, "utok.txt")))
+
+        spustit(Sub() klik(okno.MenuUlohaStd), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        Assert.Equal({"PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM;Q_BIL", "P001;10100001;Špindlerův Mlýn;1,52;"}, File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt")))
+        Assert.Equal({"UTOK_ID;NAZ_TOK;DLK_UTOK;PLO_HLGP"}, File.ReadAllLines(Path.Combine(adresar, "utok.txt")))
+        Assert.Contains("STAV#NOVAULOHA", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
+    End Sub
+
+    <Fact>
+    Public Sub TaskOfAnotherBuildIsConvertedToThisOne()
+        Dim slozka As String = slozkaUloh(okno)
+        Dim adresar As String = uloha(slozka, "J", "JAK", "OK")
+        File.WriteAllText(Path.Combine(adresar, "prf_jev.txt"), "PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM" & vbCrLf & "P001;10100001;Špindlerův Mlýn;1,52" & vbCrLf)
+        spustit(AddressOf okno.BtnUlohaRefresh.PerformClick)
+        vybrat(okno, "J")
+        Assert.Equal("JAK", okno.LstVarianta.SelectedItems(0).Tag)
+        Assert.False(okno.MenuUlohaDel.Enabled)
+        spustit(Sub() klik(okno.MenuUlohaSestaveni), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        Dim info As String() = File.ReadAllLines(Path.Combine(adresar, "uloha.inf"))
+        Assert.Contains("SESTAVENI#VHB", info)
+        Assert.Contains("STAV#NOVAULOHA", info)
+        Assert.Equal("PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM;Q_BIL", File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt"))(0))
+        Assert.Contains("Změna sestavení dokončena", File.ReadAllText(Path.Combine(adresar, "uloha.log")))
+        Assert.True(okno.MenuUlohaDel.Enabled)
+    End Sub
+
+End Class
+
+Public Class SestaveniTests
+    Inherits UiUlohyTest
+
+    <Fact>
+    Public Sub BuildMenuSwitchesTheBuildAndEachBuildKeepsItsFolders()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        vybrat(okno, "B")
+        Assert.True(okno.MenuSestaveni.Available)
+        Dim polozky = okno.MenuSestaveni.DropDownItems.Cast(Of ToolStripItem)()
+        Assert.Equal({"VHB - Vodohospodářská bilance", "JAK - Jakost vody"}, polozky.Select(Function(p) p.Text))
+
+        polozky.Last().PerformClick()
+        Assert.Equal("VSTOOLS.UI (sestavení JAK)", okno.Text)
+        Assert.Equal("Hydrologické podmínky", okno.LblUlohaT3.Text)
+        Assert.Equal({adresardata}, okno.LstUloziste.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+
+        polozky.First().PerformClick()
+        Assert.Equal("Časový rozsah řešení", okno.LblUlohaT3.Text)
+        Assert.Equal(slozka, okno.LstUloziste.SelectedItems(0).Text)
+        Assert.Equal("B", okno.TxtUlohaID.Text)
+    End Sub
+
+    <Fact>
+    Public Sub NextStartRestoresFolderSelectionAndLayout()
+        Dim slozka As String = slozkaUloh(okno, "A", "B")
+        vybrat(okno, "B")
+        okno.SplitContainerLR.SplitterDistance = 320
+        ' What closing the window saves.
+        setUlozit()
+        okno.LstUloziste.Items.Cast(Of ListViewItem).First(Function(p) p.Text = adresardata).Selected = True
+        okno.SplitContainerLR.SplitterDistance = 250
+
+        uimode = ""
+        konfiguraceNacist(False, False, "")
+        Assert.Equal(slozka, okno.LstUloziste.SelectedItems(0).Text)
+        Assert.Equal("B", okno.TxtUlohaID.Text)
+        Assert.Equal(320, okno.SplitContainerLR.SplitterDistance)
+        Assert.Contains("VHB#WINDOW#" & okno.Left & "#" & okno.Top & "#", File.ReadAllText(souborset))
+    End Sub
+
+End Class
