@@ -319,7 +319,8 @@ Public Class UlohaTests
     End Sub
 
     <Fact>
-    Public Sub TaskIsRenamedAndDuplicatedButNotOntoATakenName()
+    Public Sub TaskIsRenamedDuplicatedAndMovedButNotOntoATakenName()
+        Dim jina As String = slozkaUloh(okno)
         Dim slozka As String = slozkaUloh(okno, "A", "B")
         vybrat(okno, "A")
         spustit(AddressOf okno.BtnUlohaMove.PerformClick, Dialogy.kopie("C"), Dialogy.ano)
@@ -331,9 +332,17 @@ Public Class UlohaTests
         Assert.True(File.Exists(Path.Combine(slozka, "C", "prf_jev.txt")))
         Assert.True(File.Exists(Path.Combine(slozka, "D", "prf_jev.txt")))
 
+        vybrat(okno, "D")
         Dim zpravy = spustit(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("B"), Dialogy.ano)
         Assert.Contains("již existuje", zpravy)
-        Assert.True(Directory.Exists(Path.Combine(slozka, okno.TxtUlohaID.Text)))
+        Assert.True(Directory.Exists(Path.Combine(slozka, "D")))
+
+        ' Moved to another task folder, which the user then goes to.
+        spustit(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("D", jina), Dialogy.ano)
+        Assert.False(Directory.Exists(Path.Combine(slozka, "D")))
+        Assert.True(File.Exists(Path.Combine(jina, "D", "prf_jev.txt")))
+        Assert.Equal(jina, okno.LstUloziste.SelectedItems(0).Text)
+        Assert.Equal("D", okno.TxtUlohaID.Text)
     End Sub
 
     <Fact>
