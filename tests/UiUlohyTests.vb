@@ -57,7 +57,6 @@ Friend Class Dialogy
 
     Public Shared ReadOnly ano As Action(Of Form) = tlacitko("BtnYes")
     Public Shared ReadOnly ne As Action(Of Form) = tlacitko("BtnNo")
-    Public Shared ReadOnly storno As Action(Of Form) = tlacitko("BtnCancel")
 
     ''' <summary>An input box: types the text and confirms.</summary>
     Public Shared Function vstup(text As String) As Action(Of Form)
