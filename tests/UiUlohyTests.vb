@@ -155,6 +155,14 @@ Friend Module UlohyPriprava
         Return adresar
     End Function
 
+    ''' <summary>The header of a table of the data model, as the UI loaded it from prg.cfg.</summary>
+    Public Function hlavicka(tabulka As String) As String
+        For j = 0 To UBound(ulohasoubory, 2)
+            If ulohasoubory(1, j) = tabulka Then Return ulohasoubory(3, j)
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>Selects the one task in the list of tasks, as a click on it does.</summary>
     Public Sub vybrat(okno As FrmMain, nazev As String)
         okno.LstVarianta.SelectedItems.Clear()
@@ -286,6 +294,7 @@ Public Class UlohaTests
         Assert.Equal(File.ReadAllLines(Path.Combine(pripravit(), "sample", "VHB", "prf_jev.txt")), File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt")))
         Assert.Contains("STAV#NOVAULOHA", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
         Assert.Contains("SESTAVENI#VHB", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
+        Assert.Equal({hlavicka("PRFJEV_AG")}, File.ReadAllLines(Path.Combine(adresar, "prfjev_ag.txt")))
         Assert.Contains("Úloha vytvořena", File.ReadAllText(Path.Combine(adresar, "uloha.log")))
         Assert.Equal("Nova", okno.TxtUlohaID.Text)
         Assert.Equal("nová úloha", okno.TxtUlohaStav.Text)
@@ -302,16 +311,16 @@ Public Class UlohaTests
     End Sub
 
     <Fact>
-    Public Sub CopyTakesTheFilesAndClearsTheOutputColumns()
+    Public Sub CopyTakesTheInputsAndLeavesOutTheOutputs()
         Dim slozka As String = slozkaUloh(okno, "A")
-        File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004;10200001;Úpice;0,8;0,5" & vbCrLf)
+        File.WriteAllLines(Path.Combine(slozka, "A", "prfjev_ag.txt"), {hlavicka("PRFJEV_AG"), "P001;OVL;1,2"})
         vybrat(okno, "A")
         ' The dialog offers the next free name, A_01.
         Dim zpravy = spustit(AddressOf okno.BtnUlohaCopy.PerformClick, Sub(f) CType(f, FrmKopieUlohy).BtnOk.PerformClick(), Dialogy.ano)
         Assert.Contains("Úloha A_01 byla vytvořena", zpravy)
         Dim kopie As String = Path.Combine(slozka, "A_01")
-        Assert.Equal("P004;10200001;Úpice;0,8;", File.ReadAllLines(Path.Combine(kopie, "prf_jev.txt")).Last())
-        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "utok.txt")), File.ReadAllText(Path.Combine(kopie, "utok.txt")))
+        Assert.Equal({hlavicka("PRFJEV_AG")}, File.ReadAllLines(Path.Combine(kopie, "prfjev_ag.txt")))
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(kopie, "prf_jev.txt")))
         Assert.Contains("ULOHA_ID#A_01", File.ReadAllLines(Path.Combine(kopie, "uloha.inf")))
         Assert.Contains("Založeno na úloze: A", File.ReadAllText(Path.Combine(kopie, "uloha.log")))
         Assert.Equal("A_01", okno.TxtUlohaID.Text)
@@ -474,7 +483,8 @@ Public Class ExportImportTests
     <Fact>
     Public Sub UpdateSetIsMadeOfChosenFilesAndImportedIntoATask()
         Dim slozka As String = slozkaUloh(okno, "A", "B")
-        File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004;10200001;Úpice;0,8;0,5" & vbCrLf)
+        Dim profil As String = File.ReadAllLines(Path.Combine(slozka, "A", "prf_jev.txt")).Last()
+        File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004" & profil.Substring(4) & vbCrLf)
         vybrat(okno, "A")
         Dim cil As String = Path.Combine(pripravit(), "sady-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cil)
@@ -482,7 +492,7 @@ Public Class ExportImportTests
         Dim sada As String = Path.Combine(cil, "A-upd")
         Assert.Equal({"aktualizace.inf", "prf_jev.txt", "uloha.log"}, Directory.GetFiles(sada).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
         Assert.Contains("SESTAVENI#VHB", File.ReadAllLines(Path.Combine(sada, "aktualizace.inf")))
-        Assert.Equal("P004;10200001;Úpice;0,8;", File.ReadAllLines(Path.Combine(sada, "prf_jev.txt")).Last())
+        Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(sada, "prf_jev.txt")))
 
         vybrat(okno, "B")
         spustit(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
@@ -529,20 +539,20 @@ Public Class StrukturaTabulekTests
     Public Sub CheckReportsTheDefectsAndStandardisingMendsThem()
         Dim slozka As String = slozkaUloh(okno, "A")
         Dim adresar As String = Path.Combine(slozka, "A")
-        File.WriteAllText(Path.Combine(adresar, "prf_jev.txt"), "PRFJEV_ID;NAVIC;UTOK_ID;NAZ_PRF;Q_PRUM" & vbCrLf & "P001;x;10100001;Špindlerův Mlýn;1,52" & vbCrLf)
-        File.Delete(Path.Combine(adresar, "utok.txt"))
+        File.WriteAllText(Path.Combine(adresar, "hlgp.txt"), "HLGP_ID;NAVIC;NAZ_HLGP" & vbCrLf & "1-01-01-001;x;Labe po Špindlerův Mlýn" & vbCrLf)
+        File.Delete(Path.Combine(adresar, "tok.txt"))
         vybrat(okno, "A")
         spustit(Sub() klik(okno.MenuUlohaCheck), Dialogy.ano)
         Dim log As String = File.ReadAllText(Path.Combine(adresar, "uloha.log"))
-        Assert.Contains("sloupec k doplnění: Q_BIL", log)
-        Assert.Contains("nedefinovaný sloupec k odstranění: NAVIC", log)
-        Assert.Contains("tabulka UTOK (soubor utok.txt)", log)
-        Assert.Contains("nalezeno 3 chyb v 2 tabulkách", log)
-        Assert.False(File.Exists(Path.Combine(adresar, "utok.txt")))
+        Assert.Contains("tabulka: HLGP, chybějící sloupec k doplnění: PLO", log, StringComparison.Ordinal)
+        Assert.Contains("tabulka: HLGP, nedefinovaný sloupec k odstranění: NAVIC", log)
+        Assert.Contains("tabulka TOK (soubor tok.txt)", log)
+        Assert.Contains("struktura tabulky PRF_JEV je v pořádku", log)
+        Assert.False(File.Exists(Path.Combine(adresar, "tok.txt")))
 
         spustit(Sub() klik(okno.MenuUlohaStd), Dialogy.ano, Dialogy.ano, Dialogy.ano)
-        Assert.Equal({"PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM;Q_BIL", "P001;10100001;Špindlerův Mlýn;1,52;"}, File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt")))
-        Assert.Equal({"UTOK_ID;NAZ_TOK;DLK_UTOK;PLO_HLGP"}, File.ReadAllLines(Path.Combine(adresar, "utok.txt")))
+        Assert.Equal({"HLGP_ID;NAZ_HLGP;PLO", "1-01-01-001;Labe po Špindlerův Mlýn;"}, File.ReadAllLines(Path.Combine(adresar, "hlgp.txt")))
+        Assert.Equal({hlavicka("TOK")}, File.ReadAllLines(Path.Combine(adresar, "tok.txt")))
         Assert.Contains("STAV#NOVAULOHA", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
     End Sub
 
@@ -550,7 +560,7 @@ Public Class StrukturaTabulekTests
     Public Sub TaskOfAnotherBuildIsConvertedToThisOne()
         Dim slozka As String = slozkaUloh(okno)
         Dim adresar As String = uloha(slozka, "J", "JAK", "OK")
-        File.WriteAllText(Path.Combine(adresar, "prf_jev.txt"), "PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM" & vbCrLf & "P001;10100001;Špindlerův Mlýn;1,52" & vbCrLf)
+        File.WriteAllText(Path.Combine(adresar, "tok.txt"), "TOK_ID;NAZ_TOK" & vbCrLf & "10100000;Labe" & vbCrLf)
         spustit(AddressOf okno.BtnUlohaRefresh.PerformClick)
         vybrat(okno, "J")
         Assert.Equal("JAK", okno.LstVarianta.SelectedItems(0).Tag)
@@ -559,7 +569,9 @@ Public Class StrukturaTabulekTests
         Dim info As String() = File.ReadAllLines(Path.Combine(adresar, "uloha.inf"))
         Assert.Contains("SESTAVENI#VHB", info)
         Assert.Contains("STAV#NOVAULOHA", info)
-        Assert.Equal("PRFJEV_ID;UTOK_ID;NAZ_PRF;Q_PRUM;Q_BIL", File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt"))(0))
+        Assert.Equal({"TOK_ID;NAZ_TOK;TOKN_ID;RICKM_SOUT", "10100000;Labe;;"}, File.ReadAllLines(Path.Combine(adresar, "tok.txt")))
+        ' A table of this build that the task of the other lacked is added empty.
+        Assert.Equal({"HLGP_ID;NAZ_HLGP;PLO"}, File.ReadAllLines(Path.Combine(adresar, "hlgp.txt")))
         Assert.Contains("Změna sestavení dokončena", File.ReadAllText(Path.Combine(adresar, "uloha.log")))
         Assert.True(okno.MenuUlohaDel.Enabled)
     End Sub
