@@ -144,6 +144,7 @@ Friend Module UlohyPriprava
         Return slozka
     End Function
 
+    ''' <summary>A task of the given build and state in the task folder.</summary>
     Public Function uloha(slozka As String, nazev As String, Optional sestaveni As String = "VHB", Optional stav As String = "NOVAULOHA") As String
         Dim adresar As String = Path.Combine(slozka, nazev)
         Directory.CreateDirectory(adresar)
