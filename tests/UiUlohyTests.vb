@@ -17,6 +17,8 @@ Friend Class Dialogy
     ''' <summary>The texts of the message boxes shown, in order.</summary>
     Public ReadOnly zpravy As New List(Of String)
     Public nazbyt As Integer = 0
+    ''' <summary>An answer that failed; its dialog is closed, so the test fails alone.</summary>
+    Public chyba As Exception
 
     Public Sub New(ParamArray odpovedi() As Action(Of Form))
         For Each odpoved In odpovedi
@@ -40,7 +42,12 @@ Friend Class Dialogy
         zodpovezene.Add(dialog)
         If TypeOf dialog Is DLLTOOLS.FrmMsgBox Then zpravy.Add(prvek(dialog, "LblMsg").Text)
         If odpovedi.Count > 0 Then
-            odpovedi.Dequeue()(dialog)
+            Try
+                odpovedi.Dequeue()(dialog)
+            Catch ex As Exception
+                chyba = ex
+                dialog.Close()
+            End Try
         Else
             nazbyt += 1
             dialog.Close()
@@ -186,6 +193,7 @@ Friend Module UlohyPriprava
     Public Function spustit(uloha As Action, ParamArray odpovedi() As Action(Of Form)) As String
         Using d As New Dialogy(odpovedi)
             uloha()
+            Assert.True(d.chyba Is Nothing, If(d.chyba Is Nothing, "", d.chyba.ToString()))
             Assert.Equal(0, d.zbyva)
             Assert.Equal(0, d.nazbyt)
             Return String.Join(vbLf, d.zpravy)
