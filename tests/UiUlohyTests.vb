@@ -190,7 +190,7 @@ Friend Module UlohyPriprava
     ''' Runs a job under the answers; each answer is used and nothing else is asked. Returns the
     ''' texts of the message boxes shown, one a line.
     ''' </summary>
-    Public Function spustit(uloha As Action, ParamArray odpovedi() As Action(Of Form)) As String
+    Public Function provest(uloha As Action, ParamArray odpovedi() As Action(Of Form)) As String
         Using d As New Dialogy(odpovedi)
             uloha()
             Assert.True(d.chyba Is Nothing, If(d.chyba Is Nothing, "", d.chyba.ToString()))
@@ -227,11 +227,11 @@ Public Class UlozisteTests
     Public Sub TaskFolderIsAddedThenRemovedWithItsEmptyFolder()
         Dim slozka As String = Path.Combine(pripravit(), "ulohy-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(slozka)
-        spustit(AddressOf okno.BtnUlozisteAdd.PerformClick, Dialogy.cesta(okno.FolderBrowserDialog, slozka))
+        provest(AddressOf okno.BtnUlozisteAdd.PerformClick, Dialogy.cesta(okno.FolderBrowserDialog, slozka))
         Assert.Equal(slozka, okno.LstUloziste.SelectedItems(0).Text)
         Assert.Contains("FOLDER#" & slozka, File.ReadAllText(souborset))
 
-        Dim zpravy = spustit(AddressOf okno.BtnUlozisteDel.PerformClick, Dialogy.ano, Dialogy.ano)
+        Dim zpravy = provest(AddressOf okno.BtnUlozisteDel.PerformClick, Dialogy.ano, Dialogy.ano)
         Assert.Contains("odstaněna", zpravy)
         Assert.False(Directory.Exists(slozka))
         Assert.DoesNotContain(slozka, File.ReadAllText(souborset))
@@ -241,11 +241,11 @@ Public Class UlozisteTests
     Public Sub FolderListedTwiceIsRefusedAndOneWithTasksStaysOnDisk()
         Dim slozka As String = slozkaUloh(okno, "A")
         Dim pocet As Integer = okno.LstUloziste.Items.Count
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaUAdd), Dialogy.cesta(okno.FolderBrowserDialog, slozka), Dialogy.ano)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaUAdd), Dialogy.cesta(okno.FolderBrowserDialog, slozka), Dialogy.ano)
         Assert.Contains("již je do seznamu úloh zařazena", zpravy)
         Assert.Equal(pocet, okno.LstUloziste.Items.Count)
 
-        zpravy = spustit(Sub() klik(okno.MenuUlohaUDel), Dialogy.ano)
+        zpravy = provest(Sub() klik(okno.MenuUlohaUDel), Dialogy.ano)
         Assert.Contains("data na disku byla zachována", zpravy)
         Assert.True(File.Exists(Path.Combine(slozka, "A", "uloha.inf")))
         Assert.Equal(pocet - 1, okno.LstUloziste.Items.Count)
@@ -258,31 +258,31 @@ Public Class UlozisteTests
         Dim polozka As ListViewItem = okno.LstUloziste.Items.Add(slozka)
         Directory.Delete(slozka)
         ' Selecting it asks whether to drop it from the list; the user keeps it and browses.
-        Dim zpravy = spustit(Sub() polozka.Selected = True, Dialogy.ne)
+        Dim zpravy = provest(Sub() polozka.Selected = True, Dialogy.ne)
         Assert.Contains("nebyla nalezena", zpravy)
-        zpravy = spustit(AddressOf okno.BtnUlozisteBrowse.PerformClick, Dialogy.ano)
+        zpravy = provest(AddressOf okno.BtnUlozisteBrowse.PerformClick, Dialogy.ano)
         Assert.Equal("Složka nebyla nalezena!", zpravy)
         ' An existing folder goes to the file manager, which this machine lacks: nothing is asked.
         slozkaUloh(okno)
-        spustit(AddressOf okno.BtnUlozisteBrowse.PerformClick)
+        provest(AddressOf okno.BtnUlozisteBrowse.PerformClick)
     End Sub
 
     <Fact>
     Public Sub SharedFolderIsCreatedOptimisedAndRemoved()
         Dim slozka As String = slozkaUloh(okno, "A", "B")
         Dim sdilena As String = Path.Combine(slozka, "_sdilena_data")
-        spustit(Sub() klik(okno.MenuUlohaUCreateSF), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaUCreateSF), Dialogy.ano)
         Assert.True(Directory.Exists(sdilena))
 
         ' UTOK is shared: its one copy moves to the shared folder, the same copy in B goes.
-        spustit(Sub() klik(okno.MenuUlohaUOptSF), Dialogy.ano, Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaUOptSF), Dialogy.ano, Dialogy.ano)
         Assert.True(File.Exists(Path.Combine(sdilena, "utok.txt")))
         Assert.False(File.Exists(Path.Combine(slozka, "A", "utok.txt")))
         Assert.False(File.Exists(Path.Combine(slozka, "B", "utok.txt")))
         Assert.True(File.Exists(Path.Combine(slozka, "B", "prf_jev.txt")))
 
         ' Removing it first gives each task its copy back.
-        spustit(Sub() klik(okno.MenuUlohaUDelSF), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaUDelSF), Dialogy.ano, Dialogy.ano, Dialogy.ano)
         Assert.False(Directory.Exists(sdilena))
         Assert.True(File.Exists(Path.Combine(slozka, "A", "utok.txt")))
         Assert.True(File.Exists(Path.Combine(slozka, "B", "utok.txt")))
@@ -297,7 +297,7 @@ Public Class UlohaTests
     Public Sub NewTaskIsMadeFromTheSampleTablesOfTheBuild()
         Dim slozka As String = slozkaUloh(okno)
         ' The task is made; the user declines the shared-data folder offered after it.
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("Nova"), Dialogy.ne)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("Nova"), Dialogy.ne)
         Assert.Contains("byla vytvořena", zpravy)
         Dim adresar As String = Path.Combine(slozka, "Nova")
         Assert.Equal(File.ReadAllLines(Path.Combine(pripravit(), "sample", "VHB", "prf_jev.txt")), File.ReadAllLines(Path.Combine(adresar, "prf_jev.txt")))
@@ -313,9 +313,9 @@ Public Class UlohaTests
     <Fact>
     Public Sub NewTaskOfATakenOrEmptyNameIsNotMade()
         Dim slozka As String = slozkaUloh(okno, "A")
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("A"), Dialogy.ano)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie("A"), Dialogy.ano)
         Assert.Contains("již existuje", zpravy)
-        spustit(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie(""))
+        provest(Sub() klik(okno.MenuUlohaNew), Dialogy.kopie(""))
         Assert.Equal({Path.Combine(slozka, "A")}, Directory.GetDirectories(slozka))
     End Sub
 
@@ -325,7 +325,7 @@ Public Class UlohaTests
         File.WriteAllLines(Path.Combine(slozka, "A", "prfjev_ag.txt"), {hlavicka("PRFJEV_AG"), "P001;OVL;1,2"})
         vybrat(okno, "A")
         ' The dialog offers the next free name, A_01.
-        Dim zpravy = spustit(AddressOf okno.BtnUlohaCopy.PerformClick, Sub(f) CType(f, FrmKopieUlohy).BtnOk.PerformClick(), Dialogy.ano)
+        Dim zpravy = provest(AddressOf okno.BtnUlohaCopy.PerformClick, Sub(f) CType(f, FrmKopieUlohy).BtnOk.PerformClick(), Dialogy.ano)
         Assert.Contains("Úloha A_01 byla vytvořena", zpravy)
         Dim kopie As String = Path.Combine(slozka, "A_01")
         Assert.Equal({hlavicka("PRFJEV_AG")}, File.ReadAllLines(Path.Combine(kopie, "prfjev_ag.txt")))
@@ -340,22 +340,22 @@ Public Class UlohaTests
         Dim jina As String = slozkaUloh(okno)
         Dim slozka As String = slozkaUloh(okno, "A", "B")
         vybrat(okno, "A")
-        spustit(AddressOf okno.BtnUlohaMove.PerformClick, Dialogy.kopie("C"), Dialogy.ano)
+        provest(AddressOf okno.BtnUlohaMove.PerformClick, Dialogy.kopie("C"), Dialogy.ano)
         Assert.False(Directory.Exists(Path.Combine(slozka, "A")))
         Assert.True(File.Exists(Path.Combine(slozka, "C", "uloha.inf")))
         Assert.Equal("C", okno.TxtUlohaID.Text)
 
-        spustit(Sub() klik(okno.MenuUlohaDup), Dialogy.kopie("D"), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaDup), Dialogy.kopie("D"), Dialogy.ano)
         Assert.True(File.Exists(Path.Combine(slozka, "C", "prf_jev.txt")))
         Assert.True(File.Exists(Path.Combine(slozka, "D", "prf_jev.txt")))
 
         vybrat(okno, "D")
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("B"), Dialogy.ano)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("B"), Dialogy.ano)
         Assert.Contains("již existuje", zpravy)
         Assert.True(Directory.Exists(Path.Combine(slozka, "D")))
 
         ' Moved to another task folder, which the user then goes to.
-        spustit(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("D", jina), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaMove), Dialogy.kopie("D", jina), Dialogy.ano)
         Assert.False(Directory.Exists(Path.Combine(slozka, "D")))
         Assert.True(File.Exists(Path.Combine(jina, "D", "prf_jev.txt")))
         Assert.Equal(jina, okno.LstUloziste.SelectedItems(0).Text)
@@ -366,12 +366,12 @@ Public Class UlohaTests
     Public Sub TaskIsDeletedAndTheListRefreshedFromDisk()
         Dim slozka As String = slozkaUloh(okno, "A", "B")
         vybrat(okno, "A")
-        spustit(AddressOf okno.BtnUlohaDel.PerformClick, Dialogy.ano, Dialogy.ano)
+        provest(AddressOf okno.BtnUlohaDel.PerformClick, Dialogy.ano, Dialogy.ano)
         Assert.False(Directory.Exists(Path.Combine(slozka, "A")))
         Assert.Equal({"B"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
 
         uloha(slozka, "E")
-        spustit(AddressOf okno.BtnUlohaRefresh.PerformClick)
+        provest(AddressOf okno.BtnUlohaRefresh.PerformClick)
         Assert.Equal({"B", "E"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
         Assert.Equal("B", okno.TxtUlohaID.Text)
     End Sub
@@ -382,7 +382,7 @@ Public Class UlohaTests
         vybrat(okno, "A")
         okno.TxtUlohaT3.Text = "1990-2020"
         okno.TxtUlohaT6.Text = "první řádek" & vbCrLf & "druhý # řádek"
-        Dim zpravy = spustit(AddressOf okno.BtnUlohaSave.PerformClick, Dialogy.ano)
+        Dim zpravy = provest(AddressOf okno.BtnUlohaSave.PerformClick, Dialogy.ano)
         Assert.Contains("uloženy", zpravy)
         Dim info As String() = File.ReadAllLines(Path.Combine(slozka, "A", "uloha.inf"))
         Assert.Contains("TEXT3#1990-2020", info)
@@ -395,13 +395,13 @@ Public Class UlohaTests
         Dim slozka As String = slozkaUloh(okno, "A")
         vybrat(okno, "A")
         Dim obsah As String = ""
-        spustit(AddressOf okno.BtnUlohaLog.PerformClick, Sub(f)
+        provest(AddressOf okno.BtnUlohaLog.PerformClick, Sub(f)
                                                               obsah = f.Controls.Find("TextView", True)(0).Text
                                                               f.Close()
                                                           End Sub)
         Assert.Contains("Nová úloha", obsah)
         Dim kopie As String = Path.Combine(slozka, "kopie.log")
-        spustit(Sub() klik(okno.MenuUlohaExpimpLog), Dialogy.cesta(okno.SaveFileDialog, kopie), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpLog), Dialogy.cesta(okno.SaveFileDialog, kopie), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "uloha.log")), File.ReadAllText(kopie))
     End Sub
 
@@ -417,14 +417,14 @@ Public Class UlohaZamekTests
         vybrat(okno, "A")
         Dim info As String = Path.Combine(slozka, "A", "uloha.inf")
         Assert.False(okno.TxtUlohaT1.Enabled)
-        Dim zpravy = spustit(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
+        Dim zpravy = provest(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
         Assert.Contains("odemknuta", zpravy)
         Assert.True(okno.TxtUlohaT1.Enabled)
         ' While unlocked the UI holds the info file: no other may take it whole.
         Assert.Throws(Of IOException)(Sub() File.Open(info, FileMode.Open, FileAccess.Read, FileShare.None).Close())
 
         okno.TxtUlohaT1.Text = "Labe - Děčín"
-        zpravy = spustit(Sub() klik(okno.MenuUlohaDeakt), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        zpravy = provest(Sub() klik(okno.MenuUlohaDeakt), Dialogy.ano, Dialogy.ano, Dialogy.ano)
         Assert.Contains("Uložit změny", zpravy)
         Assert.Contains("zamknuta", zpravy)
         Assert.Contains("TEXT1#Labe - Děčín", File.ReadAllLines(info))
@@ -439,7 +439,7 @@ Public Class UlohaZamekTests
             vybrat(okno, "B")
             Assert.False(okno.MenuUlohaDel.Enabled)
             Assert.False(okno.TxtUlohaT1.Enabled)
-            Dim zpravy = spustit(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
+            Dim zpravy = provest(AddressOf okno.BtnUlohaAkt.PerformClick, Dialogy.ano)
             Assert.Contains("otevřena jiným uživatelem", zpravy)
         End Using
     End Sub
@@ -456,13 +456,13 @@ Public Class ExportImportTests
         Dim export As String = Path.Combine(cil, "A-export")
         okno.LstUloziste.Items.Cast(Of ListViewItem).First(Function(p) p.Text = slozka).Selected = True
         vybrat(okno, "A")
-        spustit(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A-export"), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A-export"), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(export, "prf_jev.txt")))
 
         ' The folder name is taken in the task folder, so the import is refused, then made as B.
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, Path.Combine(slozka, "A")), Dialogy.vstup("A"), Dialogy.ano)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, Path.Combine(slozka, "A")), Dialogy.vstup("A"), Dialogy.ano)
         Assert.Contains("již existuje", zpravy)
-        spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, export), Dialogy.vstup("B"), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, export), Dialogy.vstup("B"), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "utok.txt")), File.ReadAllText(Path.Combine(slozka, "B", "utok.txt")))
         Assert.Equal("B", okno.TxtUlohaID.Text)
     End Sub
@@ -472,12 +472,12 @@ Public Class ExportImportTests
         Dim slozka As String = slozkaUloh(okno, "A")
         vybrat(okno, "A")
         Dim zip As String = Path.Combine(slozka, "A.zip")
-        spustit(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A"), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.SaveFileDialog, zip), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A"), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.SaveFileDialog, zip), Dialogy.ano)
         Using archiv = IO.Compression.ZipFile.OpenRead(zip)
             Assert.Contains("A/prf_jev.txt", archiv.Entries.Select(Function(p) p.FullName.Replace("\", "/")))
         End Using
 
-        spustit(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.OpenFileDialog, zip), Dialogy.vstup("Z"), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.OpenFileDialog, zip), Dialogy.vstup("Z"), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "Z", "prf_jev.txt")))
         Assert.Empty(Directory.GetFiles(adresartmp, "*", SearchOption.AllDirectories))
     End Sub
@@ -486,7 +486,7 @@ Public Class ExportImportTests
     Private Sub aktualizacniSada(nazev As String, cil As String, ParamArray soubory() As String)
         uiadmin = "Y"
         menuUlohaItemsSet(okno.MenuUloha)
-        spustit(Sub() klik(okno.MenuUlohaExpimpUpdExp), Dialogy.vstup(nazev), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.soubory(soubory), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpUpdExp), Dialogy.vstup(nazev), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.soubory(soubory), Dialogy.ano)
     End Sub
 
     <Fact>
@@ -504,7 +504,7 @@ Public Class ExportImportTests
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(sada, "prf_jev.txt")))
 
         vybrat(okno, "B")
-        spustit(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(sada, "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "B", "prf_jev.txt")))
         Assert.Contains("TEXT1#B + A", File.ReadAllLines(Path.Combine(slozka, "B", "uloha.inf")))
         Assert.Contains("Aktualizace/doplnění dat úlohy úspěšně dokončeno", File.ReadAllText(Path.Combine(slozka, "B", "uloha.log")))
@@ -517,7 +517,7 @@ Public Class ExportImportTests
         File.WriteAllLines(Path.Combine(sada, "aktualizace.inf"), {"ULOHA_ID#JAK-upd", "SESTAVENI#JAK", "UPDATE#REWRITEFILES"})
         File.WriteAllText(Path.Combine(sada, "prf_jev.txt"), "PRFJEV_ID;UTOK_ID" & vbCrLf)
         vybrat(okno, "B")
-        Dim zpravy = spustit(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
+        Dim zpravy = provest(Sub() klik(okno.MenuUlohaExpimpUpdImp), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, sada), Dialogy.ano)
         Assert.Contains("nejsou určena pro aktuální sestavení", zpravy)
         Assert.Equal(File.ReadAllText(Path.Combine(pripravit(), "sample", "VHB", "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "B", "prf_jev.txt")))
     End Sub
@@ -530,7 +530,7 @@ Public Class ExportImportTests
         vybrat(okno, "A")
         Dim outbox As String = Path.Combine(slozka, "outbox")
         Environment.SetEnvironmentVariable("MAPIMAIL_OUTBOX", outbox)
-        spustit(Sub() klik(okno.MenuUlohaMail), Dialogy.soubory("uloha.inf", "oblast.txt"))
+        provest(Sub() klik(okno.MenuUlohaMail), Dialogy.soubory("uloha.inf", "oblast.txt"))
         Dim zprava As String = Directory.GetDirectories(outbox).Single()
         Assert.Equal({"message.txt", "oblast.txt", "uloha.inf"}, Directory.GetFiles(zprava).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
         Assert.Contains("Subject: VHB - úloha: A", File.ReadAllText(Path.Combine(zprava, "message.txt")))
@@ -551,7 +551,7 @@ Public Class StrukturaTabulekTests
         File.WriteAllText(Path.Combine(adresar, "hlgp.txt"), "HLGP_ID;NAVIC;NAZ_HLGP" & vbCrLf & "1-01-01-001;x;Labe po Špindlerův Mlýn" & vbCrLf)
         File.Delete(Path.Combine(adresar, "tok.txt"))
         vybrat(okno, "A")
-        spustit(Sub() klik(okno.MenuUlohaCheck), Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaCheck), Dialogy.ano)
         Dim log As String = File.ReadAllText(Path.Combine(adresar, "uloha.log"))
         Assert.Contains("tabulka: HLGP, chybějící sloupec k doplnění: PLO", log, StringComparison.Ordinal)
         Assert.Contains("tabulka: HLGP, nedefinovaný sloupec k odstranění: NAVIC", log)
@@ -559,7 +559,7 @@ Public Class StrukturaTabulekTests
         Assert.Contains("struktura tabulky PRF_JEV je v pořádku", log)
         Assert.False(File.Exists(Path.Combine(adresar, "tok.txt")))
 
-        spustit(Sub() klik(okno.MenuUlohaStd), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaStd), Dialogy.ano, Dialogy.ano, Dialogy.ano)
         Assert.Equal({"HLGP_ID;NAZ_HLGP;PLO", "1-01-01-001;Labe po Špindlerův Mlýn;"}, File.ReadAllLines(Path.Combine(adresar, "hlgp.txt")))
         Assert.Equal({hlavicka("TOK")}, File.ReadAllLines(Path.Combine(adresar, "tok.txt")))
         Assert.Contains("STAV#NOVAULOHA", File.ReadAllLines(Path.Combine(adresar, "uloha.inf")))
@@ -570,11 +570,11 @@ Public Class StrukturaTabulekTests
         Dim slozka As String = slozkaUloh(okno)
         Dim adresar As String = uloha(slozka, "J", "JAK", "OK")
         File.WriteAllText(Path.Combine(adresar, "tok.txt"), "TOK_ID;NAZ_TOK" & vbCrLf & "10100000;Labe" & vbCrLf)
-        spustit(AddressOf okno.BtnUlohaRefresh.PerformClick)
+        provest(AddressOf okno.BtnUlohaRefresh.PerformClick)
         vybrat(okno, "J")
         Assert.Equal("JAK", okno.LstVarianta.SelectedItems(0).Tag)
         Assert.False(okno.MenuUlohaDel.Enabled)
-        spustit(Sub() klik(okno.MenuUlohaSestaveni), Dialogy.ano, Dialogy.ano, Dialogy.ano)
+        provest(Sub() klik(okno.MenuUlohaSestaveni), Dialogy.ano, Dialogy.ano, Dialogy.ano)
         Dim info As String() = File.ReadAllLines(Path.Combine(adresar, "uloha.inf"))
         Assert.Contains("SESTAVENI#VHB", info)
         Assert.Contains("STAV#NOVAULOHA", info)
