@@ -360,7 +360,7 @@ Partial Public Class FrmMain
         End If
         Dim rzprava = zprava(Me.Text, "Ukončit aplikaci?" & vbNewLine & "Ukončení aplikace během výpočtu může způsobit porušení konzistence dat!", True, False, "QUESTION")
         If rzprava = "YES" Then
-            logtext = zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, , starttime, "PRGAGREG")
+            logtext = zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
             ' Confirming only records the request and disables the window. The window stays open.
             ukoncit = True
             ' Blocks further clicks and repeated close requests while the request is pending.

@@ -16,7 +16,6 @@ Partial Public Class FrmMain
         Dim vstup As Integer
         Dim kons As Double
         Dim retezec As String
-        Dim redc
         Dim redp As Double
         Dim redm As Double
         Dim hledani As Double
@@ -160,18 +159,18 @@ Partial Public Class FrmMain
                         ' redukce na nadřízených VD
                         If prfjev(70, k) = "R" Then
 
-                            l = odbouravaniNadrz(k, jaku, redc)
+                            l = odbouravaniNadrz(k, jaku, redp)
                             If l = Double.MinValue Then
                                 logtext = "Nelze vypočítat redukci látky na přítoku podle doby zdržení !" & vbLf & "Profil vstupu: " & prfjev(0, k) & ", vstup: " & jakvstdatu(0, vstup) & ", ukazatel: " & ukjak(0, jaku)
                             End If
-                            redc = redc - l
+                            redp = redp - l
                         End If
                         redm = prfjev(53, k)
                     Else
                         redm = 0
                     End If
 
-                    l = vlivvstupu(k, k, casovykrok, jaku, kons, retezec, redp, redm, 0, 100, True, True)
+                    l = vlivvstupu(k, k, casovykrok, jaku, kons, retezec, redp, redm, 0, 100, paramodbourvst = "Y", True)
 
                     If l = False Then
                         chybavlakno = True
