@@ -1,0 +1,142 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' 003_PRGSIJAK: Simulace on small networks that the tests write (only the columns they need;
+''' the program maps columns by name), in April 2021 (30 days, so 2,592 t at 1 m3/s is 1 mg/l).
+''' </summary>
+Public Class PrgSijakTests
+
+    Private Shared Sub tabulka(ByVal slozka As String, ByVal soubor As String, ByVal ParamArray radky() As String)
+        File.WriteAllText(Path.Combine(slozka, soubor), String.Join(vbLf, radky) & vbLf)
+    End Sub
+
+    ''' <summary>The value of a column in the row of a profile that holds the other values (indicator, month).</summary>
+    Private Shared Function hodnota(ByVal slozka As String, ByVal soubor As String, ByVal sloupec As String, ByVal profil As String, ByVal ParamArray dalsi() As String) As Double
+        Dim radky() As String = File.ReadAllLines(Path.Combine(slozka, soubor))
+        Dim hlavicka As List(Of String) = radky(0).Split(";"c).ToList()
+        For Each radek In radky.Skip(1)
+            Dim pole() As String = radek.Split(";"c)
+            If pole(0) = profil AndAlso dalsi.All(Function(h) pole.Contains(h)) Then Return Double.Parse(pole(hlavicka.IndexOf(sloupec)), New CultureInfo("cs-CZ"))
+        Next
+        Throw New Exception(soubor & ": no row for " & profil & " " & String.Join(" ", dalsi))
+    End Function
+
+    ''' <summary>
+    ''' A1 → A2 → A3 (rows out of flow order), one input at A1 and one at A2, no decay, April and
+    ''' May (an input's path is taken in the first month as far as the furthest profile it reaches).
+    ''' </summary>
+    Private Shared Function sitBezOdbourani() As String
+        Dim slozka As String = novaUloha()
+        tabulka(slozka, "prf_jev.txt", "PRFJEV_ID;UTOK_ID;TYP_PVS;PRFQM_ID;KF_ANLG;PRFJEVN_ID;DIST_PRFJEVN",
+                "A3;U1;S;Q;3;;", "A1;U1;S;Q;1;A2;5", "A2;U1;S;Q;4;A3;5")
+        tabulka(slozka, "uk_jak.txt", "UKJAK_ID;JEDN", "X;mg/l")
+        tabulka(slozka, "rada_qm.txt", "PRFQM_ID;ROK;MESIC;Q", "Q;2021;4;1", "Q;2021;5;1")
+        tabulka(slozka, "jak_vst.txt", "JAKVST_ID;PRFJEV_ID", "V1;A1", "V2;A2")
+        tabulka(slozka, "jakvst_dat.txt", "JAKVST_ID;M04;M05;UKJAK_ID", "V1;2,592;2,6784;X", "V2;2,592;2,6784;X")
+        Return slozka
+    End Function
+
+    <Fact>
+    Public Sub SimulaceCarriesInputsDownstreamToConcentrations()
+        Dim slozka As String = sitBezOdbourani()
+        spustit("PRGSIJAK", slozka, "N", "N", "N", "S", "N", "N", "Y", "N")
+        Assert.False(File.Exists(Path.Combine(slozka, "uloha.err")))
+        ' concentration = mass / (Q · 30 days · 86400 s) · 10^6
+        Assert.Equal(1.0, hodnota(slozka, "prf_casj.txt", "LODTK", "A1"), 9)
+        Assert.Equal(5.184 / 4 / 2.592, hodnota(slozka, "prf_casj.txt", "LODTK", "A2"), 9)
+        Assert.Equal(5.184 / 3 / 2.592, hodnota(slozka, "prf_casj.txt", "LODTK", "A3"), 9)
+        ' May has 31 days
+        Assert.Equal(5.3568, hodnota(slozka, "prf_casj.txt", "LODTM", "A3", "5"), 9)
+        Assert.Equal(1.0, hodnota(slozka, "prf_casj.txt", "LODTK", "A1", "5"), 9)
+        ' the share of each input at the last profile, merged from the temporary files
+        Assert.Equal(2.592 + 2.6784, hodnota(slozka, "prf_jv.txt", "LODT", "A3", "V1"), 9)
+        Assert.Empty(Directory.GetFiles(slozka, "prfcasjv_tmp.*"))
+    End Sub
+
+    ''' <summary>
+    ''' B1 → B2 (reservoir in the profile) → B3 (reservoir above the profile, R), 8,64 km at 0,1 m/s
+    ''' (one day) from B1 to B2. A: reach R1 (k 0,5), reservoir VL (K 1, one year: half stays), at
+    ''' B3 an input reduced by REDP (exp(-0,1·10)) and then by the R reservoir (half). B: reach ZL
+    ''' (0,1 t/km), reservoir OE from the reservoir's own rows (ChkMtdjX; K1 = K2 = 1: half stays).
+    ''' </summary>
+    <Fact>
+    Public Sub DecayInReachesReservoirsAndOfReducedInputs()
+        Dim slozka As String = novaUloha()
+        tabulka(slozka, "prf_jev.txt", "PRFJEV_ID;PRFVS_ID;UTOK_ID;TYP_PVS;PRFQM_ID;PRFJEVN_ID;DIST_PRFJEVN",
+                "B1;;U1;S;Q;B2;8,64", "B2;N2;U1;S;Q;B3;0", "B3;;U2;S;Q;;")
+        tabulka(slozka, "utok.txt", "UTOK_ID;V_UTOK", "U1;0,1", "U2;0,1")
+        tabulka(slozka, "uk_jak.txt", "UKJAK_ID;JEDN", "A;mg/l", "B;mg/l")
+        tabulka(slozka, "rada_qm.txt", "PRFQM_ID;ROK;MESIC;Q", "Q;2021;4;1")
+        tabulka(slozka, "jak_vst.txt", "JAKVST_ID;PRFJEV_ID", "V1;B1", "V3;B3")
+        tabulka(slozka, "jakvst_dat.txt", "JAKVST_ID;M04;UKJAK_ID;KRED", "V1;2;A;", "V1;2;B;", "V3;1;A;0,1")
+        tabulka(slozka, "sut_mtdj.txt", "UKJAK_ID;MTD", "A;R1", "B;ZL")
+        tabulka(slozka, "sutmtdj_kf.txt", "KF;HODNOTA", "R1K1;0,5", "R1K2;0", "R1K3;1", "ZLMN;0,1")
+        tabulka(slozka, "sna_mtdj.txt", "UKJAK_ID;MTD", "A;VL", "B;ZL")
+        tabulka(slozka, "snamtdj_kf.txt", "KF;HODNOTA", "VLK1;1", "ZLMN;0,5")
+        tabulka(slozka, "ut_mtdj.txt", "UTOK_ID;UKJAK_ID;MTD;KF;HODNOTA")
+        tabulka(slozka, "na_mtdj.txt", "PRFJEV_ID;UKJAK_ID;MTD;KF;HODNOTA", "B2;B;OE;OEK1;1", "B2;B;OE;OEK2;1")
+        tabulka(slozka, "nadrz.txt", "PRFVS_ID;PRFJEV_ID", "N2;B2", "N9;B3")
+        tabulka(slozka, "na_zdrz.txt", "PRFJEV_ID;M04", "B2;365", "B3;365")
+        tabulka(slozka, "s_redp.txt", "UTOK_ID;UKJAK_ID;REDP", "U2;A;10")
+        spustit("PRGSIJAK", slozka, "N", "N", "Y", "S", "N", "N", "N", "N")
+        Assert.False(File.Exists(Path.Combine(slozka, "uloha.err")))
+        Dim a As Double = 2 * Math.Exp(-0.5) / 2
+        Assert.Equal(a, hodnota(slozka, "prf_casj.txt", "LODTM", "B2", "A"), 9)
+        Assert.Equal(a + Math.Exp(-1) / 2, hodnota(slozka, "prf_casj.txt", "LODTM", "B3", "A"), 9)
+        Assert.Equal((2 - 0.864) / 2, hodnota(slozka, "prf_casj.txt", "LODTM", "B2", "B"), 9)
+        Assert.Equal((2 - 0.864) / 2, hodnota(slozka, "prf_casj.txt", "LODTM", "B3", "B"), 9)
+    End Sub
+
+    <Fact>
+    Public Sub MissingInputTableEndsWithTheErrorFile()
+        Dim slozka As String = sitBezOdbourani()
+        File.Delete(Path.Combine(slozka, "jak_vst.txt"))
+        spustit("PRGSIJAK", slozka, "N", "N", "N", "S", "N", "N", "N", "N")
+        Assert.Contains("JAK_VST", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
+    End Sub
+
+    ''' <summary>
+    ''' Started by hand (the test host passes fewer arguments than the program needs), FrmParams
+    ''' comes up: its choice starts the run, and a close request answered "yes" stops it.
+    ''' </summary>
+    <Fact>
+    Public Sub StartedByHandAndStoppedOnTheUsersRequest()
+        Dim slozka As String = sitBezOdbourani()
+        Dim okno As New PRGSIJAK.FrmMain()
+        ' the exe folder of the test host is not the program's: its prg.cfg is the one beside the tests
+        GetType(PRGSIJAK.FrmMain).GetField("souborcfg", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
+        Dim volby As New Timer With {.Interval = 20}, odpoved As New Timer With {.Interval = 20}
+        AddHandler volby.Tick,
+            Sub()
+                Dim parametry As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "FrmParams" AndAlso f.Visible)
+                If parametry IsNot Nothing Then
+                    parametry.Controls.Find("TxtData", True)(0).Text = slozka
+                    CType(parametry.Controls.Find("ChkQV", True)(0), CheckBox).Checked = False
+                    CType(parametry.Controls.Find("ChkMtdjX", True)(0), CheckBox).Checked = False
+                    CType(parametry.Controls.Find("MenuL", True)(0), MenuStrip).Items("SpustitToolStripMenuItem").PerformClick()
+                ElseIf okno.Visible Then
+                    volby.Stop()
+                    odpoved.Start()
+                    okno.Close()
+                End If
+            End Sub
+        AddHandler odpoved.Tick,
+            Sub()
+                Dim otazka As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f Is DLLTOOLS.FrmMsgBox AndAlso f.Visible)
+                If otazka IsNot Nothing Then
+                    odpoved.Stop()
+                    CType(otazka.Controls.Find("BtnYes", True)(0), Button).PerformClick()
+                End If
+            End Sub
+        volby.Start()
+        okno.Show()
+        volby.Dispose()
+        odpoved.Dispose()
+        Assert.Contains("ukončen na žádost uživatele", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
+        Assert.Contains("PRGSIJAK: Ukončení aplikace během výpočtu na žádost uživatele.", File.ReadAllText(Path.Combine(slozka, "uloha.log")))
+    End Sub
+
+End Class
