@@ -177,12 +177,12 @@ Public Class FrmMain
             ukoncit = False
 
             'Zjistit jestli je příznak zámku nastaven
-            If paramlock = True Then  'ukončit lze pouze po dokončení výpočtu
+            If paramlock = "Y" Then  'ukončit lze pouze po dokončení výpočtu
                 zprava(Me.Text, "Aplikaci nelze během zpracování ukončit," & vbNewLine & "protože by tím byla porušena konzistence dat!", False, False, "EXCLAMATION", "", "", "")
             Else  'LOCK není nastaven
                 Dim volba = zprava(Me.Text, "Ukončit aplikaci? " & vbNewLine & "Ukončení aplikace během výpočtu může způsobit porušení konzistence dat!", True, False, "QUESTION", "", "", "")
                 If volba = "YES" Then  'Ukončení výpočtu na žádost uživatele
-                    logtext = zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, "", starttime, "PRGAGREG")
+                    logtext = zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
                     ukoncit = True  'po uzavření formuláře se bude předána hodnota SUCCESS = "N:n"
                     ' Disabling the form stops further clicks and close attempts from reaching the
                     ' calculation while it winds down.
