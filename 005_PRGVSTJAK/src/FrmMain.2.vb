@@ -28,6 +28,8 @@ Partial Public Class FrmMain
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
                                     FrmParams.GroupDist, FrmParams.GroupOpa, FrmParams.ChkNat, FrmParams.ChkOst,
                                     FrmParams.ChkPrm, FrmParams.ChkOpaKc, FrmParams.ChkOpaXAnal) Then Exit Sub
+        'okno s ukazatelem průběhu: Show v Load je pod Mono nezobrazí, dokud okno nebylo skryto
+        Me.Visible = False
         Me.Show()
         Dim chyba As String = ""
         Try
@@ -83,6 +85,8 @@ Partial Public Class FrmMain
         End Try
         paramlock = "N"
         ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+        'okno zakázané po žádosti o ukončení by se pod Mono po výpočtu nezavřelo
+        Me.Enabled = True
     End Sub
 
     ''' <summary>
@@ -164,7 +168,7 @@ Partial Public Class FrmMain
         ReDim jakvstdat(15, UBound(jakvst, 2))
         Dim n = -1
         For s = 0 To UBound(jakzdr, 2)
-            LblUkN.Text = s + 1 & "/" & UBound(jakzdr, 2) + 1
+            If s Mod 100 = 0 Or s = UBound(jakzdr, 2) Then LblUkN.Text = s + 1 & "/" & UBound(jakzdr, 2) + 1
             If ukoncit Then Exit Sub
             Dim o = radek(rejobjjev, jakzdr(1, s))
             If o = -1 Then
