@@ -34,7 +34,7 @@ Public Class PrgVstjakTests
         For Each zmena In zmeny
             tabulky(zmena.Split("="c)(0)) = zmena.Substring(zmena.IndexOf("="c) + 1)
         Next
-        Dim slozka As String = novaUloha()
+        Dim slozka As String = PrgSpusteni.novaUloha()
         For Each tabulka In tabulky
             If tabulka.Value <> "" Then File.WriteAllText(Path.Combine(slozka, tabulka.Key & ".txt"), tabulka.Value.Replace("|", vbCrLf) & vbCrLf)
         Next
@@ -65,7 +65,7 @@ Public Class PrgVstjakTests
     Public Sub WithoutMeasuresTheInputsAreTheSourcesMonthlyLoads()
         ' Z2 has 5 l/s in February from JAKZDR_DAT (PARAM 5 = MNO)
         Dim slozka = uloha("jakzdr_dat=JAKZDR_ID;PARAM;M01;M02;M03;M04;M05;M06;M07;M08;M09;M10;M11;M12|Z2;5;10;5;10;10;10;10;10;10;10;10;10;10")
-        spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "N", "N")
         ' Z1: 500 obyv × 60 g × 31 d = 0.93 t × KVZ 0.8 × (1 - SDR 0.1) = 0.6696 t, OSN 60 %, OBV 40 %
         Dim z1 = radek(slozka, "jakvst_dat", "Z1_OSN")
         rovno(0.40176, z1("M01"))
@@ -85,7 +85,7 @@ Public Class PrgVstjakTests
     <Fact>
     Public Sub WithMeasuresThePlanValueOverridesTheSource()
         Dim slozka = uloha()
-        spustit("PRGVSTJAK", slozka, "N", "Y", "Y", "Y", "N", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "Y", "Y", "Y", "N", "N", "N")
         ' KONC 5 of M1 instead of 20, SDR 50 of M1 instead of 10; M2 belongs to variant V1
         rovno(5 * 0.01 * 31 * 86400 / 10 ^ 6 * 0.5, radek(slozka, "jakvst_dat", "Z2_OST")("M01"))
         rovno(0.93 * 0.8 * 0.5 * 0.6, radek(slozka, "jakvst_dat", "Z1_OSN")("M01"))
@@ -96,7 +96,7 @@ Public Class PrgVstjakTests
     Public Sub VariantsGiveOpavstDatAndTheRuleLeavesOutSourceParametersAndStatistics()
         Dim slozka = uloha()
         Dim zdroje = File.ReadAllText(Path.Combine(slozka, "jak_zdr.txt"))
-        spustit("PRGVSTJAK", slozka, "N", "X", "Y", "Y", "Y", "Y", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "X", "Y", "Y", "Y", "Y", "N")
         ' V1: KONC 5 of M1 (no variant) with SDR 90 of M2 (V1)
         rovno(5 * 0.01 * 31 * 86400 / 10 ^ 6 * 0.1, radek(slozka, "opavst_dat", "V1;Z2_OST")("M01"))
         Assert.False(File.Exists(Path.Combine(slozka, "jak_vst.txt")))
@@ -108,7 +108,7 @@ Public Class PrgVstjakTests
     <Fact>
     Public Sub NaturalInputsAloneWhenOtherInputsAreNotChosen()
         Dim slozka = uloha()
-        spustit("PRGVSTJAK", slozka, "N", "N", "Y", "N", "N", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "N", "N", "N", "N")
         Assert.Equal({"JAKVST_ID;PRFJEV_ID;TYP_VST;OBJJEV_ID;JAKZDR_ID;UTOK_ID;DIST_PRFJEV;OPA_ID", "Z3_NAT;P1;NAT;O1;Z3;U1;;"}, File.ReadAllLines(Path.Combine(slozka, "jak_vst.txt")))
     End Sub
 
@@ -117,7 +117,7 @@ Public Class PrgVstjakTests
         ' records A, B, C of OBEC: up to 2 km KZZ 0.1, up to 6 km 0.3, further 0.5
         Dim slozka = uloha("obj_jev=OBJJEV_ID;PRFJEV_ID;DIST_PRFJEV;PLO;QSPEC;OBV;G;SDR;SOURX;SOURY|O1;P1;;10;5;1000;50;10;3000;4000|O2;P1;7;;;;;;0;0",
                            "sjakzdr_kzz=KTG;UKJAK_ID;DIST;KZZ|OBEC;BSK5;2;0,1|OBEC;BSK5;6;0,3|OBEC;BSK5;;0,5")
-        spustit("PRGVSTJAK", slozka, "F", "N", "Y", "Y", "N", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "F", "N", "Y", "Y", "N", "N", "N")
         rovno(5, radek(slozka, "obj_jev", "O1")("DIST_PRFJEV"))
         rovno(7, radek(slozka, "obj_jev", "O2")("DIST_PRFJEV"))
         rovno(0.93 * 0.8 * 0.7 * 0.9 * 0.6, radek(slozka, "jakvst_dat", "Z1_OSN")("M01"))
@@ -126,7 +126,7 @@ Public Class PrgVstjakTests
     <Fact>
     Public Sub SourceParametersAreSavedIntoJakZdrAndOpaZdr()
         Dim slozka = uloha()
-        spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "Y", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "Y", "N", "N")
         Dim z1 = radek(slozka, "jak_zdr", "Z1")
         rovno(500 * 60 * 365 / 10 ^ 6, z1("ZNEC"))
         rovno(0.8, z1("KVZ"))
@@ -137,7 +137,7 @@ Public Class PrgVstjakTests
     <Fact>
     Public Sub StatisticsCountAndCostTheMeasuresOfThePlan()
         Dim slozka = uloha("opa_utok=OPA_ID;UTOK_ID;UKJAK_ID;CENA|M3;U1;BSK5;4|M3;U1;PCELK;4", "opa_nad=OPA_ID;PRFJEV_ID;CENA|M4;P1;6", "sdr_opa=SDR_ID;OPA_ID|G1;M1|G1;M3")
-        spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "Y", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "Y", "N")
         ' M1, M3 (once for its two rows) and M4; M2 belongs to a variant
         rovno(3, radek(slozka, "stat", "OPAEXPOCET;X")("HODNOTA"))
         rovno(20, radek(slozka, "stat", "OPAEXCENA;X")("HODNOTA"))
@@ -149,7 +149,7 @@ Public Class PrgVstjakTests
     Public Sub VariantAnalysisScalesTheContributionsAtProfiles()
         Dim slozka = uloha("jakvst_dat=JAKVST_ID;M01;UKJAK_ID|Z2_OST;0,5;BSK5",
                            "prf_casjv=PRFJEV_ID;ROK;MESIC;UKJAK_ID;JAKVST_ID;LVST;VSTKM;PRFJEV_VST|P1;2020;1;BSK5;Z2_OST;2;5;P1")
-        spustit("PRGVSTJAK", slozka, "N", "X", "Y", "Y", "N", "N", "Y")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "X", "Y", "Y", "N", "N", "Y")
         ' the variant's January input over the simulated one, 0.013392 / 0.5
         Dim jv = radek(slozka, "prfjv_opa", "V1;P1;BSK5;Z2_OST")
         rovno(2 * 0.013392 / 0.5, jv("LVST"))
@@ -160,7 +160,7 @@ Public Class PrgVstjakTests
     <Fact>
     Public Sub MissingTableEndsWithTheErrorFile()
         Dim slozka = uloha("obj_jev=")
-        spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "N", "N")
+        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "N", "N")
         Assert.Contains("OBJ_JEV", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
         Assert.False(File.Exists(Path.Combine(slozka, "jak_vst.txt")))
     End Sub
