@@ -13,7 +13,7 @@ Public Class ClassPrg
     ''' PROGRAM.exe ~U ~T ~X ~Y * OPTION1 ...) it takes the phase, the elapsed seconds, the window
     ''' position, the data folder and the options, which it sets into the volby controls in their
     ''' order. With fewer it shows frmparams for the user to choose; Konec there (an empty TxtData)
-    ''' returns False and the program ends without computing.
+    ''' returns False and the program ends without computing. Otherwise it shows the program's window.
     ''' </summary>
     Public Shared Function nacistStart(ByVal prg As Form, ByVal frmparams As Form, ByVal povparams As Integer, ByVal souborcfg As String,
                                        ByRef adresarvar As Object, ByRef startproc As Object, ByRef starttime As Object,
@@ -39,6 +39,10 @@ Public Class ClassPrg
             startproc = "1/1"
             starttime = Now
         End If
+        ' The window shows before the work starts in its Load (Mono shows it only after it was set
+        ' hidden).
+        prg.Visible = False
+        prg.Show()
         Return True
     End Function
 
@@ -170,6 +174,9 @@ Public Class ClassPrg
         ElseIf souborlog <> "" Then
             ClassProgress.zpracProgress(startproc, 100, "Výpočet dokončen.", ukprogressbar, uklabel, uklabelt, souborlog, starttime, prgname)
         End If
+        ' A stop request disables the window (FormClosing); enabled again, it can close (Mono does
+        ' not close a disabled form).
+        If TypeOf ukprogressbar Is Control AndAlso CType(ukprogressbar, Control).FindForm() IsNot Nothing Then CType(ukprogressbar, Control).FindForm().Enabled = True
         If varovani And soubormsg <> "" Then
             File.WriteAllText(soubormsg, "Výpočet byl dokončen s upozorněním, podrobnosti jsou v protokolu o řešení úlohy." & vbCrLf)
         End If

@@ -31,7 +31,6 @@ Partial Public Class FrmMain
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
                                     FrmParams.ChkQvscas, FrmParams.ChkQV, FrmParams.ChkMtdjX, FrmParams.GroupPrfcasjAT,
                                     FrmParams.GroupUtokcasj, FrmParams.ChkRadaJakT, FrmParams.ChkOdbourVst, FrmParams.ChkOpa) Then Exit Sub
-        Me.Show()
         Dim chyba As String = ""
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)

@@ -28,9 +28,6 @@ Partial Public Class FrmMain
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
                                     FrmParams.GroupDist, FrmParams.GroupOpa, FrmParams.ChkNat, FrmParams.ChkOst,
                                     FrmParams.ChkPrm, FrmParams.ChkOpaKc, FrmParams.ChkOpaXAnal) Then Exit Sub
-        'okno s ukazatelem průběhu: Show v Load je pod Mono nezobrazí, dokud okno nebylo skryto
-        Me.Visible = False
-        Me.Show()
         Dim chyba As String = ""
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)
@@ -85,8 +82,6 @@ Partial Public Class FrmMain
         End Try
         paramlock = "N"
         ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
-        'okno zakázané po žádosti o ukončení by se pod Mono po výpočtu nezavřelo
-        Me.Enabled = True
     End Sub
 
     ''' <summary>
