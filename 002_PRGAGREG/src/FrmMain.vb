@@ -147,7 +147,7 @@ Partial Public Class FrmMain
             Else
                 Dim otazka = FrmMsgBox.zprava(Me.Text, "Ukončit aplikaci? " & vbCrLf & "Ukončení aplikace během výpočtu může způsobit porušení konzistence dat!", True, False, "QUESTION", "", "", "")
                 If otazka = "YES" Then
-                    logtext = ClassProgress.zpracProgress(0, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, "", starttime, "PRGAGREG")
+                    logtext = ClassProgress.zpracProgress(startproc, 100, "Ukončení aplikace během výpočtu na žádost uživatele.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
                     ukoncit = True
                     Me.Enabled = False
                 End If

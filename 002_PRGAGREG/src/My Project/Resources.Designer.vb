@@ -47,6 +47,13 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property splash() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("splash", resourceCulture)
+                Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
         Friend ReadOnly Property stripe() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("stripe", resourceCulture)

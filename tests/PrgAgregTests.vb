@@ -1,0 +1,198 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+''' <summary>
+''' 002_PRGAGREG on tasks made from the VHB samples: two streams (T1 with reaches U1 km 10-4 and
+''' U2 km 4-0, T2 with U3 km 3-0 joining T1 at km 4), profiles P1 (U1, 0.5), P3 (U3, 0.5, reservoir
+''' VS3), P2 (U2, 0.5), P4 (U2, 1, outlet), P5 and P6 off the network. In April (30 days) each of the
+''' three uses is 0.1 m3/s: O1 at P1 takes 0.1 m3/s, O2 at P3 discharges 259.2 thousand m3, O3 at P2
+''' takes 0.2592 mil. m3 of ground water.
+''' </summary>
+Public Class PrgAgregTests
+
+    Private Shared ReadOnly volby() As String = {"Agr", "XY", "XYOpt", "PR", "AI", "UT", "Buffer", "Q", "QKf", "QZp", "Km", "PrfTrim", "Km2", "UtokJH", "UtokTok", "PrfKota", "StKm", "Pram", "PrfDist", "PorRes", "PrfRel", "VymezUz"}
+
+    ''' <summary>Runs PRGAGREG as the UI does, with the named options ("Agr:I") and defaults for the rest.</summary>
+    Friend Shared Sub agregace(ByVal uloha As String, ByVal ParamArray zvolene() As String)
+        Dim hodnoty() As String = {"N", "N", "N", "N", "N", "N", "100", "N", "P", "R", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N", "N"}
+        For Each volba In zvolene
+            hodnoty(Array.IndexOf(volby, Split(volba, ":")(0))) = Split(volba, ":")(1)
+        Next
+        spustit("PRGAGREG", uloha, hodnoty)
+    End Sub
+
+    ''' <summary>The value of a column in the first row of a table whose leading columns are the key.</summary>
+    Friend Shared Function hodnota(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal ParamArray klic() As String) As String
+        Dim radky() As String = File.ReadAllLines(Path.Combine(uloha, soubor))
+        Dim i As Integer = Array.IndexOf(Split(radky(0), ";"), sloupec)
+        For Each radek In radky.Skip(1)
+            Dim pole() As String = Split(radek, ";")
+            If klic.Select(Function(k, j) pole(j) = k).All(Function(x) x) Then Return pole(i)
+        Next
+        Return Nothing
+    End Function
+
+    Friend Shared Function cislo(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal ParamArray klic() As String) As Double
+        Return Double.Parse(hodnota(uloha, soubor, sloupec, klic), New CultureInfo("cs-CZ"))
+    End Function
+
+    ''' <summary>Replaces a text in a table of the task.</summary>
+    Friend Shared Sub upravit(ByVal uloha As String, ByVal soubor As String, ByVal co As String, ByVal cim As String)
+        Dim cesta As String = Path.Combine(uloha, soubor)
+        Assert.Contains(co, File.ReadAllText(cesta))
+        File.WriteAllText(cesta, File.ReadAllText(cesta).Replace(co, cim))
+    End Sub
+
+    <Fact>
+    Public Sub TypeISumsTheUsesOfTheWholeCatchmentAboveEachProfile()
+        Dim u As String = ulohaZeVzoru("VHB")
+        agregace(u, "Agr:I")
+        ' P4 gets all three uses; OVL counts the discharge positive, the abstractions negative
+        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
+        Assert.Equal(-0.1, cislo(u, "prfjev_ag.txt", "M04", "P4", "OVL"), 3)
+        Assert.Equal(0.1, cislo(u, "prfjev_ag.txt", "M04", "P1", "CEL"), 3)
+        ' the reservoir of P3: 2.592 mil. m3 of storage in April is 1 m3/s, and its Qa is copied
+        Assert.Equal(1.0, cislo(u, "prfjev_ag.txt", "M04", "P4", "NAZ"), 3)
+        Assert.Equal(1.5, cislo(u, "prfjev_ag.txt", "QA", "P4", "CEL"), 3)
+        ' rows of zeros are left out, and the type A table is not written
+        Assert.Null(hodnota(u, "prfjev_ag.txt", "M04", "P5", "CEL"))
+        Assert.False(File.Exists(Path.Combine(u, "prfvs_ag.txt")))
+        ' the flags in PRF_JEV: reservoir at P3, regulated below it, influenced at P1, not at P6
+        Assert.Equal("Y", hodnota(u, "prf_jev.txt", "EX_NAL", "P3"))
+        Assert.Equal("RGL", hodnota(u, "prf_jev.txt", "TYPOVL_Z", "P4"))
+        Assert.Equal("OV", hodnota(u, "prf_jev.txt", "TYPOVL_Z", "P1"))
+        Assert.Equal("N", hodnota(u, "prf_jev.txt", "TYPOVL_Z", "P6"))
+    End Sub
+
+    <Fact>
+    Public Sub TypeASumsTheUsesIntoTheIntermediateCatchmentOfTheNextSystemProfile()
+        Dim u As String = ulohaZeVzoru("VHB")
+        agregace(u, "Agr:A")
+        ' O1 at P1 (kind A) and O3 at P2 belong to VS2, O2 at P3 to VS3, nothing to VS4
+        Assert.Equal(0.2, cislo(u, "prfvs_ag.txt", "M04", "VS2", "CEL"), 3)
+        Assert.Equal(-0.2, cislo(u, "prfvs_ag.txt", "M04", "VS2", "OVL"), 3)
+        Assert.Equal(0.1, cislo(u, "prfvs_ag.txt", "M04", "VS3", "VYP"), 3)
+        Assert.Null(hodnota(u, "prfvs_ag.txt", "M04", "VS4", "CEL"))
+        Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))
+    End Sub
+
+    <Theory>
+    <InlineData("AI", False)>
+    <InlineData("C", True)>
+    Public Sub AIWritesBothTablesAndCEveryRow(ByVal volba As String, ByVal uplny As Boolean)
+        Dim u As String = ulohaZeVzoru("VHB")
+        agregace(u, "Agr:" & volba)
+        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
+        Assert.Equal(0.2, cislo(u, "prfvs_ag.txt", "M04", "VS2", "CEL"), 3)
+        ' the second row of each category in thousand m3: 0.1 m3/s for 30 days
+        Assert.Equal(259.2, cislo(u, "prfjev_ag.txt", "M04", "P3", "VYPTISM3"), 3)
+        Assert.Equal(uplny, hodnota(u, "prfvs_ag.txt", "M04", "VS4", "CEL") IsNot Nothing)
+        Assert.Equal(uplny, hodnota(u, "prfjev_ag.txt", "M04", "P6", "NAC") IsNot Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub TributaryJoiningInsideAReachCountsOnlyBelowItsConfluence()
+        Dim u As String = ulohaZeVzoru("VHB")
+        ' T2 now joins U1 at km 8, above P1 (km 7): its discharge O2 reaches P1
+        upravit(u, "tok.txt", "T2;Přítok;T1;4;3", "T2;Přítok;T1;8;3")
+        agregace(u, "Agr:I")
+        Assert.Equal(0.2, cislo(u, "prfjev_ag.txt", "M04", "P1", "CEL"), 3)
+        Assert.Equal(0.0, cislo(u, "prfjev_ag.txt", "M04", "P1", "OVL"), 3)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectsOfUnknownProfileOrUnitAreLeftOutWithAWarning()
+        Dim u As String = ulohaZeVzoru("VHB")
+        File.AppendAllText(Path.Combine(u, "obj_jev.txt"), "O8;PX;;POV;Q;;;;;;;1;1;1;1;1;1;1;1;1;1;1;1" & vbLf & "O9;P4;;POV;L;;;;;;;1;1;1;1;1;1;1;1;1;1;1;1" & vbLf)
+        agregace(u, "Agr:I")
+        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
+        Assert.True(File.Exists(Path.Combine(u, "uloha.msg")))
+        Assert.False(File.Exists(Path.Combine(u, "uloha.err")))
+    End Sub
+
+    <Fact>
+    Public Sub JSumsAllQualityInputsPerIndicatorAndAtThePlacesOfDelimitation()
+        Dim u As String = ulohaZeVzoru("VHB")
+        agregace(u, "Agr:J")
+        ' P4: V1 (OBV) 1 + V2 (PRU) 2 + V3 (NAT) 0.5 per month of BSK5
+        Assert.Equal(3.5, cislo(u, "jakvst_ag.txt", "M01", "P4", "BSK5", "LCE"), 6)
+        Assert.Equal(42.0, cislo(u, "jakvst_ag.txt", "SUMA", "P4", "BSK5", "LCE"), 6)
+        Assert.Equal(2.0, cislo(u, "jakvst_ag.txt", "M01", "P4", "BSK5", "PRU"), 6)
+        Assert.Null(hodnota(u, "jakvst_ag.txt", "M01", "P3", "PCELK", "LCE"))
+        Assert.Equal(3.5, cislo(u, "vymezuz_jakvstag.txt", "M01", "D_U2", "P4", "BSK5", "LCE"), 6)
+    End Sub
+
+    <Theory>
+    <InlineData("JX", "jakvst_ag.txt", 0.5, False)>
+    <InlineData("K", "jakvst_agk.txt", 3.0, True)>
+    Public Sub JXTakesOnlyTheChosenInputKindsAndKAllWithTheirCoefficients(ByVal volba As String, ByVal soubor As String, ByVal lce As Double, ByVal ostatni As Boolean)
+        ' JAKVST_SCE chooses OBV with the coefficient 0.5
+        Dim u As String = ulohaZeVzoru("VHB")
+        agregace(u, "Agr:" & volba)
+        Assert.Equal(lce, cislo(u, soubor, "M01", "P4", "BSK5", "LCE"), 6)
+        Assert.Equal(0.5, cislo(u, soubor, "M01", "P4", "BSK5", "OBV"), 6)
+        Assert.Equal(ostatni, hodnota(u, soubor, "M01", "P4", "BSK5", "PRU") IsNot Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub AMissingTableEndsWithTheErrorFileAndWritesNothing()
+        Dim u As String = ulohaZeVzoru("VHB")
+        File.Delete(Path.Combine(u, "obj_jev.txt"))
+        agregace(u, "Agr:AI")
+        Assert.Contains("OBJ_JEV", File.ReadAllText(Path.Combine(u, "uloha.err")))
+        Assert.Contains("! chyba", File.ReadAllText(Path.Combine(u, "uloha.log")))
+        Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))
+        Assert.Equal("", hodnota(u, "prf_jev.txt", "TYPOVL_Z", "P1"))
+    End Sub
+
+    ''' <summary>
+    ''' Starts PRGAGREG's main form in this process, as a user starting the program by hand: FrmParams
+    ''' comes up, a timer chooses the aggregation and the task folder and runs it; with zastavit the
+    ''' main form is asked to close when the run shows its first progress, and the timer answers the
+    ''' question with YES.
+    ''' </summary>
+    Private Shared Sub rucniStart(ByVal uloha As String, ByVal agr As String, ByVal zastavit As Boolean)
+        Dim okno As New PRGAGREG.FrmMain()
+        GetType(PRGAGREG.FrmMain).GetField("souborcfg", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
+        Dim parametry As PRGAGREG.FrmParams = PRGAGREG.My.MyProject.Forms.FrmParams
+        Dim otazek As Integer = 0
+        Using casovac As New Timer With {.Interval = 20}
+            AddHandler casovac.Tick, Sub()
+                                         If parametry.Visible Then
+                                             DLLTOOLS.ClassPrg.nastavitVolbu(parametry.GroupAgr, agr)
+                                             parametry.TxtData.Text = uloha
+                                             parametry.SpustitToolStripMenuItem.PerformClick()
+                                         End If
+                                         For Each dialog In Application.OpenForms.OfType(Of DLLTOOLS.FrmMsgBox)().ToList()
+                                             otazek += 1
+                                             CType(dialog.Controls.Find("BtnYes", True)(0), Button).PerformClick()
+                                         Next
+                                     End Sub
+            ' the close request comes with the first progress text of the run
+            If zastavit Then AddHandler okno.LblUk.TextChanged, Sub() If otazek = 0 Then okno.Close()
+            casovac.Start()
+            okno.Show()
+        End Using
+        Assert.Equal(If(zastavit, 1, 0), otazek)
+    End Sub
+
+    <Fact>
+    Public Sub StartedByHandFrmParamsComesUpAndItsChoiceRuns()
+        Dim u As String = ulohaZeVzoru("VHB")
+        rucniStart(u, "I", False)
+        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
+        Assert.False(File.Exists(Path.Combine(u, "uloha.err")))
+    End Sub
+
+    <Fact>
+    Public Sub StopAskedDuringTheRunIsLoggedAndEndsWithTheErrorFile()
+        Dim u As String = ulohaZeVzoru("VHB")
+        rucniStart(u, "I", True)
+        Assert.Contains("ukončen na žádost uživatele", File.ReadAllText(Path.Combine(u, "uloha.err")))
+        Assert.Contains("PRGAGREG: Ukončení aplikace během výpočtu na žádost uživatele.", File.ReadAllText(Path.Combine(u, "uloha.log")))
+        Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))
+    End Sub
+
+End Class
