@@ -23,26 +23,30 @@ Public Class PrgAgregTests
         spustit("PRGAGREG", uloha, hodnoty)
     End Sub
 
-    ''' <summary>The value of a column in the first row of a table whose leading columns are the key.</summary>
+    ''' <summary>The index of the first row of a table whose leading columns are the key, -1 if none.</summary>
+    Private Shared Function radek(ByVal radky() As String, ByVal klic() As String) As Integer
+        Return Array.FindIndex(radky, 1, Function(x) klic.Select(Function(k, j) Split(x, ";")(j) = k).All(Function(b) b))
+    End Function
+
     Friend Shared Function hodnota(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal ParamArray klic() As String) As String
         Dim radky() As String = File.ReadAllLines(Path.Combine(uloha, soubor))
-        Dim i As Integer = Array.IndexOf(Split(radky(0), ";"), sloupec)
-        For Each radek In radky.Skip(1)
-            Dim pole() As String = Split(radek, ";")
-            If klic.Select(Function(k, j) pole(j) = k).All(Function(x) x) Then Return pole(i)
-        Next
-        Return Nothing
+        Dim r As Integer = radek(radky, klic)
+        Return If(r = -1, Nothing, Split(radky(r), ";")(Array.IndexOf(Split(radky(0), ";"), sloupec)))
     End Function
 
     Friend Shared Function cislo(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal ParamArray klic() As String) As Double
         Return Double.Parse(hodnota(uloha, soubor, sloupec, klic), New CultureInfo("cs-CZ"))
     End Function
 
-    ''' <summary>Replaces a text in a table of the task.</summary>
-    Friend Shared Sub upravit(ByVal uloha As String, ByVal soubor As String, ByVal co As String, ByVal cim As String)
+    ''' <summary>Sets a column in the first row of a table whose leading columns are the key.</summary>
+    Friend Shared Sub nastavit(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal novahodnota As String, ByVal ParamArray klic() As String)
         Dim cesta As String = Path.Combine(uloha, soubor)
-        Assert.Contains(co, File.ReadAllText(cesta))
-        File.WriteAllText(cesta, File.ReadAllText(cesta).Replace(co, cim))
+        Dim radky() As String = File.ReadAllLines(cesta)
+        Dim r As Integer = radek(radky, klic)
+        Dim pole() As String = Split(radky(r), ";")
+        pole(Array.IndexOf(Split(radky(0), ";"), sloupec)) = novahodnota
+        radky(r) = String.Join(";", pole)
+        File.WriteAllLines(cesta, radky)
     End Sub
 
     <Fact>
@@ -96,7 +100,7 @@ Public Class PrgAgregTests
     Public Sub TributaryJoiningInsideAReachCountsOnlyBelowItsConfluence()
         Dim u As String = ulohaZeVzoru("VHB")
         ' T2 now joins U1 at km 8, above P1 (km 7): its discharge O2 reaches P1
-        upravit(u, "tok.txt", "T2;Přítok;T1;4;3", "T2;Přítok;T1;8;3")
+        nastavit(u, "tok.txt", "RICKM_SOUT", "8", "T2")
         agregace(u, "Agr:I")
         Assert.Equal(0.2, cislo(u, "prfjev_ag.txt", "M04", "P1", "CEL"), 3)
         Assert.Equal(0.0, cislo(u, "prfjev_ag.txt", "M04", "P1", "OVL"), 3)
@@ -149,11 +153,11 @@ Public Class PrgAgregTests
 
     ''' <summary>
     ''' Starts PRGAGREG's main form in this process, as a user starting the program by hand: FrmParams
-    ''' comes up, a timer chooses the aggregation and the task folder and runs it; with zastavit the
+    ''' comes up, a timer makes the choice and sets the task folder and runs it; with zastavit the
     ''' main form is asked to close when the run shows its first progress, and the timer answers the
     ''' question with YES.
     ''' </summary>
-    Private Shared Sub rucniStart(ByVal uloha As String, ByVal agr As String, ByVal zastavit As Boolean)
+    Private Shared Sub rucniStart(ByVal uloha As String, ByVal zvolit As Action(Of PRGAGREG.FrmParams), ByVal zastavit As Boolean)
         Dim okno As New PRGAGREG.FrmMain()
         GetType(PRGAGREG.FrmMain).GetField("souborcfg", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
         Dim parametry As PRGAGREG.FrmParams = PRGAGREG.My.MyProject.Forms.FrmParams
@@ -161,7 +165,7 @@ Public Class PrgAgregTests
         Using casovac As New Timer With {.Interval = 20}
             AddHandler casovac.Tick, Sub()
                                          If parametry.Visible Then
-                                             DLLTOOLS.ClassPrg.nastavitVolbu(parametry.GroupAgr, agr)
+                                             zvolit(parametry)
                                              parametry.TxtData.Text = uloha
                                              parametry.SpustitToolStripMenuItem.PerformClick()
                                          End If
@@ -181,15 +185,19 @@ Public Class PrgAgregTests
     <Fact>
     Public Sub StartedByHandFrmParamsComesUpAndItsChoiceRuns()
         Dim u As String = ulohaZeVzoru("VHB")
-        rucniStart(u, "I", False)
+        rucniStart(u, Sub(f)
+                          f.RBAgrI.Checked = True
+                          f.RBXYF.Checked = True
+                      End Sub, False)
         Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
+        Assert.Equal("U2", hodnota(u, "prf_jev.txt", "UTOK_ID", "P6"))
         Assert.False(File.Exists(Path.Combine(u, "uloha.err")))
     End Sub
 
     <Fact>
     Public Sub StopAskedDuringTheRunIsLoggedAndEndsWithTheErrorFile()
         Dim u As String = ulohaZeVzoru("VHB")
-        rucniStart(u, "I", True)
+        rucniStart(u, Sub(f) f.RBAgrI.Checked = True, True)
         Assert.Contains("ukončen na žádost uživatele", File.ReadAllText(Path.Combine(u, "uloha.err")))
         Assert.Contains("PRGAGREG: Ukončení aplikace během výpočtu na žádost uživatele.", File.ReadAllText(Path.Combine(u, "uloha.log")))
         Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))

@@ -33,9 +33,11 @@ Partial Public Class FrmMain
     Private utokdolni() As Integer ' úsek, do kterého úsek ústí, -1 = závěr sítě
     Private utokvtok() As Double ' poloha vtoku úseku na dolním úseku (0 = horní styčník)
     Private utokzaver() As Double ' km od dolního styčníku úseku k závěru sítě
+    Private utokpritoky() As List(Of Integer) ' úseky, které do úseku ústí
     Private prfidx As Dictionary(Of String, Integer) ' PRFJEV_ID -> řádek prfjev
     Private prfdolni() As Integer ' další profil po toku, -1 = žádný
     Private prfzaver() As Double ' km od profilu k závěru sítě, -1 = profil mimo síť
+    Private prfnauseku As Dictionary(Of Integer, List(Of Integer)) ' řádek utok -> profily na úseku po toku
 
     Private Sub Agregace()
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
@@ -51,6 +53,24 @@ Partial Public Class FrmMain
             nacistVolby()
             krok(True, 0, "start výpočtu (data: " & adresarvar & ", volby: " & paramagr & " " & paramxy & " " & paramq & " " & paramkm & " " & paramprftrim & " " & paramkm2 & " " & paramutokjh & " " & paramutoktok & " " & paramprfkota & " " & paramstkm & " " & parampram & " " & paramprfdist & " " & paramporres & " " & paramprfrel & " " & paramvymezuz & ")")
             ' bloky v pořadí, ve kterém každý dostane výsledky těch, na kterých závisí
+            If krok(paramutoktok = "Y" Or paramutoktok = "U", 2, "úseky toků z " & If(paramutoktok = "Y", "jemné struktury", "toků a km soutoků")) Then useky()
+            If krok(paramstkm = "Y" Or paramstkm = "F", 5, "km styčníků úseků toků (" & paramstkm & ")") Then kmStycniku()
+            If krok(paramxy = "U", 8, "souřadnice styčníků úseků toků") Then souradniceStycniku()
+            If krok(paramutoktok = "T", 10, "toky a km soutoků z úseků toků") Then tokyZUseku()
+            If krok(paramutokjh <> "N" And paramutokjh <> "", 12, "příznaky úseků v druhé struktuře (" & paramutokjh & ")") Then priznakyJH()
+            If krok(parampram = "Y", 14, "pramenné úseky toků") Then pramenneUseky()
+            If krok(paramxy = "Y" Or paramxy = "F", 20, "polohy profilů ze souřadnic (" & paramxy & ", " & paramxyopt & ", buffer " & paramxybuffer & " m)") Then polohaZeSouradnic()
+            If krok(paramxy = "H" Or paramxy = "I" Or paramxy = "J" Or paramxy = "K", 25, "polohy profilů v druhé struktuře úseků (" & paramxy & ")") Then polohaPrevod()
+            If krok(paramkm <> "N" And paramkm <> "", 30, "říční km a polohy profilů (" & paramkm & ")") Then kmPolohy()
+            If krok(paramxy = "P" Or paramxy = "R", 35, "souřadnice profilů z polohy (" & paramxy & ")") Then souradniceZPolohy()
+            If krok(paramprfkota <> "N" And paramprfkota <> "", 40, "nadmořské výšky (" & paramprfkota & ")") Then kotyProfilu()
+            If krok(paramkm2 <> "N" And paramkm2 <> "", 45, "celkové plochy povodí a délky toků (" & paramkm2 & ")") Then plochyPovodi()
+            If krok(paramq <> "N" And paramq <> "", 50, "průtokové řady (" & paramq & ", " & paramqkf & ", " & paramqzpusob & ")") Then prutokoveRady()
+            If krok(paramprftrim <> "N" And paramprftrim <> "", 55, "odstranění profilů mimo oblast (" & paramprftrim & ")") Then odstranitProfily()
+            If krok(paramporres = "Y", 60, "pořadí profilů pro vodohospodářské řešení") Then poradiProfilu()
+            If krok(paramprfrel = "Y", 65, "relace mezi profily") Then relaceProfilu()
+            If krok(paramprfdist = "Y", 70, "vzdálenosti mezi profily") Then vzdalenostiProfilu()
+            If krok(paramvymezuz = "Y", 75, "místa vymezení území") Then mistaVymezeni()
             If krok(paramagr = "A" Or paramagr = "I" Or paramagr = "AI" Or paramagr = "C", 80, "agregace užívání vody (" & paramagr & ")") Then agregaceMnozstvi()
             If krok(paramagr = "J" Or paramagr = "JX" Or paramagr = "K", 90, "agregace vstupů jakosti (" & paramagr & ")") Then agregaceJakosti()
             If krok(zmeny.Count > 0, 95, "zápis tabulek " & Join(zmeny.ToArray(), ", ")) Then zapsatTabulky()
@@ -91,7 +111,7 @@ Partial Public Class FrmMain
         paramprfrel = ClassPrg.hodnotaVolby(FrmParams.ChkPrfRel)
         paramvymezuz = ClassPrg.hodnotaVolby(FrmParams.ChkVymezUz)
         If paramxy = "Y" Or paramxy = "F" Then
-            If Not IsNumeric(paramxybuffer) Then Throw New Exception("Poloměr bufferu """ & paramxybuffer & """ není číslo!")
+            If Not cislo(paramxybuffer) Then Throw New Exception("Poloměr bufferu """ & paramxybuffer & """ není číslo!")
             paramxybuffer = CDbl(paramxybuffer)
         End If
     End Sub
@@ -126,8 +146,16 @@ Partial Public Class FrmMain
         nactene.Add(kod)
     End Sub
 
-    Private Sub zapsat(ByVal pole(,) As Object, ByVal soubor() As Object, ByVal kod As String)
+    ''' <summary>
+    ''' Poslední index sloupce tabulky podle její hlavičky v prg.cfg; bez řádku tabulky chyba.
+    ''' </summary>
+    Private Function sirkaTabulky(ByVal soubor() As Object, ByVal kod As String) As Integer
         If soubor(0) & "" = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & kod & "!")
+        Return UBound(Split(soubor(1) & "", ";"))
+    End Function
+
+    Private Sub zapsat(ByVal pole(,) As Object, ByVal soubor() As Object, ByVal kod As String)
+        sirkaTabulky(soubor, kod)
         If ClassIO.zapsatSoubor(pole, soubor(0), False, odd, "ALL", soubor(1), soubor(2), LblUkN) = -1 Then
             Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
         End If
@@ -139,11 +167,24 @@ Partial Public Class FrmMain
     Private Sub zapsatTabulky()
         paramlock = "Y"
         If zmeny.Contains("PRF_JEV") Then zapsat(prfjev, souborprfjev, "PRF_JEV")
+        If zmeny.Contains("UTOK") Then zapsat(utok, souborutok, "UTOK")
+        If zmeny.Contains("UTOK_JH") Then zapsat(utokjh, souborutokjh, "UTOK_JH")
+        If zmeny.Contains("TOK") Then zapsat(tok, soubortok, "TOK")
+        If zmeny.Contains("PRFJEV_REL") Then zapsat(prfjevrel, souborprfjevrel, "PRFJEV_REL")
+        If zmeny.Contains("RADA_QM") Then zapsat(radaqm, souborradaqm, "RADA_QM")
+        If zmeny.Contains("VYMEZ_UZ") Then zapsat(vymezuz, souborvymezuz, "VYMEZ_UZ")
         paramlock = "N"
     End Sub
 
+    Private Sub zmenit(ByVal kod As String)
+        If Not zmeny.Contains(kod) Then zmeny.Add(kod)
+    End Sub
+
+    ''' <summary>
+    ''' Vyplněná číselná hodnota (IsNumeric pod Mono uznává i prázdný text).
+    ''' </summary>
     Private Function cislo(ByVal hodnota) As Boolean
-        Return IsNumeric(hodnota) AndAlso Not TypeOf hodnota Is Boolean
+        Return hodnota IsNot Nothing AndAlso Not TypeOf hodnota Is Boolean AndAlso Trim(hodnota.ToString()) <> "" AndAlso IsNumeric(hodnota)
     End Function
 
     ' *************************************************************************************************
@@ -153,6 +194,16 @@ Partial Public Class FrmMain
         If cislo(utok(4, r)) And cislo(utok(5, r)) Then Return utok(4, r) - utok(5, r)
         Return 0
     End Function
+
+    ''' <summary>
+    ''' Načte profily, úseky a toky (tabulka toků je nepovinná) a sestaví z nich síť.
+    ''' </summary>
+    Private Sub nacistSit()
+        nacist(prfjev, souborprfjev, "PRF_JEV")
+        nacist(utok, souborutok, "UTOK")
+        nacist(tok, soubortok, "TOK", False)
+        sestavitSit()
+    End Sub
 
     Private Sub sestavitSit()
         Const eps = 0.0005
@@ -198,6 +249,10 @@ Partial Public Class FrmMain
             End If
         Next
         ' vzdálenost k závěru sítě; cyklus v síti se přeruší
+        ReDim utokpritoky(n)
+        For r = 0 To n
+            utokpritoky(r) = New List(Of Integer)
+        Next
         Dim stav(n) As Integer
         For r = 0 To n
             Dim cesta As New List(Of Integer)
@@ -213,6 +268,7 @@ Partial Public Class FrmMain
             End If
             For k = cesta.Count - 1 To 0 Step -1
                 Dim d = utokdolni(cesta(k))
+                If d > -1 Then utokpritoky(d).Add(cesta(k))
                 utokzaver(cesta(k)) = If(d = -1, 0, utokzaver(d) + (1 - utokvtok(cesta(k))) * delkaUseku(d))
                 stav(cesta(k)) = 2
             Next
@@ -222,7 +278,7 @@ Partial Public Class FrmMain
         prfidx = New Dictionary(Of String, Integer)
         ReDim prfdolni(np)
         ReDim prfzaver(np)
-        Dim naUseku As New Dictionary(Of Integer, List(Of Integer))
+        prfnauseku = New Dictionary(Of Integer, List(Of Integer))
         For p = 0 To np
             If prfjev(0, p) & "" <> "" AndAlso Not prfidx.ContainsKey(prfjev(0, p)) Then prfidx.Add(prfjev(0, p), p)
             prfdolni(p) = -1
@@ -230,37 +286,40 @@ Partial Public Class FrmMain
             If utokidx.ContainsKey(prfjev(6, p) & "") AndAlso cislo(prfjev(7, p)) Then
                 Dim r = utokidx(prfjev(6, p))
                 prfzaver(p) = utokzaver(r) + (1 - prfjev(7, p)) * delkaUseku(r)
-                If Not naUseku.ContainsKey(r) Then naUseku.Add(r, New List(Of Integer))
-                naUseku(r).Add(p)
+                If Not prfnauseku.ContainsKey(r) Then prfnauseku.Add(r, New List(Of Integer))
+                prfnauseku(r).Add(p)
             End If
         Next
-        For Each seznam In naUseku.Values
+        For Each seznam In prfnauseku.Values
             seznam.Sort(Function(a, b) If(prfjev(7, a) = prfjev(7, b), a.CompareTo(b), CDbl(prfjev(7, a)).CompareTo(CDbl(prfjev(7, b)))))
         Next
-        For Each r In naUseku.Keys
-            Dim seznam = naUseku(r)
+        For Each r In prfnauseku.Keys
+            Dim seznam = prfnauseku(r)
             For k = 0 To seznam.Count - 2
                 prfdolni(seznam(k)) = seznam(k + 1)
             Next
             ' pod posledním profilem úseku první profil na dolních úsecích pod místem vtoku
-            Dim q = utokdolni(r)
-            Dim odpolohy As Double = utokvtok(r)
-            Dim kroku = 0
-            Do While q <> -1 AndAlso prfdolni(seznam(seznam.Count - 1)) = -1 AndAlso kroku <= n
-                If naUseku.ContainsKey(q) Then
-                    For Each p In naUseku(q)
-                        If prfjev(7, p) >= odpolohy - 0.000001 Then
-                            prfdolni(seznam(seznam.Count - 1)) = p
-                            Exit For
-                        End If
-                    Next
-                End If
-                odpolohy = utokvtok(q)
-                q = utokdolni(q)
-                kroku += 1
-            Loop
+            prfdolni(seznam(seznam.Count - 1)) = prvniProfil(utokdolni(r), utokvtok(r))
         Next
     End Sub
+
+    ''' <summary>
+    ''' První profil po toku od polohy odpolohy na úseku r (a dál na úsecích pod ním), -1 = žádný.
+    ''' </summary>
+    Private Function prvniProfil(ByVal r As Integer, ByVal odpolohy As Double) As Integer
+        Dim kroku = 0
+        Do While r <> -1 AndAlso kroku <= UBound(utok, 2)
+            If prfnauseku.ContainsKey(r) Then
+                For Each p In prfnauseku(r)
+                    If prfjev(7, p) >= odpolohy - 0.000001 Then Return p
+                Next
+            End If
+            odpolohy = utokvtok(r)
+            r = utokdolni(r)
+            kroku += 1
+        Loop
+        Return -1
+    End Function
 
     ''' <summary>
     ''' Sečte hodnoty profilů (kategorie, profil, měsíc) do všech profilů po toku, každý profil
@@ -277,17 +336,13 @@ Partial Public Class FrmMain
                 Next
             Next
             If Not nenulovy Then Continue For
-            Dim q = s
-            Dim kroku = 0
-            Do While q <> -1 AndAlso kroku <= np
+            For Each q In {s}.Concat(poToku(s))
                 For k = 0 To nk
                     For m = 0 To nm
                         celkem(k, q, m) += mistni(k, s, m)
                     Next
                 Next
-                q = prfdolni(q)
-                kroku += 1
-            Loop
+            Next
             If s Mod 100 = 0 Then LblUkN.Text = s
         Next
         Return celkem
@@ -297,13 +352,24 @@ Partial Public Class FrmMain
     ''' První profil po toku od profilu p (včetně něj) s typem profilu typ, -1 = žádný.
     ''' </summary>
     Private Function profilPoToku(ByVal p As Integer, ByVal typ As String) As Integer
-        Dim kroku = 0
-        Do While p <> -1 AndAlso kroku <= UBound(prfjev, 2)
-            If prfjev(13, p) & "" = typ Then Return p
-            p = prfdolni(p)
-            kroku += 1
+        If p = -1 Then Return -1
+        Dim cesta = poToku(p)
+        cesta.Insert(0, p)
+        Dim i = cesta.FindIndex(Function(q) prfjev(13, q) & "" = typ)
+        Return If(i = -1, -1, cesta(i))
+    End Function
+
+    ''' <summary>
+    ''' Profily po toku pod profilem p (bez něj), k závěru sítě.
+    ''' </summary>
+    Private Function poToku(ByVal p As Integer) As List(Of Integer)
+        Dim dolni As New List(Of Integer)
+        Dim q = If(p = -1, -1, prfdolni(p))
+        Do While q <> -1 AndAlso dolni.Count <= UBound(prfjev, 2)
+            dolni.Add(q)
+            q = prfdolni(q)
         Loop
-        Return -1
+        Return dolni
     End Function
 
     ' *************************************************************************************************
@@ -327,15 +393,12 @@ Partial Public Class FrmMain
 
     Private Sub agregaceMnozstvi()
         Dim typA = paramagr <> "I", typI = paramagr <> "A", uplny = paramagr = "C"
-        nacist(prfjev, souborprfjev, "PRF_JEV")
-        nacist(utok, souborutok, "UTOK")
-        nacist(tok, soubortok, "TOK", False)
+        nacistSit()
         nacist(objjev, souborobjjev, "OBJ_JEV")
         nacist(nadrz, soubornadrz, "NADRZ", False)
         nacist(nazana, soubornazana, "NA_ZANA", False)
         nacist(nastna, soubornastna, "NA_STNA", False)
         If typI Then nacist(prfjevhlg, souborprfjevhlg, "PRFJEV_HLG", False)
-        sestavitSit()
         Dim np = UBound(prfjev, 2)
         ' kategorie 0-9 podle kódů, 10 počet objektů, 11 počet nádrží (měsíc 1)
         Dim kody() = {agrCEL, agrOVL, agrODZ, agrODP, agrVYP, agrVYZ, agrVPA, agrNAZ, agrNAR, agrNAC}
@@ -392,7 +455,7 @@ Partial Public Class FrmMain
                 prfjev(28, p) = ovlN
             End If
         Next
-        zmeny.Add("PRF_JEV")
+        zmenit("PRF_JEV")
         paramlock = "Y"
         If typI Then
             Dim ids As New List(Of String)
@@ -517,16 +580,13 @@ Partial Public Class FrmMain
     ' uvedené v JAKVST_SCE s jejich koeficientem. Kde jsou definována místa vymezení území (VYMEZ_UZ),
     ' zapíše se agregace jejich profilů i do VYMEZUZ_JAKVSTAG.
     Private Sub agregaceJakosti()
-        nacist(prfjev, souborprfjev, "PRF_JEV")
-        nacist(utok, souborutok, "UTOK")
-        nacist(tok, soubortok, "TOK", False)
+        nacistSit()
         nacist(ukjak, souborukjak, "UK_JAK")
         nacist(jakvst, souborjakvst, "JAK_VST")
         nacist(jakvstdat, souborjakvstdat, "JAKVST_DAT")
         Dim sce(3, -1) As Object
         If paramagr <> "J" Then nacist(sce, souborjakvstsce, "JAKVST_SCE", paramagr = "JX")
         nacist(vymezuz, souborvymezuz, "VYMEZ_UZ", False)
-        sestavitSit()
         Dim np = UBound(prfjev, 2)
         Dim typy() = {vstjLVY, vstjLPL, vstjLNA, vstjNAT, vstjPLN, vstjPLE, vstjOBV, vstjPRU, vstjRYB, vstjATM, vstjOSN, vstjOST}
         Dim kody() = {agrjLVY, agrjLPL, agrjLNA, agrjNAT, agrjPLN, agrjPLE, agrjOBV, agrjPRU, agrjRYB, agrjATM, agrjOSN, agrjOST, agrjLCE}
