@@ -578,7 +578,7 @@ Public Class StrukturaTabulekTests
         Dim info As String() = File.ReadAllLines(Path.Combine(adresar, "uloha.inf"))
         Assert.Contains("SESTAVENI#VHB", info)
         Assert.Contains("STAV#NOVAULOHA", info)
-        Assert.Equal({"TOK_ID;NAZ_TOK;TOKN_ID;RICKM_SOUT", "10100000;Labe;;"}, File.ReadAllLines(Path.Combine(adresar, "tok.txt")))
+        Assert.Equal({"TOK_ID;NAZ_TOK;TOKN_ID;RICKM_SOUT;DLK_TOK", "10100000;Labe;;;"}, File.ReadAllLines(Path.Combine(adresar, "tok.txt")))
         ' A table of this build that the task of the other lacked is added empty.
         Assert.Equal({"HLGP_ID;NAZ_HLGP;PLO"}, File.ReadAllLines(Path.Combine(adresar, "hlgp.txt")))
         Assert.Contains("Změna sestavení dokončena", File.ReadAllText(Path.Combine(adresar, "uloha.log")))
