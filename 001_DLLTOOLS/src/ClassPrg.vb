@@ -44,8 +44,8 @@ Public Class ClassPrg
 
     ''' <summary>
     ''' Sets an option control from its argument: a check box from Y/N, a group from the code before
-    ''' " - " in the text of the radio to choose, a list of check boxes from one Y/N per item, a
-    ''' text box from the text itself.
+    ''' " - " in the text of the radio to choose (a list box likewise, from its items), a list of
+    ''' check boxes from one Y/N per item, a text box from the text itself.
     ''' </summary>
     Public Shared Sub nastavitVolbu(ByVal volba As Control, ByVal hodnota As String)
         If TypeOf volba Is CheckBox Then
@@ -54,6 +54,11 @@ Public Class ClassPrg
             Dim seznam As CheckedListBox = volba
             For i = 0 To seznam.Items.Count - 1
                 seznam.SetItemChecked(i, UCase(Mid(hodnota, i + 1, 1)) = "Y")
+            Next
+        ElseIf TypeOf volba Is ListBox Then
+            Dim seznam As ListBox = volba
+            For i = 0 To seznam.Items.Count - 1
+                If kodVolby(seznam.Items(i).ToString) = hodnota Then seznam.SelectedIndex = i
             Next
         ElseIf TypeOf volba Is TextBox Then
             volba.Text = hodnota
@@ -78,6 +83,9 @@ Public Class ClassPrg
                 hodnota &= If(seznam.GetItemChecked(i), "Y", "N")
             Next
             Return hodnota
+        ElseIf TypeOf volba Is ListBox Then
+            Dim vybrano As Object = CType(volba, ListBox).SelectedItem
+            Return If(vybrano Is Nothing, "", kodVolby(vybrano.ToString))
         ElseIf TypeOf volba Is TextBox Then
             Return volba.Text
         End If
