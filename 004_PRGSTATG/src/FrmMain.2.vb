@@ -79,7 +79,7 @@ Partial Public Class FrmMain
             End If
             grafpqtem = 5
             For I = 0 To poc - 1
-                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, I) >= typobdLod And prfvscas(2, I) <= typobdLdo) Then
+                If obdobi <> "L" Or (obdobi = "L" And prfvscas(2, j + I) >= typobdLod And prfvscas(2, j + I) <= typobdLdo) Then
                     pom = I + 1
                     Do
                         ' This is the rank position of level grafpqtem under plotting position

@@ -52,15 +52,15 @@ Partial Public Class FrmMain
 
                 ' For an even count of 6, offsets 2 and 3 are averaged. For an odd count of 5,
                 ' offset 2 is used.
-                If Math.Floor(pocetkroku / 2) = pocetkroku / 2 Then
-                    navratoveh = pocetkroku / 2 - 1
+                If Math.Floor(pocetval / 2) = pocetval / 2 Then
+                    navratoveh = pocetval / 2 - 1
                     median = (CDbl(prfvscas(indexsloupce, i + navratoveh)) + CDbl(prfvscas(indexsloupce, i + navratoveh + 1))) / 2
                 Else '(pokud je pocet kroku neparny tak najdu median jako trivialni)
-                    navratoveh = Math.Floor(pocetkroku / 2)
+                    navratoveh = Math.Floor(pocetval / 2)
                     median = CDbl(prfvscas(indexsloupce, i + navratoveh))
                 End If
 
-                If medianyn = "Y" And rozdil = pocetintervalu Then
+                If medianyn = "Y" Then
                     pocetmezivysl = pocetmezivysl + 1
                     ' The array grows 1000 rows at a time and is trimmed to the used rows after
                     ' the loop.

@@ -15,7 +15,7 @@ Partial Public Class FrmMain
         Me.prfcasj = DLLTOOLS.ClassArrays.raditPole2d(Me.prfcasj, "0", "C", "A", Me.LblUkN) 'trideni podle ID toku
 
         'dom        raditPole (pole, sloupceminpole, ceistridic, idsloupec, lblukaz)
-        prfjev = DLLTOOLS.ClassArrays.raditPole2d(prfjev, "14", "C", "A", Me.LblUkN) 'trideni podle ID toku, bodu a ukazatele
+        prfjev = DLLTOOLS.ClassArrays.raditPole2d(prfjev, "0", "C", "A", Me.LblUkN) 'trideni podle ID toku, bodu a ukazatele
 
         ' p is a forward-only cursor into prfcasj and mhodnota is the last filled output column,
         ' so -1 means nothing has been written yet.
