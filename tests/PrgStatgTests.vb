@@ -1,0 +1,270 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' 004_PRGSTATG run as the UI starts it (PrgSpusteni.spustit) on a task folder that the test
+''' fills with only the columns the computation reads; the values expected are worked out by hand
+''' from those tables and the code rows of the shipped prg.cfg (summer months 5 to 9).
+''' </summary>
+Public Class PrgStatgTests
+
+    Private Shared ReadOnly nazvyVoleb() As String = {"ZBS", "ZBSP", "CPQ", "CPQQ", "HZP", "HKH", "PPH", "PPHN", "CRAM", "CRAMA", "OV", "PPOOV",
+        "STATS", "STATY", "RQP", "JakVSJ", "JakCRJ", "JakPPJ", "JakCRJA", "JakVZO", "CRHN", "NOVN", "MVEL", "CRAMD", "GfUDat"}
+
+    ''' <summary>A task folder with the tables given as "file|line|line...".</summary>
+    Friend Shared Function uloha(ParamArray tabulky() As String) As String
+        Dim slozka As String = novaUloha()
+        For Each tabulka In tabulky
+            Dim radky() As String = tabulka.Split("|"c)
+            File.WriteAllLines(Path.Combine(slozka, radky(0)), radky.Skip(1))
+        Next
+        Return slozka
+    End Function
+
+    ''' <summary>
+    ''' Runs PRGSTATG with the options named (NAME=value), every other one "N"; gives the text of
+    ''' the error file, "" when there is none.
+    ''' </summary>
+    Friend Shared Function statistiky(slozka As String, ParamArray volby() As String) As String
+        Dim hodnoty() As String = Enumerable.Repeat("N", nazvyVoleb.Length).ToArray()
+        For Each volba In volby
+            hodnoty(Array.IndexOf(nazvyVoleb, volba.Split("="c)(0))) = volba.Split("="c)(1)
+        Next
+        spustit("PRGSTATG", slozka, hodnoty)
+        Dim chyba As String = Path.Combine(slozka, "uloha.err")
+        Return If(File.Exists(chyba), File.ReadAllText(chyba), "")
+    End Function
+
+    Friend Shared Function radky(slozka As String, soubor As String) As String()
+        Return File.ReadAllLines(Path.Combine(slozka, soubor))
+    End Function
+
+    ''' <summary>
+    ''' Reservoir R, months I and II of two years; curve level 100 + volume (thousand m3) / 100 up
+    ''' to 105, then + 1 per 100; storage 0.2 + 0.5 mil. m3, by months 0.1/0.4 (I) and 0.3/- (II).
+    ''' </summary>
+    Private Shared Function nadrz() As String
+        Return uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;QMNE;PRIT;ODTO;EVYR;OBJ;KOTA|R;2020;1;10;10;5;30;0,4;104|R;2020;2;12;10;12;50;0,3;103|R;2021;1;11;10;9;40;0,2;102|R;2021;2;13;10;14;20;0,1;101",
+                     "nadrz.txt|PRFVS_ID;OBJ_SN;OBJ_ZO|R;0,2;0,5",
+                     "na_char.txt|PRFVS_ID;KOTA;OBJEM;KOD_CHAR|R;100;0;|R;101;100;AS|R;105;500;AZ|R;110;1000;",
+                     "na_stna.txt|PRFVS_ID;M01;M02|R;0,1;0,3", "na_zana.txt|PRFVS_ID;M01;M02|R;0,4;")
+    End Function
+
+    <Fact>
+    Public Sub ExceedanceCurvesOfFlowsWithHydrologicalValues()
+        ' A: 2 years, B: 3 years of flows month + 10 per year; B summer (V-IX) values 5..9, 15..19, 25..29
+        Dim casy As New List(Of String) From {"prfvs_cas.txt", "PRFVS_ID;ROK;MESIC;QMNE"}
+        For Each p In {"A", "B"}
+            For r = 0 To If(p = "A", 1, 2)
+                For m = 1 To 12
+                    casy.Add(p & ";" & (2020 + r) & ";" & m & ";" & (m + 10 * r))
+                Next
+            Next
+        Next
+        Dim slozka As String = uloha(String.Join("|", casy), "prf_jev.txt|PRFJEV_ID;PRFVS_ID|JB;B", "prfjev_hlg.txt|PRFJEV_ID;QA|JB;12,5")
+        Assert.Equal("", statistiky(slozka, "CPQ=Y", "CPQQ=Y"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        ' level 95 % of the 15 summer values, between ranks 14 (6) and 15 (5): (i-0.3)/(n+0.4)
+        Assert.Contains("PQ;B;L;MQP;95;95%;5,07;Q95%", graf)
+        Assert.Contains("PQ;B;L;QA;95;95%;12,5;QA", graf)
+        ' whole series of B (36 values 1..32), level 5 % between ranks 2 (31) and 3 (30)
+        Assert.Contains("PQ;B;R;MQP;5;5%;30,88;Q5%", graf)
+    End Sub
+
+    <Fact>
+    Public Sub HistogramsOfFlowChangesAndLevelsWithMedian()
+        Dim slozka As String = nadrz()
+        Assert.Equal("", statistiky(slozka, "HZP=Y", "HKH=Y"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        ' outflow against inflow: -50, +20, -10, +40 %
+        Assert.Contains("HQDELTANA;R;R;MEDIAN;;;5;madián", graf)
+        Assert.Contains("HQDELTANA;R;R;;25;1;8;-50 až -40", graf)
+        Assert.Contains("HQDELTANA;R;R;;0;0;24;více než 110", graf)
+        ' levels 101..104 between the dead storage (102) and the full storage (107) in 10 intervals
+        Assert.Contains("HKOTANA;R;R;MEDIAN;;;102,5;madián", graf)
+        Assert.Contains("HKOTANA;R;R;;50;2;1;102,000 až 102,500", graf)
+        Assert.Equal(1 + 25 + 11, graf.Length)
+    End Sub
+
+    <Fact>
+    Public Sub ProbabilityFieldOfLevelsWithMonthlyStorageLimits()
+        Dim slozka As String = nadrz()
+        Assert.Equal("", statistiky(slozka, "PPH=Y", "PPHN=M"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        ' month I: storage 0.1 + 0.4 (NA_STNA, NA_ZANA), levels 104 and 102
+        Assert.Contains("PKOTANA;R;R;AS;1;I;101;", graf)
+        Assert.Contains("PKOTANA;R;R;AZ;1;I;105;", graf)
+        Assert.Contains("PKOTANA;R;R;P20;1;I;104,6;", graf)
+        Assert.Contains("PKOTANA;R;R;P60;1;I;103,6;", graf)
+        ' month II: storage volume missing in NA_ZANA, taken from NADRZ: 0.3 + 0.5
+        Assert.Contains("PKOTANA;R;R;AS;2;II;103;", graf)
+        Assert.Contains("PKOTANA;R;R;AZ;2;II;108;", graf)
+    End Sub
+
+    <Fact>
+    Public Sub TimeSeriesAndMonthlyReservoirGraphs()
+        Dim slozka As String = nadrz()
+        Assert.Equal("", statistiky(slozka, "CRAM=Y", "CRAMA=Y", "CRHN=Y", "NOVN=Y", "MVEL=Y", "CRAMD=Y"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        Assert.Contains("CVS;R;R;QMNE;3;01.2021;11;", graf)
+        Assert.Contains("CHN;R;R;KOTA;2;02.2020;103;", graf)
+        Assert.Contains("CHN;R;R;HNAS;2;02.2020;101;", graf)
+        Assert.Contains("CHN;R;R;HNAZ;2;02.2020;105;", graf)
+        Assert.Contains("MZANA;R;R;MZASN;1;I;0,2;", graf)
+        Assert.Contains("MZANA;R;R;MZASN;2;II;0,1;", graf)
+        Assert.Contains("MVEL;R;R;MVELPRUM;1;I;35;", graf)
+        Assert.Contains("MVEL;R;R;MVELMAX;2;II;50;", graf)
+        ' 4 series values, 4 x 3 levels (no AO, AN), 2 minima, 2 x 3 productions
+        Assert.Equal(1 + 4 + 12 + 2 + 6, graf.Length)
+    End Sub
+
+    <Fact>
+    Public Sub InfluenceOfWithdrawalsAndDischargesAlongTheStream()
+        Dim mesice As String = String.Join(";", Enumerable.Range(1, 12).Select(Function(m) "M" & m.ToString("00")))
+        Dim slozka As String = uloha("prf_jev.txt|PRFJEV_ID;NAZ_PRF;TOK_ID;RICKM;TYP_PVS|J1;Horní;T1;10;S|J2;Dolní;T1;4;P",
+                                     "prfjev_ag.txt|PRFJEV_ID;AGR;" & mesice & ";PRUM|J2;OVL;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1|J1;ODZ;5;5;5;5;5;5;5;5;5;5;5;5;5|J1;OVL;1;2;3;4;5;6;7;8;9;10;11;12;6,5")
+        Assert.Equal("", statistiky(slozka, "OV=Y", "PPOOV=Y"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        ' monthly values of the watched (S) profile only
+        Assert.Contains("MAG;J1;R;OVP;3;III;3;", graf)
+        Assert.Equal(1 + 12, graf.Length)
+        Dim tok() As String = radky(slozka, "graf_tok.txt")
+        Assert.Contains("FAG;T1;III;OVT;10;Horní;3;", tok)
+        Assert.Contains("FAG;T1;R;OVT;10;Horní;6,5;", tok)
+        ' summer mean of months V..IX
+        Assert.Contains("FAG;T1;L;OVT;10;Horní;7;", tok)
+        Assert.Contains("FAG;T1;L;OVT;4;Dolní;-1;", tok)
+    End Sub
+
+    <Fact>
+    Public Sub QualityGraphsAndStatistics()
+        ' POR_RES runs against the profile order
+        Dim slozka As String = uloha("prf_jev.txt|PRFJEV_ID;NAZ_PRF;TOK_ID;RICKM;TYP_PVS;POR_RES|J1;Horní;T1;10;S;3|J2;Střední;T1;6;S;2|J3;Dolní;T1;2;S;1",
+                                     "uk_jak.txt|UKJAK_ID;JEDN|U1;mg/l",
+                                     "prf_casj.txt|PRFJEV_ID;ROK;MESIC;UKJAK_ID;LVSTX;LZTRX;LODTK|J3;2020;2;U1;1;0;8|J1;2020;1;U1;1;0,5;2|J1;2020;2;U1;3;0,7;4|J2;2020;1;U1;2;0,2;5|J2;2020;2;U1;4;0,4;6|J3;2020;1;U1;1;0;6",
+                                     "rada_jak.txt|PRFJEV_ID;UKJAK_ID;ROK;HODNOTA|J1;U1;2020;6|J1;U1;2021;|J1;U1;2020;2")
+        Assert.Equal("", statistiky(slozka, "JakVSJ=Y", "JakCRJ=Y", "JakCRJA=NNNNNY", "JakPPJ=Y", "JakVZO=Y"))
+        Assert.Contains("JCRJ;J1;U1;R;LODTK;2;2;4;koncentrace, mg/l", radky(slozka, "grafj_prf.txt"))
+        Dim tok() As String = radky(slozka, "grafj_tok.txt")
+        ' every profile, whatever its order of solution
+        Assert.Contains("JPPJ;T1;U1;R;LODTK;10;Horní;3;průměrná koncentrace, mg/l", tok)
+        Assert.Contains("JPPJ;T1;U1;I;LODTK;6;Střední;5;průměrná koncentrace, mg/l", tok)
+        Assert.Contains("JPPJ;T1;U1;R;LODTK;2;Dolní;7;průměrná koncentrace, mg/l", tok)
+        Assert.Contains("JVZO;T1;U1;R;LZTRX;10;Horní;0,6;průměrné odbourání látky, t/měs", tok)
+        Dim stat() As String = radky(slozka, "statj_prf.txt")
+        Assert.Contains("KONCP90;J1;U1;Celá řada;R;4;", stat)
+        Assert.Contains("KONCMED;J2;U1;Rok 2020;R;5,5;", stat)
+        Assert.Contains("KONCNULL;J3;U1;Celá řada;R;0;", stat)
+        Dim rada() As String = radky(slozka, "statj_radaj.txt")
+        Assert.Contains("KONCPRU;J1;U1;Celá řada;R;4;", rada)
+        Assert.Contains("KONCNULL;J1;U1;Celá řada;R;1;", rada)
+        Assert.Contains("KONCMAX;J1;U1;Rok 2020;R;6;", rada)
+        Assert.Contains("KONCNULL;J1;U1;Rok 2021;R;1;", rada)
+    End Sub
+
+    <Fact>
+    Public Sub MissingTableEndsWithTheErrorFile()
+        Dim slozka As String = uloha("graf_prf.txt|GRAF;ID|STARY;X")
+        Assert.Contains("PRFVS_CAS", statistiky(slozka, "CPQ=Y"))
+        ' the output table of the chosen option was started afresh
+        Assert.Equal(1, radky(slozka, "graf_prf.txt").Length)
+    End Sub
+
+End Class
+
+''' <summary>
+''' 004_PRGSTATG started by hand, in this process: FrmParams comes up and a timer of the test
+''' chooses in it as a user would; the program reads the prg.cfg beside the tests.
+''' </summary>
+Public Class PrgStatgRucneTests
+
+    Private Shared Sub spustitRucne(slozka As String, ByVal volit As Action(Of PRGSTATG.FrmParams), Optional ByVal zastavit As Boolean = False)
+        Dim okno As New PRGSTATG.FrmMain()
+        GetType(PRGSTATG.FrmMain).GetField("souborcfg", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
+        ' the close request (LblClose) as the run starts, and Yes in the question that follows
+        Dim pozadano As Boolean = False
+        If zastavit Then AddHandler okno.LblUk.TextChanged, Sub()
+                                                                If pozadano Then Exit Sub
+                                                                pozadano = True
+                                                                okno.Close()
+                                                            End Sub
+        Using casovac As New Timer With {.Interval = 30}
+            AddHandler casovac.Tick, Sub()
+                                         For Each f As Form In Application.OpenForms
+                                             If Not f.Visible OrElse Not f.Modal Then Continue For
+                                             If TypeOf f Is PRGSTATG.FrmParams Then
+                                                 Dim p As PRGSTATG.FrmParams = f
+                                                 p.TxtData.Text = slozka
+                                                 volit(p)
+                                             ElseIf TypeOf f Is DLLTOOLS.FrmMsgBox Then
+                                                 CType(f.Controls.Find("BtnYes", True)(0), Button).PerformClick()
+                                             End If
+                                             Exit For
+                                         Next
+                                     End Sub
+            casovac.Start()
+            okno.Show()
+        End Using
+        okno.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ChoiceInParamsRunsTheSame()
+        Dim slozka As String = PrgStatgTests.uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;OBJ|R;2020;1;0,4|R;2021;1;0,2", "nadrz.txt|PRFVS_ID;OBJ_SN;OBJ_ZO|R;0,2;0,5", "na_char.txt|PRFVS_ID")
+        spustitRucne(slozka, Sub(p)
+                                 For Each volba In {p.ChkCPQ, p.ChkHZP, p.ChkHKH, p.ChkPPH, p.ChkCRAM, p.ChkOV, p.ChkPPOOV, p.ChkJakVSJ, p.ChkJakCRJ, p.ChkJakPPJ, p.ChkJakVZO, p.ChkCRHN, p.ChkMVEL}
+                                     volba.Checked = False
+                                 Next
+                                 p.ChkNOVN.Checked = True
+                                 p.SpustitToolStripMenuItem.PerformClick()
+                             End Sub)
+        Assert.Equal({"GRAF;ID;TYPOBD;GRUK;X;XPOPIS;Y;POPIS", "MZANA;R;R;MZASN;1;I;0,2;"}, PrgStatgTests.radky(slozka, "graf_prf.txt"))
+        Assert.False(File.Exists(Path.Combine(slozka, "uloha.err")))
+        ' Konec: no computation and no error file
+        Dim jina As String = novaUloha()
+        spustitRucne(jina, Sub(p) p.KonecToolStripMenuItem.PerformClick())
+        Assert.Empty(Directory.GetFiles(jina))
+    End Sub
+
+    <Fact>
+    Public Sub StopRequestedWhileRunningEndsWithTheErrorFile()
+        Dim slozka As String = novaUloha()
+        spustitRucne(slozka, Sub(p)
+                                 p.ChkNOVN.Checked = True
+                                 p.SpustitToolStripMenuItem.PerformClick()
+                             End Sub, True)
+        Assert.Equal("Výpočet byl ukončen na žádost uživatele.", File.ReadAllText(Path.Combine(slozka, "uloha.err")).Trim())
+        Assert.False(File.Exists(Path.Combine(slozka, "graf_prf.txt")))
+    End Sub
+
+End Class
+
+''' <summary>The run from the UI's Výpočty menu on a new task made from the samples of the build.</summary>
+Public Class PrgStatgUiTests
+
+    <Fact>
+    Public Sub RunFromTheMenuEndsOkWithRowsInTheTables()
+        Dim okno As UI.FrmMain = hlavniOkno()
+        Dim polozka() As String = Nothing
+        For Each mi As ToolStripItem In okno.MenuRun.DropDownItems
+            If InStr(mi.Tag, "PRGSTATG.exe") > 0 Then polozka = Split(mi.Tag, "#")
+        Next
+        Dim slozka As String = ulohaZeVzoru(UI.ModulePublic.uimode)
+        UI.ModulePublic.adresarvar = slozka
+        UI.ModulePublic.souborerr = slozka & "\" & UI.ModulePublic.fsouborerr
+        UI.ModulePublic.soubormsg = slozka & "\" & UI.ModulePublic.fsoubormsg
+        Dim exe As String = UI.ModulePublic.adresarexe
+        UI.ModulePublic.adresarexe = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        Try
+            Assert.Equal("OK", UI.ModulePublic.provedeniVypoctu(polozka(1), polozka(2), 0, 1, 500, 400, Screen.PrimaryScreen))
+        Finally
+            UI.ModulePublic.adresarexe = exe
+        End Try
+        Dim tabulky() As String = Directory.GetFiles(slozka, "*.txt").Where(Function(f) Path.GetFileName(f) Like "graf*" Or Path.GetFileName(f) Like "stat*").ToArray()
+        Assert.NotEmpty(tabulky)
+        For Each tabulka In tabulky
+            Assert.True(File.ReadAllLines(tabulka).Length > 1, tabulka)
+        Next
+    End Sub
+
+End Class
