@@ -142,7 +142,7 @@ Public Class PrgStatgTests
         Dim slozka As String = uloha("prf_jev.txt|PRFJEV_ID;NAZ_PRF;TOK_ID;RICKM;TYP_PVS;POR_RES|J1;Horní;T1;10;S;3|J2;Střední;T1;6;S;2|J3;Dolní;T1;2;S;1",
                                      "uk_jak.txt|UKJAK_ID;JEDN|U1;mg/l",
                                      "prf_casj.txt|PRFJEV_ID;ROK;MESIC;UKJAK_ID;LVSTX;LZTRX;LODTK|J3;2020;2;U1;1;0;8|J1;2020;1;U1;1;0,5;2|J1;2020;2;U1;3;0,7;4|J2;2020;1;U1;2;0,2;5|J2;2020;2;U1;4;0,4;6|J3;2020;1;U1;1;0;6",
-                                     "rada_jak.txt|PRFJEV_ID;UKJAK_ID;ROK;HODNOTA|J1;U1;2020;6|J1;U1;2021;|J1;U1;2020;2")
+                                     "rada_jak.txt|PRFJEV_ID;UKJAK_ID;ROK;HODNOTA|J1;U1;2020;6|J1;U1;2021;|J1;U1;2020;2", "jak_limit.txt|UKJAK_ID", "jak_poz.txt|PRFJEV_ID")
         Assert.Equal("", statistiky(slozka, "JakVSJ=Y", "JakCRJ=Y", "JakCRJA=NNNNNY", "JakPPJ=Y", "JakVZO=Y"))
         Assert.Contains("JCRJ;J1;U1;R;LODTK;2;2;4;koncentrace, mg/l", radky(slozka, "grafj_prf.txt"))
         Dim tok() As String = radky(slozka, "grafj_tok.txt")
@@ -160,6 +160,83 @@ Public Class PrgStatgTests
         Assert.Contains("KONCNULL;J1;U1;Celá řada;R;1;", rada)
         Assert.Contains("KONCMAX;J1;U1;Rok 2020;R;6;", rada)
         Assert.Contains("KONCNULL;J1;U1;Rok 2021;R;1;", rada)
+    End Sub
+
+    <Fact>
+    Public Sub FulfilmentOfDemandsReliabilityAndBalanceStates()
+        ' demand in steps 1-3, 5, 6 (none in 4), short in 2, 3, 6; storage 1,5 0 -0,4 2 2,5 1 of 2
+        Dim slozka As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;MZAS;ODPR;LODB|R;2020;1;1,5;1;1|R;2020;2;0;1;0,5|R;2020;3;-0,4;1;0,8|R;2020;4;2;0;0|R;2020;5;2,5;1;1|R;2020;6;1;1;0,2",
+                                     "nadrz.txt|PRFVS_ID;OBJ_SN;OBJ_ZO|R;0,5;2")
+        Assert.Equal("", statistiky(slozka, "ZBS=Y", "ZBSP=YY"))
+        Dim stat() As String = radky(slozka, "stat_prf.txt")
+        For Each radek In {"POZPORMES;R;POZ;ODPR;Celá řada;R;3;", "POZPORMESP;R;POZ;ODPR;Celá řada;R;60;", "POZPORPOC;R;POZ;ODPR;Celá řada;R;2;",
+                           "MZASPORMESP;R;NADS;MZAS;Celá řada;R;33,333;", "MZASOBMMIN;R;NADS;MZAS;Celá řada;R;-0,4;", "MZASOBMMINCELK;R;NADS;MZAS;Celá řada;R;-20;",
+                           "MZASPORDLK;R;NADS;MZAS;Celá řada;R;2;", "MZASSTAVBSPOC;R;NADS;B;Celá řada;R;2;", "MZASSTAVPKPOC;R;NADS;P;Celá řada;R;2;", "MZASSTAVRSDLK;R;NADS;R;Celá řada;R;2;"}
+            Assert.Contains(radek, stat)
+        Next
+        Assert.Equal(1 + 21, stat.Length)
+        ' without the depth and the length of failures
+        Assert.Equal("", statistiky(slozka, "ZBS=Y", "ZBSP=NN"))
+        Assert.Equal(1 + 15, radky(slozka, "stat_prf.txt").Length)
+    End Sub
+
+    <Fact>
+    Public Sub BasicAndExtendedStatisticsOfTheSeries()
+        Dim slozka As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;QMNE;PRIT;MZAS;EVYR;KOTA|A;2020;1;4;2;3;0;101|A;2020;2;1;2;2;10;104|A;2020;3;5;2;1;0;100|A;2020;4;2;2;1;5;102|A;2020;5;3;2;0,5;5;103")
+        Assert.Equal("", statistiky(slozka, "STATS=Y", "STATY=Y"))
+        Dim stat() As String = radky(slozka, "stat_prf.txt")
+        ' QMNE 1..5: median the 3rd value, 80 % the mean of the 4th and 5th, 85 % the 5th
+        For Each radek In {"AVG;A;OST;QMNE;Celá řada;R;3;", "MED;A;OST;QMNE;Celá řada;R;3;", "P80;A;OST;QMNE;Celá řada;R;4,5;", "P85;A;OST;QMNE;Celá řada;R;5;",
+                           "QNPRUM;A;Q;QMNE;Celá řada;R;3;", "QPPRUM;A;Q;PRIT;Celá řada;R;2;", "MZASP;A;NADS;MZAS;Celá řada;R;3;", "MZASR;A;NADS;MZAS;Celá řada;R;-2,5;",
+                           "KTAMAX;A;NAD;KOTA;Celá řada;R;104;", "EVYRCELK;A;EVYR;EVYR;Celá řada;R;20;", "EVYRPORKPOC;A;EVYR;EVYR;Celá řada;R;2;"}
+            Assert.Contains(radek, stat)
+        Next
+        ' the extended statistics only with the basic ones
+        Dim jina As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;QMNE|A;2020;1;4")
+        Assert.Equal("", statistiky(jina, "STATY=Y"))
+        Assert.False(File.Exists(Path.Combine(jina, "stat_prf.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FlowReservesFromTheExceedanceCurves()
+        Dim casy As New List(Of String) From {"prfvs_cas.txt", "PRFVS_ID;ROK;MESIC;QMNE;PPPO;ODTO"}
+        For m = 1 To 20
+            casy.Add("A;2020;" & m & ";" & m & ";1;" & (m / 2).ToString())
+        Next
+        Dim slozka As String = uloha(String.Join("|", casy))
+        Assert.Equal("", statistiky(slozka, "RQP=Y"))
+        ' flows exceeded in 95 % of 20 steps (between ranks 19 and 20) less the required flow 1
+        Assert.Equal({"QREZZARUC;A;REZ;MQO;Celá řada;R;-0,34;", "QREZPOTENC;A;REZ;MQP;Celá řada;R;0,32;"}, radky(slozka, "stat_prf.txt").Skip(1))
+        ' the curves are gathered, not written
+        Assert.False(File.Exists(Path.Combine(slozka, "graf_prf.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub UserDataInTheGraphs()
+        Dim mesice As String = String.Join(";", Enumerable.Range(1, 12).Select(Function(m) "M" & m.ToString("00")))
+        Dim slozka As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC|R;2020;1|R;2020;2|R;2020;3", "prf_jev.txt|PRFJEV_ID;PRFVS_ID|J1;R",
+                                     "jev_poz.txt|PRFJEV_ID;POZ_ID;TYP_UZV|J1;MQ01;MQ|J1;K01;KTA", "zdr_poz.txt|ZDR_ID;NAZ_ZDR|Z1;Stanice",
+                                     "poz_dat.txt|POZ_ID;ZDR_ID;ROK;" & mesice & "|MQ01;Z1;2020;5;6;;7|K01;Z1;2020;;101|MQ01;Z1;2019;9",
+                                     "grafprf_udat.txt|GRAF;ID;TYPOBD;GRUK;X;XPOPIS;Y;POPIS|MVEL;R;R;PLAN;1;I;125;plán")
+        Assert.Equal("", statistiky(slozka, "GfUDat=Y"))
+        ' the steps of the series of the profile; an empty month and a year outside it are left out
+        Assert.Equal({"GRAF;ID;TYPOBD;GRUK;X;XPOPIS;Y;POPIS", "MVEL;R;R;PLAN;1;I;125;plán", "CVS;R;R;MQ;1;1;5;MQ01 Stanice", "CVS;R;R;MQ;2;2;6;MQ01 Stanice", "CHN;R;R;KTA;2;2;101;K01 Stanice"},
+                     radky(slozka, "graf_prf.txt"))
+        Assert.Contains("R;2020;2;;;K01;101", radky(slozka, "poz_cas.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub QualityStatesAgainstTheLimits()
+        Dim slozka As String = uloha("uk_jak.txt|UKJAK_ID|U1|U2", "rada_jak.txt|PRFJEV_ID", "jak_limit.txt|UKJAK_ID;TYP_LIMIT;LIMIT|U1;NEK;5|U1;MAX;12",
+                                     "prf_casj.txt|PRFJEV_ID;ROK;MESIC;UKJAK_ID;LODTK|J1;2020;1;U1;8|J1;2020;2;U1;2|J1;2020;3;U1;10|J1;2020;4;U1;4|J1;2020;5;U1;6",
+                                     "jak_poz.txt|PRFJEV_ID;UKJAK_ID;HODNOTA|J1;U1;4|J1;U1;3|J1;U2;9")
+        Assert.Equal("", statistiky(slozka, "JakVSJ=Y"))
+        ' 90 % of 2, 4, 6, 8, 10 is the 5th value
+        Dim stat() As String = radky(slozka, "statj_prf.txt")
+        Assert.Contains("KONCP90;J1;U1;Celá řada;R;10;NEK 5: nevyhovuje", stat)
+        Assert.Contains("KONCP90;J1;U1;Celá řada;R;10;MAX 12: vyhovuje", stat)
+        ' the observed values; U2 has no limit
+        Assert.Equal({"KONCP90;J1;U1;Celá řada;R;4;NEK 5: vyhovuje", "KONCP90;J1;U1;Celá řada;R;4;MAX 12: vyhovuje"}, radky(slozka, "statj_radaj.txt").Skip(1))
     End Sub
 
     <Fact>

@@ -32,6 +32,12 @@ Partial Public Class FrmMain
             Dim ppoov As Boolean = zvoleno(FrmParams.ChkPPOOV)
             Dim jakvsj As Boolean = zvoleno(FrmParams.ChkJakVSJ)
             Dim jakcrj As Boolean = zvoleno(FrmParams.ChkJakCRJ)
+            Dim zbs As Boolean = zvoleno(FrmParams.ChkZBS)
+            Dim statz As Boolean = zvoleno(FrmParams.ChkSTATS)
+            ' rozšířená statistika jen se základní
+            Dim staty As Boolean = statz And zvoleno(FrmParams.ChkSTATY)
+            Dim rqp As Boolean = zvoleno(FrmParams.ChkRQP)
+            Dim gfudat As Boolean = zvoleno(FrmParams.ChkGfUDat)
             Dim paramcpq As Object = If(cpq, "Y", "N")
             ' "Y" a kód hranic zásobního prostoru (N, C, P, M)
             Dim parampph As Object = "Y" & ClassPrg.hodnotaVolby(FrmParams.ChkPPHN)
@@ -41,9 +47,11 @@ Partial Public Class FrmMain
             Dim paramjppj As Object = ClassPrg.hodnotaVolby(FrmParams.ChkJakPPJ)
             Dim paramjvzo As Object = ClassPrg.hodnotaVolby(FrmParams.ChkJakVZO)
             Dim paramcpqq As String = ClassPrg.hodnotaVolby(FrmParams.ChkCPQQ)
+            Dim paramzbsp As Object = ClassPrg.hodnotaVolby(FrmParams.ChkZBSP)
             Dim jakppj As Boolean = paramjppj = "Y" Or paramjvzo = "Y"
             Dim nadrze As Boolean = hzp Or hkh Or pph Or crhn Or novn
-            Dim mnozstvi As Boolean = nadrze Or cpq Or cram Or mvel
+            Dim statistikyprf As Boolean = zbs Or statz Or rqp
+            Dim mnozstvi As Boolean = nadrze Or cpq Or cram Or mvel Or statistikyprf Or gfudat
 
             ' kódy, které nejsou v prg.cfg (pole): měsíce, popisy řad podle položek voleb
             Dim l As Integer
@@ -68,7 +76,9 @@ Partial Public Class FrmMain
 
             ' výstupní tabulky počítaných voleb se zapisují znovu (rutiny do nich připisují)
             paramlock = "Y"
-            If mnozstvi Or ov Then novaTabulka(souborgrafprf, "GRAF_PRF")
+            If nadrze Or cpq Or cram Or mvel Or ov Or gfudat Then novaTabulka(souborgrafprf, "GRAF_PRF")
+            If statistikyprf Then novaTabulka(souborstatprf, "STAT_PRF")
+            If gfudat Then novaTabulka(souborpozcas, "POZ_CAS")
             If ppoov Then novaTabulka(souborgraftok, "GRAF_TOK")
             If jakcrj Then novaTabulka(souborgrafjprf, "GRAFJ_PRF")
             If jakppj Then novaTabulka(souborgrafjtok, "GRAFJ_TOK")
@@ -79,7 +89,8 @@ Partial Public Class FrmMain
             paramlock = "N"
 
             If Not pokracovat(5, "Načtení tabulek") Then Exit Try
-            If (cpq And UBound(grafPQQarr) > -1) Or ov Or ppoov Or jakppj Then
+            Dim zdrpoz As Object = Nothing
+            If (cpq And UBound(grafPQQarr) > -1) Or ov Or ppoov Or jakppj Or gfudat Then
                 prfjev = ClassPrg.nacistTabulku(souborprfjev, odd, LblUkN)
                 ' profily podle PRFJEV_ID: rutiny grafů podélných profilů je procházejí s ukazatelem
                 prfjev = ClassArrays.raditPole2d(prfjev, "0", "C", "A", LblUkN)
@@ -91,9 +102,13 @@ Partial Public Class FrmMain
                 ' řada hladin se v grafech označí názvem sloupce kót
                 grukCHNarr(0) = Split(souborprfvscas(1), ";")(25)
                 If cpq And UBound(grafPQQarr) > -1 Then prfjevhlg = ClassPrg.nacistTabulku(souborprfjevhlg, odd, LblUkN)
-                If nadrze Then
-                    nadrz = ClassPrg.nacistTabulku(soubornadrz, odd, LblUkN)
-                    nachar = ClassPrg.nacistTabulku(soubornachar, odd, LblUkN)
+                If nadrze Or zbs Then nadrz = ClassPrg.nacistTabulku(soubornadrz, odd, LblUkN)
+                If nadrze Then nachar = ClassPrg.nacistTabulku(soubornachar, odd, LblUkN)
+                If gfudat Then
+                    grafprfudat = ClassPrg.nacistTabulku(souborgrafprfudat, odd, LblUkN)
+                    pozdat = ClassPrg.nacistTabulku(souborpozdat, odd, LblUkN)
+                    jevpoz = ClassPrg.nacistTabulku(souborjevpoz, odd, LblUkN)
+                    zdrpoz = ClassPrg.nacistTabulku(souborzdrpoz, odd, LblUkN)
                 End If
                 If pph And parampph = "YM" Then
                     nastna = ClassPrg.nacistTabulku(soubornastna, odd, LblUkN)
@@ -112,6 +127,11 @@ Partial Public Class FrmMain
                         CaryPrekroceni(ovlivneni, obdobi, paramcpq)
                     Next
                 Next
+            ElseIf rqp Then
+                ' pro rezervy jen čáry celé řady přirozených průtoků a odtoků, bez zápisu grafů
+                If Not pokracovat(15, "Čáry překročení průtoků pro rezervy průtoků") Then Exit Try
+                CaryPrekroceni("N", "R", paramcpq)
+                CaryPrekroceni("O", "R", paramcpq)
             End If
             If hzp Then
                 If Not pokracovat(25, "Histogramy změn průtoků v nádržích") Then Exit Try
@@ -149,10 +169,35 @@ Partial Public Class FrmMain
                 If Not pokracovat(65, "Podélné profily ovlivnění odběry a vypouštěním") Then Exit Try
                 PodelneProfilyOvlivneni(65)
             End If
+            If gfudat Then
+                If Not pokracovat(66, "Uživatelsky zadaná data v grafech") Then Exit Try
+                UzivatelskaData(paramcrdt, zdrpoz)
+            End If
+            If statistikyprf Then
+                ReDim stats(7, -1)
+                If zbs Then
+                    If Not pokracovat(67, "Plnění požadavků, zabezpečenosti a bilanční stavy") Then Exit Try
+                    PlneniPozadavku(paramzbsp)
+                End If
+                If statz Then
+                    If Not pokracovat(68, "Základní statistika časových aktivit") Then Exit Try
+                    ZakladniStatistika()
+                End If
+                If staty Then
+                    If Not pokracovat(69, "Rozšířená statistika") Then Exit Try
+                    RozsirenaStatistika()
+                End If
+                If rqp Then
+                    If Not pokracovat(69, "Rezervy průtoků v profilech") Then Exit Try
+                    RezervyPrutoku()
+                End If
+                If ClassIO.zapsatSoubor(stats, souborstatprf(0), True, odd, "ALL", souborstatprf(1), souborstatprf(2)) = -1 Then Err.Raise(75)
+            End If
 
             If jakvsj Or jakcrj Or jakppj Then
                 If Not pokracovat(70, "Načtení ukazatelů jakosti vody") Then Exit Try
                 ukjak = ClassPrg.nacistTabulku(souborukjak, odd, LblUkN)
+                If jakvsj Then jaklimit = ClassPrg.nacistTabulku(souborjaklimit, odd, LblUkN)
                 Dim u As Integer
                 For u = 0 To UBound(ukjak, 2)
                     Dim ukazatel As Object = ukjak(0, u)
@@ -171,12 +216,16 @@ Partial Public Class FrmMain
                         ' statistika mění hodnoty a pořadí pole, které dostane
                         Dim rada(,) As Object = prfcasj.Clone()
                         statistikaJakosti(rada, 0, 6, 12, souborstatjprf, 1)
+                        StavyJakosti(prfcasj, 0, 6, 12, souborstatjprf)
                     End If
                 Next
                 If jakvsj Then
                     If Not pokracovat(95, "Statistiky řad jakosti vody") Then Exit Try
                     radajak = ClassPrg.nacistTabulku(souborradajak, odd, LblUkN)
                     statistikaJakosti(radajak, 0, 1, 5, souborstatjradaj, 2)
+                    ' pozorované stavy jakosti proti limitům
+                    jakpoz = ClassPrg.nacistTabulku(souborjakpoz, odd, LblUkN)
+                    StavyJakosti(jakpoz, 0, 1, 5, souborstatjradaj)
                 End If
             End If
         Catch ex As Exception
