@@ -3,7 +3,7 @@ Imports DLLTOOLS.ClassIO
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "funkce ktere se aktualne nevyuzivaji a pracuji s nimi primo"
+#Region "histogramy hodnot v nádržích"
 
     Public Sub Histogramprfvscas(typgrafu, typobdobi, pocetintervalu, indexsloupce, medianyn)
         Dim retezec As Object = ""
