@@ -13,7 +13,7 @@ Public Class ClassPrg
     ''' PROGRAM.exe ~U ~T ~X ~Y * OPTION1 ...) it takes the phase, the elapsed seconds, the window
     ''' position, the data folder and the options, which it sets into the volby controls in their
     ''' order. With fewer it shows frmparams for the user to choose; Konec there (an empty TxtData)
-    ''' returns False and the program ends without computing.
+    ''' returns False and the program ends without computing. Otherwise it shows the program's window.
     ''' </summary>
     Public Shared Function nacistStart(ByVal prg As Form, ByVal frmparams As Form, ByVal povparams As Integer, ByVal souborcfg As String,
                                        ByRef adresarvar As Object, ByRef startproc As Object, ByRef starttime As Object,
@@ -39,13 +39,17 @@ Public Class ClassPrg
             startproc = "1/1"
             starttime = Now
         End If
+        ' The window shows before the work starts in its Load (Mono shows it only after it was set
+        ' hidden).
+        prg.Visible = False
+        prg.Show()
         Return True
     End Function
 
     ''' <summary>
     ''' Sets an option control from its argument: a check box from Y/N, a group from the code before
-    ''' " - " in the text of the radio to choose, a list of check boxes from one Y/N per item, a
-    ''' text box from the text itself.
+    ''' " - " in the text of the radio to choose (a list box likewise, from its items), a list of
+    ''' check boxes from one Y/N per item, a text box from the text itself.
     ''' </summary>
     Public Shared Sub nastavitVolbu(ByVal volba As Control, ByVal hodnota As String)
         If TypeOf volba Is CheckBox Then
@@ -54,6 +58,11 @@ Public Class ClassPrg
             Dim seznam As CheckedListBox = volba
             For i = 0 To seznam.Items.Count - 1
                 seznam.SetItemChecked(i, UCase(Mid(hodnota, i + 1, 1)) = "Y")
+            Next
+        ElseIf TypeOf volba Is ListBox Then
+            Dim seznam As ListBox = volba
+            For i = 0 To seznam.Items.Count - 1
+                If kodVolby(seznam.Items(i).ToString) = hodnota Then seznam.SelectedIndex = i
             Next
         ElseIf TypeOf volba Is TextBox Then
             volba.Text = hodnota
@@ -78,6 +87,9 @@ Public Class ClassPrg
                 hodnota &= If(seznam.GetItemChecked(i), "Y", "N")
             Next
             Return hodnota
+        ElseIf TypeOf volba Is ListBox Then
+            Dim vybrano As Object = CType(volba, ListBox).SelectedItem
+            Return If(vybrano Is Nothing, "", kodVolby(vybrano.ToString))
         ElseIf TypeOf volba Is TextBox Then
             Return volba.Text
         End If
@@ -137,18 +149,20 @@ Public Class ClassPrg
 
     Private Shared Sub nastavitPole(ByVal prg As Object, ByVal nazev As String, ByVal hodnota As Object)
         Dim pole As FieldInfo = prg.GetType().GetField(nazev, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
-        If pole IsNot Nothing Then pole.SetValue(prg, hodnota)
+        ' A name that meets a field of another kind (a code row meeting an array) is passed over.
+        If pole IsNot Nothing AndAlso pole.FieldType.IsInstanceOfType(hodnota) Then pole.SetValue(prg, hodnota)
     End Sub
 
     ''' <summary>
     ''' Loads the table that soubor describes ({path, header, types, code}, as nacistKonfiguraci
-    ''' sets it). Throws when prg.cfg has no row for it, when its file is missing, or when it cannot
-    ''' be read.
+    ''' sets it), with sirkapole as ClassIO.nacistSoubor takes it (room for columns the program adds
+    ''' after the header). Throws when prg.cfg has no row for it, when its file is missing, or when
+    ''' it cannot be read.
     ''' </summary>
-    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "") As Object
+    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "", Optional ByVal sirkapole As Integer = -1) As Object
         If soubor Is Nothing OrElse CStr(soubor(0)) = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & soubor(3) & "!")
         If Not File.Exists(soubor(0)) Then Throw New Exception("Tabulka " & soubor(3) & " (soubor " & soubor(0) & ") nebyla nalezena!")
-        Dim tabulka As Object = ClassIO.nacistSouborF(soubor(0), soubor(1), soubor(2), odd, -1, filtr, "", ukazatel)
+        Dim tabulka As Object = ClassIO.nacistSouborF(soubor(0), soubor(1), soubor(2), odd, sirkapole, filtr, "", ukazatel)
         If UBound(tabulka, 1) = -1 Then Throw New Exception("Chyba při načítání tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
         Return tabulka
     End Function
@@ -168,6 +182,9 @@ Public Class ClassPrg
         ElseIf souborlog <> "" Then
             ClassProgress.zpracProgress(startproc, 100, "Výpočet dokončen.", ukprogressbar, uklabel, uklabelt, souborlog, starttime, prgname)
         End If
+        ' A stop request disables the window (FormClosing); enabled again, it can close (Mono does
+        ' not close a disabled form).
+        If TypeOf ukprogressbar Is Control AndAlso CType(ukprogressbar, Control).FindForm() IsNot Nothing Then CType(ukprogressbar, Control).FindForm().Enabled = True
         If varovani And soubormsg <> "" Then
             File.WriteAllText(soubormsg, "Výpočet byl dokončen s upozorněním, podrobnosti jsou v protokolu o řešení úlohy." & vbCrLf)
         End If
