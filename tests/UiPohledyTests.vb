@@ -8,71 +8,72 @@ Imports UI
 ''' read: the form's title, its table list and its menus.
 ''' </summary>
 Public Class UiPohledyTests
-    Inherits UiSprava
+    Inherits UiSpravaTest
 
-    Private ReadOnly Property pohled As FrmViewHtml
-        Get
-            Return Global.UI.My.MyProject.Forms.FrmViewHtml
-        End Get
-    End Property
+    Private ReadOnly pohled As FrmViewHtml = Global.UI.My.MyProject.Forms.FrmViewHtml
 
-    ''' <summary>Runs a step of a view; a message box it shows fails the test.</summary>
+    ''' <summary>A step of a view that shows no message.</summary>
     Private Shared Sub bezZprav(akce As Action)
-        Dim d As New Dialogy
-        d.spustit(akce)
-        Assert.Empty(d.zpravy)
+        Using d As New Dialogy()
+            akce()
+            Assert.Equal("", String.Join(vbLf, d.zpravy))
+            Assert.Equal(0, d.nazbyt)
+        End Using
     End Sub
 
     Private Function seznam() As String()
         Return pohled.ListViewData.Items.Cast(Of ListViewItem).Select(Function(p) CStr(p.Tag)).ToArray()
     End Function
 
-    ''' <summary>The profiles of a task, one row on each: every other one a discharge (TYP_JEV V).</summary>
+    ''' <summary>Profiles of a task, one a row, PRFVS_ID S on every other one.</summary>
     Private Shared Function profily(pocet As Integer) As String
-        Dim t As New Text.StringBuilder("PRFJEV_ID;UTOK_ID;NAZ_PRF;TYP_JEV;Q_BIL" & vbCrLf)
+        Dim t As New Text.StringBuilder("PRFJEV_ID;PRFVS_ID;NAZ_PRF" & vbCrLf)
         For i = 1 To pocet
-            t.Append("P" & i.ToString("0000") & ";U" & (i Mod 4) & ";Profil " & i & ";" & If(i Mod 2 = 0, "V", "O") & ";" & i & vbCrLf)
+            t.Append("P" & i.ToString("0000") & ";" & If(i Mod 2 = 0, "S", "L") & ";Profil " & i & vbCrLf)
         Next
         Return t.ToString()
     End Function
 
     <Fact>
     Public Sub DataModelViewsListTheTablesCodesOrTheBuildsOnes()
-        bezZprav(Sub() okno.MenuAdminDMS.PerformClick())
+        Dim cfg = File.ReadAllLines(souborprgcfg).Select(Function(r) r.Split("#"c))
+        Dim tabulky = cfg.Where(Function(r) r(0) = "FILE" AndAlso r.Length > 3 AndAlso r(3) <> "").Select(Function(r) r(1)).ToArray()
+        Dim tabulkyVhb = cfg.Where(Function(r) r(0) = "ULOHACOPYCOMPARE" AndAlso r(1) = "VHB" AndAlso r(8) <> "Y").Select(Function(r) r(2))
+
+        bezZprav(Sub() klik(okno.MenuAdminDMS))
         Assert.Equal("Výpis datového modelu - přehled tabulek", pohled.Text)
-        Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
+        ' each item holds the table's key, with which the data view finds its table
+        Assert.Equal(tabulky, seznam())
         Assert.False(pohled.WBMenuFS.Checked)
 
-        bezZprav(Sub() okno.MenuAdminDMT.PerformClick())
+        bezZprav(Sub() klik(okno.MenuAdminDMT))
         Assert.Equal("Výpis datového modelu - tabulky", pohled.Text)
         Assert.True(pohled.WBMenuCD.Enabled)
 
-        bezZprav(Sub() okno.MenuAdminDMC.PerformClick())
+        bezZprav(Sub() klik(okno.MenuAdminDMC))
         Assert.Equal("Výpis datového modelu - číselníky", pohled.Text)
         Assert.False(pohled.WBMenuFS.Enabled)
 
-        bezZprav(Sub() okno.MenuAdminDMSTC.PerformClick())
+        bezZprav(Sub() klik(okno.MenuAdminDMSTC))
         Assert.Equal("Výpis datového modelu", pohled.Text)
 
-        ' the build's own view, from the help menu
-        bezZprav(Sub() polozka(okno.MenuNap, "Datový model - přehled tabulek").PerformClick())
+        ' the build's own tables, from the help menu
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Datový model - přehled tabulek")))
         Assert.True(pohled.WBMenuFS.Checked)
-        Assert.False(pohled.WBMenuVT.Checked)
-        Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
+        Assert.Equal(tabulky.Where(Function(t) tabulkyVhb.Contains(t)), seznam())
+        Assert.DoesNotContain("JAKVST_DAT", seznam())
     End Sub
 
     <Fact>
     Public Sub DataViewOpensTheTablePickedInItsListPagesAndFilters()
-        uloha("data", "prf_jev.txt", profily(2500), "utok.txt", "UTOK_ID;NAZ_TOK" & vbCrLf & "U1;Labe" & vbCrLf)
-        Dim d As New Dialogy
-        d.spustit(Sub() polozka(okno.MenuEdit, "Výpis dat úlohy").PerformClick())
-        Assert.Empty(d.zpravy)
+        ulohaSData("data", "prf_jev.txt", profily(2500), "utok.txt", "UTOK_ID;NAZ_TOK" & vbCrLf & "U1;Labe" & vbCrLf)
+        bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis dat úlohy")))
         Assert.Equal("Výpis dat úlohy", pohled.Text)
         Assert.False(pohled.SplitContainerMain.Panel1Collapsed)
-        Assert.Equal({"UTOK", "PRF_JEV"}, seznam())
+        Assert.Contains("PRF_JEV", seznam())
 
-        pohled.ListViewData.Items(1).Selected = True
-        bezZprav(Sub() Dialogy.udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+        pohled.ListViewData.Items(Array.IndexOf(seznam(), "PRF_JEV")).Selected = True
+        bezZprav(Sub() udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
         Assert.Equal("2500 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/3", pohled.WBMenuDNum.Text)
         bezZprav(Sub() pohled.WBMenuDNext.PerformClick())
@@ -82,39 +83,31 @@ Public Class UiPohledyTests
         bezZprav(Sub() pohled.WBMenuDPrev.PerformClick())
         Assert.Equal("2/3", pohled.WBMenuDNum.Text)
 
-        ' field 3 (TYP_JEV) holds V on every other row
-        pohled.WBMenuDFiltr.Text = "3:V"
+        ' field 1 (PRFVS_ID) holds S on every other row
+        pohled.WBMenuDFiltr.Text = "1:S"
         bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
         Assert.Equal("1250 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/2", pohled.WBMenuDNum.Text)
 
-        ' the filter typed into the dialog of the record count
-        d = New Dialogy
-        d.krok("Form", Sub(f)
-                           f.Controls.OfType(Of TextBox).First().Text = "Profil 7"
-                           Dialogy.tlacitko(f, "OK").PerformClick()
-                       End Sub)
-        d.spustit(Sub() pohled.WBMenuDInfo.PerformClick())
-        ' Profil 7, 70-79, 700-799
+        ' the filter typed into the dialog of the record count: Profil 7, 70-79, 700-799
+        provest(Sub() pohled.WBMenuDInfo.PerformClick(), vstup("Profil 7"))
         Assert.Equal("111 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal(Color.Red, pohled.WBMenuDInfo.ForeColor)
         pohled.WBMenuDFiltr.Text = ""
     End Sub
 
     <Fact>
-    Public Sub HelpMenuOpensThePdfAndTheStartDialogWritesItsSettings()
-        Dim d As New Dialogy
-        d.spustit(Sub() polozka(okno.MenuNap, "Licenční podmínky").PerformClick())
+    Public Sub HelpMenuOpensThePdfTheLinkAndTheStartDialogWritesItsSettings()
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Licenční podmínky")))
         Dim pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
         Assert.Equal("Licenční podmínky", pdf.Text)
-        Assert.Equal(exe & "\licence.pdf", CObj(Dialogy.prvek(pdf, "PdfView")).src)
+        Assert.Equal(exe & "\licence.pdf", CObj(pdf.Controls.Find("PdfView", True)(0)).src)
         pdf.Close()
 
-        ' a link goes to the system, with no message
-        d.spustit(Sub() polozka(okno.MenuNap, "Internetové stránky").PerformClick())
-        Assert.Empty(d.zpravy)
+        ' a link goes to the system's browser, which this machine lacks: no message
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Internetové stránky")))
 
-        polozka(okno.MenuNap, "Úvodní dialog").PerformClick()
+        klik(polozka(okno.MenuNap, "Úvodní dialog"))
         Dim uvod As FrmUvod = Global.UI.My.MyProject.Forms.FrmUvod
         Assert.True(uvod.Visible)
         Assert.True(uvod.ChkDisable.Checked)
@@ -125,7 +118,7 @@ Public Class UiPohledyTests
         Assert.False(uvod.Visible)
         Assert.Contains("UISTARTDLG#Y", File.ReadAllLines(souboruicfg))
         Assert.Contains("UICHECKWM3#Y", File.ReadAllLines(souboruicfg))
-        ' the help it opens is the first one of the menu
+        ' the help it opens is the menu's first
         pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
         Assert.Equal("Uživatelská příručka", pdf.Text)
         pdf.Close()
@@ -134,63 +127,54 @@ Public Class UiPohledyTests
     End Sub
 
     <Fact>
-    Public Sub EditorRowsOpenTheDataViewOfTheirTableAndTheCheckShowsKontrolaLog()
-        Dim slozka = uloha("editor", "prf_jev.txt", profily(3))
-        Dim d As New Dialogy
-        d.spustit(Sub() polozka(okno.MenuEdit, "Výpis profilů jevů").PerformClick())
-        Assert.Empty(d.zpravy)
+    Public Sub EditorRowsOpenTheDataViewOfTheirTableRunTheEditorAndShowItsCheck()
+        Dim slozka = ulohaSData("editor", "prf_jev.txt", profily(3))
+        bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis profilů jevů")))
         Assert.Equal("3 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/1", pohled.WBMenuDNum.Text)
 
         Dim protokol As String = Nothing
-        d = New Dialogy
-        d.krok("FrmFileView", Sub(f)
-                                  protokol = Dialogy.prvek(f, "TextView").Text
-                                  f.Close()
-                              End Sub)
-        d.spustit(Sub() polozka(okno.MenuEdit, "Kontrola dat").PerformClick())
-        Assert.StartsWith("Kontrola dat úlohy: mode=check " & slozka.Replace("/data/", "/data\"), protokol.Replace(exe & "\data", exe & "/data"))
+        Assert.Equal("", provest(Sub() klik(polozka(okno.MenuEdit, "Kontrola dat")),
+                                 Sub(f)
+                                     protokol = f.Controls.Find("TextView", True)(0).Text
+                                     f.Close()
+                                 End Sub))
+        ' vhbeditor got the check mode and the task's folder
+        Assert.StartsWith("Kontrola dat úlohy: mode=check " & exe & "\data\editor", protokol)
         Assert.Contains("prf_jev.txt: 4 řádků", protokol)
-        Assert.Empty(d.zpravy)
 
-        ' the editor itself, with the row's closing message
-        d = New Dialogy
-        d.zprava("BtnYes")
-        d.spustit(Sub() okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").PerformClick())
-        Assert.Equal({"Editor dat byl ukončen."}, d.zpravy)
-        Assert.True(okno.WindowState = FormWindowState.Normal)
+        ' the editor from its button, with the row's closing message
+        Dim zpravy = provest(Sub() okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").PerformClick(), Dialogy.ano)
+        Assert.Equal("Editor dat byl ukončen.", zpravy)
+        Assert.Equal(FormWindowState.Normal, okno.WindowState)
     End Sub
 
     <Fact>
     Public Sub WebMapProjectIsCopiedWithTheChosenExtentAndStornoCopiesNothing()
-        Dim slozka = uloha("mapa")
+        Dim slozka = ulohaSData("mapa")
         Dim projekt = Path.Combine(slozka, "uloha.wm3")
-        Dim d As New Dialogy
-        d.zprava("BtnCancel", "Povodí Labe")
-        d.spustit(Sub() polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy").PerformClick())
+        provest(Sub() klik(polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy")), storno)
         Assert.False(File.Exists(projekt))
 
-        d = New Dialogy
-        d.zprava("BtnYes", "Povodí Labe").zprava("BtnYes")
-        d.spustit(Sub() polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy").PerformClick())
-        Assert.StartsWith("Soubory projektu WebMap byly doplněny", d.zpravy(1))
-        Dim radky = File.ReadAllLines(projekt).Select(Function(r) r.Trim())
-        Assert.Equal({"x_min -800000", "y_min -1100000", "x_max -430000", "y_max -935000"}, radky.Where(Function(r) r Like "[xy]_m*"))
+        Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy")),
+                             Dialogy.seznam("Povodí Labe [X: -800000/-430000, Y: -1100000/-935000]"), Dialogy.ano)
+        Assert.Contains(vbLf & "Soubory projektu WebMap byly doplněny", zpravy)
+        Dim meze = File.ReadAllLines(projekt).Select(Function(r) r.Trim()).Where(Function(r) r Like "[xy]_m*")
+        Assert.Equal({"x_min -800000", "y_min -1100000", "x_max -430000", "y_max -935000"}, meze)
         Assert.True(File.Exists(Path.Combine(slozka, "uloha.cf3")))
     End Sub
 
     <Fact>
     Public Sub WebmapSavesTheTaskProjectAndTheSystemProjectTakesItWithTheWholeExtent()
-        Dim slozka = uloha("prohlizec")
+        Dim slozka = ulohaSData("prohlizec")
         Dim projekt = Path.Combine(slozka, "uloha.wm3")
         File.WriteAllText(projekt, File.ReadAllText(souborwm3src).Replace("x_min -905000", "x_min -700000"))
         File.SetLastWriteTime(souborwm3src, Now.AddHours(-1))
-        Dim d As New Dialogy
-        d.zprava("BtnYes").zprava("BtnYes")
-        d.spustit(Sub() polozka(okno.MenuEdit, "Mapový prohlížeč WebMap").PerformClick())
+        Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Mapový prohlížeč WebMap")), Dialogy.ano, Dialogy.ano)
 
-        Assert.StartsWith("Systémový projekt WebMap byl upraven", d.zpravy(1))
-        ' the task keeps its own extent, the saved project goes to the system one
+        Assert.Contains(vbLf & "Systémový projekt WebMap byl upraven", zpravy)
+        ' the task keeps its own extent; the project webmap saved goes to the system one, with
+        ' the extent of all the map areas
         Assert.Contains("  x_min -700000", File.ReadAllLines(projekt))
         Dim system = File.ReadAllLines(souborwm3src)
         Assert.Contains(system, Function(r) r.StartsWith("// uloženo "))

@@ -41,17 +41,18 @@ Friend Class Dialogy
         If dialog Is Nothing Then Exit Sub
         zodpovezene.Add(dialog)
         If TypeOf dialog Is DLLTOOLS.FrmMsgBox Then zpravy.Add(prvek(dialog, "LblMsg").Text)
-        If odpovedi.Count > 0 Then
-            Try
-                odpovedi.Dequeue()(dialog)
-            Catch ex As Exception
-                chyba = ex
-                dialog.Close()
-            End Try
-        Else
-            nazbyt += 1
-            dialog.Close()
-        End If
+        ' The answer runs from the dialog's queue, not inside this tick: Mono fires no tick while
+        ' one runs, and an answer may open dialogs of its own that need the next answers.
+        Dim odpoved As Action(Of Form) = Nothing
+        If odpovedi.Count > 0 Then odpoved = odpovedi.Dequeue() Else nazbyt += 1
+        dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                 Try
+                                                     If odpoved Is Nothing Then dialog.Close() Else odpoved(dialog)
+                                                 Catch ex As Exception
+                                                     If chyba Is Nothing Then chyba = ex
+                                                     dialog.Close()
+                                                 End Try
+                                             End Sub))
     End Sub
 
     Private Shared Function prvek(f As Form, nazev As String) As Control

@@ -561,7 +561,7 @@ Partial Class FrmConfig
         Me.DgUloharunCol8.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.DgUloharunCol8.HeaderText = "Popis"
         Me.DgUloharunCol8.MinimumWidth = 6
-        Me.DgUloharunCol8.Name = "DgUloharunCol8"
+        Me.DgUloharunCol8.Name = "DGUloharunCol8"
         Me.DgUloharunCol8.ToolTipText = "Popis"
         '
         'TabUlohaEdit
