@@ -136,16 +136,19 @@ Public Class UiPohledyTests
         Dim protokol As String = Nothing
         Assert.Equal("", provest(Sub() klik(polozka(okno.MenuEdit, "Kontrola dat")),
                                  Sub(f)
+                                     Assert.True(TypeOf f Is DLLTOOLS.FrmFileView, f.Controls.Find("LblMsg", True).Select(Function(c) c.Text).FirstOrDefault())
                                      protokol = f.Controls.Find("TextView", True)(0).Text
                                      f.Close()
                                  End Sub))
         ' vhbeditor got the check mode and the task's folder
-        Assert.StartsWith("Kontrola dat úlohy: mode=check " & exe & "\data\editor", protokol)
+        Assert.StartsWith("Kontrola dat úlohy: mode=check " & adresarvar & vbCrLf, protokol)
         Assert.Contains("prf_jev.txt: 4 řádků", protokol)
+        poSpusteni(slozka)
 
-        ' the editor from its button, with the row's closing message
-        Dim zpravy = provest(Sub() okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").PerformClick(), Dialogy.ano)
-        Assert.Equal("Editor dat byl ukončen.", zpravy)
+        ' the editor itself, with the row's closing message; its button does the same
+        Dim editor = polozka(okno.MenuEdit, "Editor dat")
+        Assert.Equal(editor.Tag, okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").Tag)
+        Assert.Equal("Editor dat byl ukončen.", provest(Sub() klik(editor), Dialogy.ano))
         Assert.Equal(FormWindowState.Normal, okno.WindowState)
     End Sub
 
@@ -172,7 +175,7 @@ Public Class UiPohledyTests
         File.SetLastWriteTime(souborwm3src, Now.AddHours(-1))
         Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Mapový prohlížeč WebMap")), Dialogy.ano, Dialogy.ano)
 
-        Assert.Contains(vbLf & "Systémový projekt WebMap byl upraven", zpravy)
+        Assert.True(zpravy.Contains(vbLf & "Systémový projekt WebMap byl upraven"), zpravy)
         ' the task keeps its own extent; the project webmap saved goes to the system one, with
         ' the extent of all the map areas
         Assert.Contains("  x_min -700000", File.ReadAllLines(projekt))

@@ -33,26 +33,35 @@ Public MustInherit Class UiSpravaTest
         For Each soubor In {"prg.cfg", "ui.cfg"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor), True)
         Next
-        ' Mono loads the main window again when a started program has hidden it from the taskbar,
-        ' and the load takes the test host's arguments for the list of builds.
         params = {"UI.exe"}
         MyBase.Dispose()
     End Sub
 
-    ''' <summary>A task of build VHB with the given tables in the default task folder, selected.</summary>
+    ''' <summary>A task of build VHB with the given tables, in a task folder of the test's own, selected.</summary>
     Protected Function ulohaSData(nazev As String, ParamArray tabulky() As String) As String
-        Dim slozka = Path.Combine(exe, "data", nazev)
-        If Directory.Exists(slozka) Then Directory.Delete(slozka, True)
+        Dim slozka = Path.Combine(slozkaUloh(okno), nazev)
         Directory.CreateDirectory(slozka)
         File.WriteAllText(Path.Combine(slozka, "uloha.inf"), "SESTAVENI#VHB" & vbCrLf & "STAV#OK" & vbCrLf)
         For i = 0 To tabulky.Length - 1 Step 2
             File.WriteAllText(Path.Combine(slozka, tabulky(i)), tabulky(i + 1))
         Next
-        okno.LstUloziste.Items(0).Selected = True
         ulohyRefresh(Nothing)
         vybrat(okno, nazev)
         Return slozka
     End Function
+
+    ' Mono loads the main window again when a started program has hidden it from the taskbar
+    ' (spustitAplikaci), and that load takes the test host's arguments for the list of builds; the
+    ' window is then built again as hlavniOkno builds it, with the task selected again.
+    Protected Sub poSpusteni(uloha As String)
+        params = {"UI.exe"}
+        konfiguraceNacist(True, False, "")
+        Dim uloziste = Path.GetDirectoryName(uloha)
+        Dim slozka = okno.LstUloziste.Items.Cast(Of ListViewItem).FirstOrDefault(Function(p) p.Text = uloziste)
+        If slozka Is Nothing Then slozka = okno.LstUloziste.Items.Add(uloziste)
+        slozka.Selected = True
+        vybrat(okno, Path.GetFileName(uloha))
+    End Sub
 
     Protected Shared Function polozka(menu As ToolStripMenuItem, text As String) As ToolStripMenuItem
         Return menu.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(p) p.Text = text)
