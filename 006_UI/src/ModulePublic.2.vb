@@ -626,7 +626,6 @@ Partial Module ModulePublic
                                                     Next
                                                     If firstrowmatch = False And jens_all = False Then html = html & "<TD>" & firstrowkey(ii_page)
                                                 Next
-                                                html = html & "" & Join(polozky, "")
                                                 Dim lineindex As Object = 0
                                                 While Not EOF(2)
                                                     Dim vstup_buffer As Object = LineInput(2)
@@ -759,12 +758,12 @@ Partial Module ModulePublic
                                     End If
 
                                     ' One list item is added per listed table, and only on a full
-                                    ' rebuild. The Tag holds field 6, the same title shown in the
-                                    ' page.
+                                    ' rebuild. The Tag holds the table key (field 1), which
+                                    ' the data view compares with vmTABLE.
                                     If copyleft = True And vmLISTOVANIDATY = False Then
                                         Dim polozka As New ListViewItem
                                         polozka.Text = splt(6) & vbCrLf & splt(5) & Space(100)
-                                        polozka.Tag = splt(6)
+                                        polozka.Tag = splt(1)
                                         polozka.ToolTipText = splt(6) & vbCrLf & splt(5)
                                         polozka.UseItemStyleForSubItems = True
                                         If InStr(sehide, " color: #") > 0 Then

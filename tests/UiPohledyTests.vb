@@ -1,0 +1,188 @@
+Imports System.IO
+Imports Xunit
+Imports UI
+
+''' <summary>
+''' The data-model views, the data view of a task, the help menu and the data editors of the
+''' ULOHAEDIT rows. Mono's browser keeps no page, so a view is checked by what it leaves that can be
+''' read: the form's title, its table list and its menus.
+''' </summary>
+Public Class UiPohledyTests
+    Inherits UiSpravaTest
+
+    Private ReadOnly pohled As FrmViewHtml = Global.UI.My.MyProject.Forms.FrmViewHtml
+
+    ''' <summary>A step of a view that shows no message.</summary>
+    Private Shared Sub bezZprav(akce As Action)
+        Using d As New Dialogy()
+            akce()
+            Assert.Equal("", String.Join(vbLf, d.zpravy))
+            Assert.Equal(0, d.nazbyt)
+        End Using
+    End Sub
+
+    Private Function seznam() As String()
+        Return pohled.ListViewData.Items.Cast(Of ListViewItem).Select(Function(p) CStr(p.Tag)).ToArray()
+    End Function
+
+    ''' <summary>Profiles of a task, one a row, PRFVS_ID S on every other one.</summary>
+    Private Shared Function profily(pocet As Integer) As String
+        Dim t As New Text.StringBuilder("PRFJEV_ID;PRFVS_ID;NAZ_PRF" & vbCrLf)
+        For i = 1 To pocet
+            t.Append("P" & i.ToString("0000") & ";" & If(i Mod 2 = 0, "S", "L") & ";Profil " & i & vbCrLf)
+        Next
+        Return t.ToString()
+    End Function
+
+    <Fact>
+    Public Sub DataModelViewsListTheTablesCodesOrTheBuildsOnes()
+        Dim cfg = File.ReadAllLines(souborprgcfg).Select(Function(r) r.Split("#"c))
+        Dim tabulky = cfg.Where(Function(r) r(0) = "FILE" AndAlso r.Length > 3 AndAlso r(3) <> "").Select(Function(r) r(1)).ToArray()
+        Dim tabulkyVhb = cfg.Where(Function(r) r(0) = "ULOHACOPYCOMPARE" AndAlso r(1) = "VHB" AndAlso r(8) <> "Y").Select(Function(r) r(2))
+
+        bezZprav(Sub() klik(okno.MenuAdminDMS))
+        Assert.Equal("Výpis datového modelu - přehled tabulek", pohled.Text)
+        ' each item holds the table's key, with which the data view finds its table
+        Assert.Equal(tabulky, seznam())
+        Assert.False(pohled.WBMenuFS.Checked)
+
+        bezZprav(Sub() klik(okno.MenuAdminDMT))
+        Assert.Equal("Výpis datového modelu - tabulky", pohled.Text)
+        Assert.True(pohled.WBMenuCD.Enabled)
+
+        bezZprav(Sub() klik(okno.MenuAdminDMC))
+        Assert.Equal("Výpis datového modelu - číselníky", pohled.Text)
+        Assert.False(pohled.WBMenuFS.Enabled)
+
+        bezZprav(Sub() klik(okno.MenuAdminDMSTC))
+        Assert.Equal("Výpis datového modelu", pohled.Text)
+
+        ' the build's own tables, from the help menu
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Datový model - přehled tabulek")))
+        Assert.True(pohled.WBMenuFS.Checked)
+        Assert.Equal(tabulky.Where(Function(t) tabulkyVhb.Contains(t)), seznam())
+        Assert.DoesNotContain("JAKVST_DAT", seznam())
+    End Sub
+
+    <Fact>
+    Public Sub DataViewOpensTheTablePickedInItsListPagesAndFilters()
+        ulohaSData("data", "prf_jev.txt", profily(2500), "utok.txt", "UTOK_ID;NAZ_TOK" & vbCrLf & "U1;Labe" & vbCrLf)
+        bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis dat úlohy")))
+        Assert.Equal("Výpis dat úlohy", pohled.Text)
+        Assert.False(pohled.SplitContainerMain.Panel1Collapsed)
+        Assert.Contains("PRF_JEV", seznam())
+
+        pohled.ListViewData.Items(Array.IndexOf(seznam(), "PRF_JEV")).Selected = True
+        bezZprav(Sub() udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+        Assert.Equal("2500 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal("1/3", pohled.WBMenuDNum.Text)
+        bezZprav(Sub() pohled.WBMenuDNext.PerformClick())
+        Assert.Equal("2/3", pohled.WBMenuDNum.Text)
+        bezZprav(Sub() pohled.WBMenuDLast.PerformClick())
+        Assert.Equal("3/3", pohled.WBMenuDNum.Text)
+        bezZprav(Sub() pohled.WBMenuDPrev.PerformClick())
+        Assert.Equal("2/3", pohled.WBMenuDNum.Text)
+
+        ' field 1 (PRFVS_ID) holds S on every other row
+        pohled.WBMenuDFiltr.Text = "1:S"
+        bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
+        Assert.Equal("1250 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal("1/2", pohled.WBMenuDNum.Text)
+
+        ' the filter typed into the dialog of the record count: Profil 7, 70-79, 700-799
+        provest(Sub() pohled.WBMenuDInfo.PerformClick(), vstup("Profil 7"))
+        Assert.Equal("111 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal(Color.Red, pohled.WBMenuDInfo.ForeColor)
+        pohled.WBMenuDFiltr.Text = ""
+    End Sub
+
+    <Fact>
+    Public Sub HelpMenuOpensThePdfTheLinkAndTheStartDialogWritesItsSettings()
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Licenční podmínky")))
+        Dim pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
+        Assert.Equal("Licenční podmínky", pdf.Text)
+        Assert.Equal(exe & "\licence.pdf", CObj(pdf.Controls.Find("PdfView", True)(0)).src)
+        pdf.Close()
+
+        ' a link goes to the system's browser, which this machine lacks: no message
+        bezZprav(Sub() klik(polozka(okno.MenuNap, "Internetové stránky")))
+
+        klik(polozka(okno.MenuNap, "Úvodní dialog"))
+        Dim uvod As FrmUvod = Global.UI.My.MyProject.Forms.FrmUvod
+        Assert.True(uvod.Visible)
+        Assert.True(uvod.ChkDisable.Checked)
+        uvod.ChkDisable.Checked = False
+        uvod.ChkCheckWM3.Checked = True
+        uvod.RBHelp.Checked = True
+        uvod.BtnOK.PerformClick()
+        Assert.False(uvod.Visible)
+        Assert.Contains("UISTARTDLG#Y", File.ReadAllLines(souboruicfg))
+        Assert.Contains("UICHECKWM3#Y", File.ReadAllLines(souboruicfg))
+        ' the help it opens is the menu's first
+        pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
+        Assert.Equal("Uživatelská příručka", pdf.Text)
+        pdf.Close()
+        uicheckwm3 = "N"
+        uistartdlg = "N"
+    End Sub
+
+    <Fact>
+    Public Sub EditorRowsOpenTheDataViewOfTheirTableRunTheEditorAndShowItsCheck()
+        Dim slozka = ulohaSData("editor", "prf_jev.txt", profily(3))
+        bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis profilů jevů")))
+        Assert.Equal("3 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal("1/1", pohled.WBMenuDNum.Text)
+
+        Dim protokol As String = Nothing
+        Assert.Equal("", provest(Sub() klik(polozka(okno.MenuEdit, "Kontrola dat")),
+                                 Sub(f)
+                                     Assert.True(TypeOf f Is DLLTOOLS.FrmFileView, f.Controls.Find("LblMsg", True).Select(Function(c) c.Text).FirstOrDefault())
+                                     protokol = f.Controls.Find("TextView", True)(0).Text
+                                     f.Close()
+                                 End Sub))
+        ' vhbeditor got the check mode and the task's folder
+        Assert.StartsWith("Kontrola dat úlohy: mode=check " & adresarvar & vbCrLf, protokol)
+        Assert.Contains("prf_jev.txt: 4 řádků", protokol)
+        poSpusteni(slozka)
+
+        ' the editor itself, with the row's closing message; its button does the same
+        Dim editor = polozka(okno.MenuEdit, "Editor dat")
+        Assert.Equal(editor.Tag, okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").Tag)
+        Assert.Equal("Editor dat byl ukončen.", provest(Sub() klik(editor), Dialogy.ano))
+        Assert.Equal(FormWindowState.Normal, okno.WindowState)
+    End Sub
+
+    <Fact>
+    Public Sub WebMapProjectIsCopiedWithTheChosenExtentAndStornoCopiesNothing()
+        Dim slozka = ulohaSData("mapa")
+        Dim projekt = Path.Combine(slozka, "uloha.wm3")
+        provest(Sub() klik(polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy")), storno)
+        Assert.False(File.Exists(projekt))
+
+        Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy")),
+                             Dialogy.seznam("Povodí Labe [X: -800000/-430000, Y: -1100000/-935000]"), Dialogy.ano)
+        Assert.Contains(vbLf & "Soubory projektu WebMap byly doplněny", zpravy)
+        Dim meze = File.ReadAllLines(projekt).Select(Function(r) r.Trim()).Where(Function(r) r Like "[xy]_m*")
+        Assert.Equal({"x_min -800000", "y_min -1100000", "x_max -430000", "y_max -935000"}, meze)
+        Assert.True(File.Exists(Path.Combine(slozka, "uloha.cf3")))
+    End Sub
+
+    <Fact>
+    Public Sub WebmapSavesTheTaskProjectAndTheSystemProjectTakesItWithTheWholeExtent()
+        Dim slozka = ulohaSData("prohlizec")
+        Dim projekt = Path.Combine(slozka, "uloha.wm3")
+        File.WriteAllText(projekt, File.ReadAllText(souborwm3src).Replace("x_min -905000", "x_min -700000"))
+        File.SetLastWriteTime(souborwm3src, Now.AddHours(-1))
+        Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Mapový prohlížeč WebMap")), Dialogy.ano, Dialogy.ano)
+
+        Assert.True(zpravy.Contains(vbLf & "Systémový projekt WebMap byl upraven"), zpravy)
+        ' the task keeps its own extent; the project webmap saved goes to the system one, with
+        ' the extent of all the map areas
+        Assert.Contains("  x_min -700000", File.ReadAllLines(projekt))
+        Dim system = File.ReadAllLines(souborwm3src)
+        Assert.Contains(system, Function(r) r.StartsWith("// uloženo "))
+        Assert.Contains("  x_min -905000", system)
+        Assert.Contains("  y_min -1230000", system)
+    End Sub
+
+End Class
