@@ -135,10 +135,10 @@ Public Class FrmViewHtml
     Private Sub ListViewData_MouseClick(sender As Object, e As MouseEventArgs) Handles ListViewData.MouseClick
         vmTYP = "D"
         vmTABLE = ListViewData.SelectedItems(0).Tag
-        ' Empty tags mean no current page and no known last page, so paging starts over for the
-        ' new table.
-        WBMenuDNum.Tag = ""
-        WBMenuDInfo.Tag = ""
+        ' Empty tags (Nothing, which IsNumeric refuses under Mono too, unlike "") mean no current page
+        ' and no known last page, so paging starts over for the new table.
+        WBMenuDNum.Tag = Nothing
+        WBMenuDInfo.Tag = Nothing
         ' This flag is true only for the duration of this render call.
         vmLISTOVANIDATY = True
         vypisDatovehoModelu()
@@ -202,8 +202,8 @@ Public Class FrmViewHtml
         Else
             WBMenuDInfo.ForeColor = Color.Black
         End If
-        WBMenuDNum.Tag = ""
-        WBMenuDInfo.Tag = ""
+        WBMenuDNum.Tag = Nothing
+        WBMenuDInfo.Tag = Nothing
         vmLISTOVANIDATY = True
         vypisDatovehoModelu()
         vmLISTOVANIDATY = False
@@ -259,8 +259,8 @@ Public Class FrmViewHtml
         If ListViewData.SelectedItems.Count = 0 Then Exit Sub
         vmTYP = "D"
         vmTABLE = ListViewData.SelectedItems(0).Tag
-        WBMenuDNum.Tag = ""
-        WBMenuDInfo.Tag = ""
+        WBMenuDNum.Tag = Nothing
+        WBMenuDInfo.Tag = Nothing
         vmLISTOVANIDATY = True
         vypisDatovehoModelu()
         vmLISTOVANIDATY = False

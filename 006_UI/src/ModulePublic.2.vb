@@ -641,7 +641,9 @@ Partial Module ModulePublic
                                                     ' back to field 0 with the search text "$$$$". This
                                                     ' keeps polozky(filtrpole(0)) inside the row, so the
                                                     ' test below can index it safely.
-                                                    If Not IsNumeric(filtrpole(0)) Then
+                                                    ' (An empty field number is not a number either,
+                                                    ' though Mono's IsNumeric takes it for one.)
+                                                    If Not IsNumeric(filtrpole(0)) Or filtrpole(0) = "" Then
                                                         filtrpole(0) = 0
                                                         filtrpole(1) = "$$$$"
                                                     End If

@@ -33,8 +33,8 @@ Partial Module ModulePublic
             vmSKRYTPOZADI = False
             vmTABLE = Mid(typ, 5)
             ' Paging starts over for the table, as when it is picked in the list.
-            FrmViewHtml.WBMenuDNum.Tag = ""
-            FrmViewHtml.WBMenuDInfo.Tag = ""
+            FrmViewHtml.WBMenuDNum.Tag = Nothing
+            FrmViewHtml.WBMenuDInfo.Tag = Nothing
             vypisDatovehoModelu()
 
         ElseIf LCase(Mid(typ, 1, 7)) = "http://" Then
