@@ -263,9 +263,17 @@ Public Class UlozisteTests
         Assert.Contains("nebyla nalezena", zpravy)
         zpravy = provest(AddressOf okno.BtnUlozisteBrowse.PerformClick, Dialogy.ano)
         Assert.Equal("Složka nebyla nalezena!", zpravy)
-        ' An existing folder goes to the file manager, which this machine lacks: nothing is asked.
-        slozkaUloh(okno)
+        ' An existing folder goes to the file manager (the stand-in, found in the current folder).
+        Dim otevrena As String = slozkaUloh(okno)
+        Dim zaznam As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "explorer.log")
+        File.Delete(zaznam)
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         provest(AddressOf okno.BtnUlozisteBrowse.PerformClick)
+        Dim konec As Date = Now.AddSeconds(20)
+        Do Until File.Exists(zaznam) OrElse Now > konec
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Equal({otevrena}, File.ReadAllLines(zaznam))
     End Sub
 
     <Fact>
