@@ -17,9 +17,6 @@ Public MustInherit Class UiSpravaTest
         For Each soubor In {"vhbeditor.exe", "webmap.exe", "caspol.exe", "vhbeditor.wm3", "vhbeditor.cf3", "napoveda.pdf", "licence.pdf"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor), True)
         Next
-        ' the user32 stand-in beside UI.exe as the test host loaded it (xunit may load a shadow copy)
-        Dim ui = Path.GetDirectoryName(GetType(FrmMain).Assembly.Location)
-        If Not File.Exists(Path.Combine(ui, "libuser32.so")) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libuser32.so"), Path.Combine(ui, "libuser32.so"))
         souborchk = exe & "\kontrola.log"
         souborwm3src = exe & "\vhbeditor.wm3"
         uiadmin = "Y"
