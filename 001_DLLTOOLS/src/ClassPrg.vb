@@ -99,6 +99,14 @@ Public Class ClassPrg
         Return ""
     End Function
 
+    ''' <summary>
+    ''' A filled-in number in a table cell: Mono's IsNumeric also takes an empty or blank text for a
+    ''' number, so the programs test their cells here.
+    ''' </summary>
+    Public Shared Function jeCislo(ByVal hodnota As Object) As Boolean
+        Return hodnota IsNot Nothing AndAlso Not TypeOf hodnota Is Boolean AndAlso Trim(hodnota.ToString()) <> "" AndAlso IsNumeric(hodnota)
+    End Function
+
     Private Shared Function kodVolby(ByVal text As String) As String
         Dim konec As Integer = InStr(text, " - ")
         Return If(konec > 0, Trim(Left(text, konec - 1)), Trim(text))
