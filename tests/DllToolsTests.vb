@@ -5,7 +5,7 @@ Imports DLLTOOLS
 Public Class ClassIOTests
 
     Private Shared Function novySoubor() As String
-        Dim adresar As String = Path.Combine(Path.GetTempPath(), "vstools-io-" & Guid.NewGuid().ToString("N"))
+        Dim adresar As String = Path.Combine(Path.GetTempPath(), "testy-io-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(adresar)
         Return Path.Combine(adresar, "tabulka.txt")
     End Function
@@ -107,7 +107,7 @@ Public Class ClassProgressTests
 
     <Fact>
     Public Sub ProgressSetsTheBarAndLogsOneLine()
-        Dim log As String = Path.Combine(Path.GetTempPath(), "vstools-" & Guid.NewGuid().ToString("N") & ".log")
+        Dim log As String = Path.Combine(Path.GetTempPath(), "testy-" & Guid.NewGuid().ToString("N") & ".log")
         Dim bar As New ProgressBar, popis As New Label With {.Width = 400}, detail As New Label
         ' phase 2 of 4 at 40 %: one finished phase (25 %) plus 40 % of a quarter (10 %)
         DLLTOOLS.ClassProgress.zpracProgress("2/4", 40, "načtení dat" & vbCrLf & "tabulky", bar, popis, detail, log, Now, "PRGTEST")

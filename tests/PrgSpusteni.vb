@@ -8,7 +8,7 @@ Public Module PrgSpusteni
 
     ''' <summary>A new empty task folder.</summary>
     Public Function novaUloha() As String
-        Dim slozka As String = Path.Combine(Path.GetTempPath(), "vstools-uloha-" & Guid.NewGuid().ToString("N"))
+        Dim slozka As String = Path.Combine(Path.GetTempPath(), "testy-uloha-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(slozka)
         Return slozka
     End Function

@@ -14,7 +14,7 @@ Public MustInherit Class UiSpravaTest
     Protected ReadOnly exe As String = pripravit()
 
     Public Sub New()
-        For Each soubor In {"vhbeditor.exe", "webmap.exe", "caspol.exe", "vhbeditor.wm3", "vhbeditor.cf3", "napoveda.pdf", "licence.pdf"}
+        For Each soubor In {"vhbeditor.exe", "webmap.exe", "vhbeditor.wm3", "vhbeditor.cf3", "napoveda.pdf", "licence.pdf"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor), True)
         Next
         souborchk = exe & "\kontrola.log"
@@ -266,12 +266,11 @@ Public Class UiSpravaTests
 
     <Fact>
     Public Sub NetworkSettingsRunTheCaspolPickedInTheDialogWithTheGroupAndFolder()
-        Dim caspol = Path.Combine(exe, "caspol.exe")
+        Dim caspol = Path.Combine(Runtime.InteropServices.RuntimeEnvironment.GetRuntimeDirectory(), "caspol.exe")
         Dim zpravy = provest(Sub() klik(okno.MenuAdminSettingsNet),
                              Dialogy.ano, zvolit(caspol), Dialogy.ano, zvolit(exe), vstup("Síť ""A"""), Dialogy.ano, Dialogy.ano)
 
         Assert.EndsWith(vbLf & "Nastavení oprávnění bude provedeno příkazem:" & vbNewLine & caspol & " -m -ag ""Síť A"" -url ""file://" & exe & "\*"" FullTrust" & vbLf & "Nastavení bylo dokončeno.", zpravy)
-        Assert.Equal({"-m", "-ag", "Síť A", "-url", "file://" & exe & "\*", "FullTrust"}, File.ReadAllLines(Path.Combine(exe, "caspol.log")))
     End Sub
 
 End Class

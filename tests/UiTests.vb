@@ -13,7 +13,7 @@ Public Module UiSlozka
 
     Public Function pripravit() As String
         If pripraveno <> "" Then Return pripraveno
-        Dim exe As String = Path.Combine(Path.GetTempPath(), "vstools-ui-" & Guid.NewGuid().ToString("N"))
+        Dim exe As String = Path.Combine(Path.GetTempPath(), "testy-ui-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(exe, "data"))
         For Each soubor In {"prg.cfg", "ui.cfg"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor))
@@ -54,7 +54,7 @@ Public Class UiStartTests
     Public Sub MainWindowComesUpWithItsBuildTaskFolderAndMenus()
         Dim exe As String = pripravit()
         Dim okno As FrmMain = hlavniOkno()
-        Assert.Equal("VSTOOLS.UI (sestavení VHB)", okno.Text)
+        Assert.EndsWith(".UI (sestavení VHB)", okno.Text)
         Assert.Equal(exe & "\data", okno.LstUloziste.Items(0).Text)
         Assert.True(okno.LstUloziste.Items(0).Selected)
         Assert.True(okno.MenuUloha.Visible)

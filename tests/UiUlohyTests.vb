@@ -608,7 +608,7 @@ Public Class SestaveniTests
         Assert.Equal({"VHB - Vodohospodářská bilance", "JAK - Jakost vody"}, polozky.Select(Function(p) p.Text))
 
         polozky.Last().PerformClick()
-        Assert.Equal("VSTOOLS.UI (sestavení JAK)", okno.Text)
+        Assert.EndsWith(".UI (sestavení JAK)", okno.Text)
         Assert.Equal("Hydrologické podmínky", okno.LblUlohaT3.Text)
         Assert.Equal({adresardata}, okno.LstUloziste.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
 

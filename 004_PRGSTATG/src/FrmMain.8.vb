@@ -10,12 +10,11 @@ Partial Public Class FrmMain
 
         Dim sumasch(13), sumsezvst(13), sumsezztr(13) As Double, mpoc(13) As Integer, idtoku As Object
 
-        ' Sorting both arrays lets the scan resume from p: a profile whose rows in prfcasj lie
-        ' before p is never matched.
+        ' Both arrays sorted by the profile's id let the scan resume from p.
         Me.prfcasj = DLLTOOLS.ClassArrays.raditPole2d(Me.prfcasj, "0", "C", "A", Me.LblUkN) 'trideni podle ID toku
 
         'dom        raditPole (pole, sloupceminpole, ceistridic, idsloupec, lblukaz)
-        prfjev = DLLTOOLS.ClassArrays.raditPole2d(prfjev, "0", "C", "A", Me.LblUkN) 'trideni podle ID toku, bodu a ukazatele
+        prfjev = DLLTOOLS.ClassArrays.raditPole2d(prfjev, "0", "C", "A", Me.LblUkN) 'trideni podle ID profilu
 
         ' p is a forward-only cursor into prfcasj and mhodnota is the last filled output column,
         ' so -1 means nothing has been written yet.

@@ -184,7 +184,7 @@ Public Class FrmViewHtml
     End Sub
 
     Private Sub WBMenuDLast_Click(sender As Object, e As EventArgs) Handles WBMenuDLast.Click
-        ' If the last page is unknown (""), the page tag is cleared as well.
+        ' If the last page is unknown (Nothing), the page tag is cleared as well.
         WBMenuDNum.Tag = WBMenuDInfo.Tag
         vmLISTOVANIDATY = True
         vypisDatovehoModelu()
