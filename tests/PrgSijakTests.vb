@@ -56,6 +56,16 @@ Public Class PrgSijakTests
         Assert.Empty(Directory.GetFiles(slozka, "prfcasjv_tmp.*"))
     End Sub
 
+    <Fact>
+    Public Sub InputsAtTheProfileItselfApartFromThoseToIt()
+        Dim slozka As String = sitBezOdbourani()
+        spustit("PRGSIJAK", slozka, "N", "N", "N", "S", "N", "N", "N", "N")
+        ' LVSTL: the input at A2 only; LVSTX: also the one from A1
+        Assert.Equal(2.592, hodnota(slozka, "prf_casj.txt", "LVSTL", "A2"), 9)
+        Assert.Equal(5.184, hodnota(slozka, "prf_casj.txt", "LVSTX", "A2"), 9)
+        Assert.Equal(0.0, hodnota(slozka, "prf_casj.txt", "LVSTL", "A3"), 9)
+    End Sub
+
     ''' <summary>
     ''' B1 → B2 (reservoir in the profile) → B3 (reservoir above the profile, R), 8,64 km at 0,1 m/s
     ''' (one day) from B1 to B2. A: reach R1 (k 0,5), reservoir VL (K 1, one year: half stays), at

@@ -61,7 +61,7 @@ Public Class PrgStatgTests
                 Next
             Next
         Next
-        Dim slozka As String = uloha(String.Join("|", casy), "prf_jev.txt|PRFJEV_ID;PRFVS_ID|JB;B", "prfjev_hlg.txt|PRFJEV_ID;QA|JB;12,5")
+        Dim slozka As String = uloha(String.Join("|", casy), "prf_jev.txt|PRFJEV_ID;PRFVS_ID;TYP_PVS|JB;B;S", "prfjev_hlg.txt|PRFJEV_ID;QA|JB;12,5")
         Assert.Equal("", statistiky(slozka, "CPQ=Y", "CPQQ=Y"))
         Dim graf() As String = radky(slozka, "graf_prf.txt")
         ' level 95 % of the 15 summer values, between ranks 14 (6) and 15 (5): (i-0.3)/(n+0.4)
@@ -69,6 +69,20 @@ Public Class PrgStatgTests
         Assert.Contains("PQ;B;L;QA;95;95%;12,5;QA", graf)
         ' whole series of B (36 values 1..32), level 5 % between ranks 2 (31) and 3 (30)
         Assert.Contains("PQ;B;R;MQP;5;5%;30,88;Q5%", graf)
+    End Sub
+
+    <Fact>
+    Public Sub HydrologicalValuesOfTheSystemProfileNotOfTheAggregationOne()
+        ' after PRGAGREG the aggregation profile (A) carries the series' id too; 14 values for a curve
+        Dim casy As String = "prfvs_cas.txt|PRFVS_ID;ROK;MESIC;QMNE"
+        For r = 2001 To 2014
+            casy &= "|B;" & r & ";1;1"
+        Next
+        Dim slozka As String = uloha(casy, "prf_jev.txt|PRFJEV_ID;PRFVS_ID;TYP_PVS|JA;B;A|JB;B;S", "prfjev_hlg.txt|PRFJEV_ID;QA;Q30D|JA;0,5;|JB;1,2;3,25")
+        Assert.Equal("", statistiky(slozka, "CPQ=Y", "CPQQ=YNNNNNNNNNNNNY"))
+        Dim graf() As String = radky(slozka, "graf_prf.txt")
+        Assert.Contains("PQ;B;R;QA;50;50%;1,2;QA", graf)
+        Assert.Contains("PQ;B;R;Q30D;50;50%;3,25;Q30D", graf)
     End Sub
 
     <Fact>
@@ -116,6 +130,14 @@ Public Class PrgStatgTests
         Assert.Contains("MVEL;R;R;MVELMAX;2;II;50;", graf)
         ' 4 series values, 4 x 3 levels (no AO, AN), 2 minima, 2 x 3 productions
         Assert.Equal(1 + 4 + 12 + 2 + 6, graf.Length)
+    End Sub
+
+    <Fact>
+    Public Sub NoMonthlyElectricityRowsForASeriesWithoutIt()
+        ' an empty cell is no number (Mono's IsNumeric takes "" for one)
+        Dim slozka As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;EVYR|A;2020;1;|B;2020;1;5")
+        Assert.Equal("", statistiky(slozka, "MVEL=Y"))
+        Assert.Equal({"GRAF;ID;TYPOBD;GRUK;X;XPOPIS;Y;POPIS", "MVEL;B;R;MVELPRUM;1;I;5;", "MVEL;B;R;MVELMIN;1;I;5;", "MVEL;B;R;MVELMAX;1;I;5;"}, radky(slozka, "graf_prf.txt"))
     End Sub
 
     <Fact>

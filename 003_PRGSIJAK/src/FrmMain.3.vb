@@ -58,6 +58,8 @@ Partial Public Class FrmMain
                             prfcasj(8, ii) += prfcasj(8, i) * qprocx / 100
                         ElseIf prfjev(79, i) <> "H" AndAlso prfjev(81, i) = "N" Then
                             prfcasj(8, ii) += vst * qprocx / 100
+                            'vstup látky v profilu samém
+                            If ii = i Then prfcasj(7, ii) += vst * qprocx / 100
                         End If
                         If sumalatky > 0 AndAlso zapiscelkem Then
                             'akumulace vstup jevu

@@ -306,7 +306,11 @@ Partial Public Class FrmMain
                 rnadrz = najitRadek(nadrz, 0, id)
                 rstna = najitRadek(nastna, 0, id)
                 rzana = najitRadek(nazana, 0, id)
-                rjev = najitRadek(prfjev, 1, id)
+                'řádek sledovaného profilu řady (profil agregace nese stejné PRFVS_ID)
+                rjev = -1
+                For k = UBound(prfjev, 2) To 0 Step -1
+                    If prfjev(1, k) = id AndAlso prfjev(13, k) = pvsS Then rjev = k
+                Next
                 If rjev > -1 Then rjev = najitRadek(prfjevhlg, 0, prfjev(0, rjev))
                 koty = New Object() {-1, -1, -1, -1}
                 For k = 0 To UBound(nachar, 2)

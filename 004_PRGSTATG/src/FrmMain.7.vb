@@ -90,7 +90,7 @@ Partial Public Class FrmMain
         Dim zapisvys(7, -1) As Object
 
         For i = 0 To UBound(prfvscas, 2)
-            If IsNumeric(prfvscas(23, i)) Then
+            If DLLTOOLS.ClassPrg.jeCislo(prfvscas(23, i)) Then
                 pocdnyserie = pocdnyserie + 1
                 sumhod = sumhod + prfvscas(23, i)
                 If prfvscas(23, i) < minhod Then minhod = prfvscas(23, i)
