@@ -290,7 +290,7 @@ Partial Public Class FrmMain
             End If
         Next
         For Each seznam In prfnauseku.Values
-            seznam.Sort(Function(a, b) If(prfjev(7, a) = prfjev(7, b), a.CompareTo(b), CDbl(prfjev(7, a)).CompareTo(CDbl(prfjev(7, b)))))
+            seradit(seznam, prfjev, 7)
         Next
         For Each r In prfnauseku.Keys
             Dim seznam = prfnauseku(r)
@@ -335,7 +335,9 @@ Partial Public Class FrmMain
                 Next
             Next
             If Not nenulovy Then Continue For
-            For Each q In {s}.Concat(poToku(s))
+            Dim cesta = poToku(s)
+            cesta.Insert(0, s)
+            For Each q In cesta
                 For k = 0 To nk
                     For m = 0 To nm
                         celkem(k, q, m) += mistni(k, s, m)
@@ -354,8 +356,10 @@ Partial Public Class FrmMain
         If p = -1 Then Return -1
         Dim cesta = poToku(p)
         cesta.Insert(0, p)
-        Dim i = cesta.FindIndex(Function(q) prfjev(13, q) & "" = typ)
-        Return If(i = -1, -1, cesta(i))
+        For Each q In cesta
+            If prfjev(13, q) & "" = typ Then Return q
+        Next
+        Return -1
     End Function
 
     ''' <summary>
@@ -514,6 +518,38 @@ Partial Public Class FrmMain
             If pole(0, i) & "" = id & "" Then Return i
         Next
         Return -1
+    End Function
+
+    ''' <summary>
+    ''' Seřadí čísla řádků tabulky podle číselného sloupce; řádky se stejnou hodnotou zůstanou v pořadí tabulky.
+    ''' </summary>
+    Private Sub seradit(ByVal radky As List(Of Integer), ByVal pole(,) As Object, ByVal sloupec As Integer)
+        Dim klice(1, radky.Count - 1) As Object
+        For k = 0 To radky.Count - 1
+            klice(0, k) = pole(sloupec, radky(k))
+            klice(1, k) = radky(k)
+        Next
+        klice = ClassArrays.raditPole2d(klice, "0;1", "N;N", "A;A", LblUkN)
+        For k = 0 To radky.Count - 1
+            radky(k) = klice(1, k)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Řádky tabulky (bez masky vybrane všechny) po skupinách se stejnou hodnotou sloupce, skupiny
+    ''' v pořadí svých prvních řádků.
+    ''' </summary>
+    Private Function skupiny(ByVal pole(,) As Object, ByVal sloupec As Integer, Optional ByVal vybrane() As Boolean = Nothing) As List(Of List(Of Integer))
+        Dim vysledek As New List(Of List(Of Integer)), indexy As New Dictionary(Of String, Integer)
+        For r = 0 To UBound(pole, 2)
+            If vybrane IsNot Nothing AndAlso Not vybrane(r) Then Continue For
+            If Not indexy.ContainsKey(pole(sloupec, r) & "") Then
+                indexy.Add(pole(sloupec, r) & "", vysledek.Count)
+                vysledek.Add(New List(Of Integer))
+            End If
+            vysledek(indexy(pole(sloupec, r) & "")).Add(r)
+        Next
+        Return vysledek
     End Function
 
     ''' <summary>

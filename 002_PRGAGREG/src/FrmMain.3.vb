@@ -123,14 +123,15 @@ Partial Public Class FrmMain
     End Function
 
     ''' <summary>
-    ''' Nejbližší úsek k bodu v okruhu polomer mezi úseky, které propustí vyhovuje: {řádek utok,
-    ''' poloha na úseku 0 až 1, vzdálenost v m}, nebo Nothing.
+    ''' Nejbližší úsek k bodu v okruhu polomer mezi úseky, které vyhovují profilu p (vyhovujeRozsirene,
+    ''' -1 = všechny) a nejsou na toku jinyTok: {řádek utok, poloha na úseku 0 až 1, vzdálenost v m},
+    ''' nebo Nothing.
     ''' </summary>
-    Private Function najitUsek(ByVal x As Double, ByVal y As Double, ByVal polomer As Double, ByVal vyhovuje As Func(Of Integer, Boolean)) As Object()
+    Private Function najitUsek(ByVal x As Double, ByVal y As Double, ByVal polomer As Double, ByVal p As Integer, Optional ByVal jinyTok As String = Nothing) As Object()
         Dim nalez As Object() = Nothing
         For r = 0 To UBound(utok, 2)
             Dim id = utok(2, r) & ""
-            If Not utokgeom.ContainsKey(id) OrElse Not vyhovuje(r) Then Continue For
+            If Not utokgeom.ContainsKey(id) OrElse (p > -1 AndAlso Not vyhovujeRozsirene(p, r)) OrElse (jinyTok IsNot Nothing AndAlso utok(0, r) & "" = jinyTok) Then Continue For
             Dim obal = utokobal(id)
             If x < obal(0) - polomer Or y < obal(1) - polomer Or x > obal(2) + polomer Or y > obal(3) + polomer Then Continue For
             For k = utokgeom(id)(0) To utokgeom(id)(1) - 1
@@ -193,9 +194,14 @@ Partial Public Class FrmMain
                     Continue For
                 End If
                 Dim delka As Double = tok(4, t)
-                Dim uzly As New List(Of Double) From {0, delka}
-                If soutoky.ContainsKey(tok(0, t)) Then uzly.AddRange(soutoky(tok(0, t)).Where(Function(km) km > 0 And km < delka))
-                uzly = uzly.Distinct().OrderBy(Function(km) km).ToList()
+                Dim uzly As New List(Of Double) From {0}
+                If delka <> 0 Then uzly.Add(delka)
+                If soutoky.ContainsKey(tok(0, t)) Then
+                    For Each km In soutoky(tok(0, t))
+                        If km > 0 And km < delka And Not uzly.Contains(km) Then uzly.Add(km)
+                    Next
+                End If
+                uzly.Sort()
                 For n = 1 To uzly.Count - 1
                     nove.Add({tok(0, t), tok(1, t), uzly(n), uzly(n - 1), ""})
                 Next
@@ -203,14 +209,22 @@ Partial Public Class FrmMain
         Else
             ' hrubé úseky: po sobě jdoucí jemné úseky toku mezi soutoky
             nacist(utokjh, souborutokjh, "UTOK_JH")
-            Dim potoku = Enumerable.Range(0, UBound(utokjh, 2) + 1).Where(Function(r) cislo(utokjh(4, r)) And cislo(utokjh(5, r))).GroupBy(Function(r) utokjh(0, r) & "")
-            For Each skupina In potoku
-                Dim jemne = skupina.OrderBy(Function(r) CDbl(utokjh(5, r))).ToList()
-                Dim zacatek = 0
+            Dim platne(UBound(utokjh, 2)) As Boolean
+            For r = 0 To UBound(utokjh, 2)
+                platne(r) = cislo(utokjh(4, r)) And cislo(utokjh(5, r))
+            Next
+            For Each jemne In skupiny(utokjh, 0, platne)
+                seradit(jemne, utokjh, 5)
+                Dim tokid = utokjh(0, jemne(0)) & "", zacatek = 0
                 For k = 0 To jemne.Count - 1
-                    Dim km As Double = utokjh(4, jemne(k))
-                    If k = jemne.Count - 1 OrElse (soutoky.ContainsKey(skupina.Key) AndAlso soutoky(skupina.Key).Exists(Function(s) Math.Abs(s - km) < 0.0005)) Then
-                        nove.Add({skupina.Key, utokjh(1, jemne(k)), km, utokjh(5, jemne(zacatek)), utokjh(21, jemne(zacatek))})
+                    Dim km As Double = utokjh(4, jemne(k)), hranice = k = jemne.Count - 1
+                    If soutoky.ContainsKey(tokid) Then
+                        For Each s In soutoky(tokid)
+                            If Math.Abs(s - km) < 0.0005 Then hranice = True
+                        Next
+                    End If
+                    If hranice Then
+                        nove.Add({tokid, utokjh(1, jemne(k)), km, utokjh(5, jemne(zacatek)), utokjh(21, jemne(zacatek))})
                         zacatek = k + 1
                     End If
                 Next
@@ -244,15 +258,21 @@ Partial Public Class FrmMain
         Dim pole(sirka, toky.Count - 1) As Object
         For t = 0 To toky.Count - 1
             Dim tokid = toky(t)
-            Dim useky = Enumerable.Range(0, UBound(utok, 2) + 1).Where(Function(r) utok(0, r) & "" = tokid AndAlso cislo(utok(5, r))).OrderBy(Function(r) CDbl(utok(5, r))).ToList()
+            Dim useky As New List(Of Integer), delka As Double = Double.MinValue
+            For r = 0 To UBound(utok, 2)
+                If utok(0, r) & "" <> tokid OrElse Not cislo(utok(5, r)) Then Continue For
+                useky.Add(r)
+                delka = Math.Max(delka, If(cislo(utok(4, r)), CDbl(utok(4, r)), 0))
+            Next
+            seradit(useky, utok, 5)
             pole(0, t) = tokid
-            pole(1, t) = utok(1, Enumerable.Range(0, UBound(utok, 2) + 1).First(Function(r) utok(0, r) & "" = tokid))
+            pole(1, t) = utok(1, radekTabulky(utok, tokid))
             If useky.Count = 0 Then Continue For
-            pole(4, t) = useky.Max(Function(r) If(cislo(utok(4, r)), CDbl(utok(4, r)), 0))
+            pole(4, t) = delka
             ' recipient: úsek jiného toku u dolního styčníku nejnižšího úseku
             Dim konec = If(utokgeom.ContainsKey(utok(2, useky(0)) & ""), bodNaUseku(utok(2, useky(0)), 1), Nothing)
             If konec Is Nothing Then Continue For
-            Dim nalez = najitUsek(konec(0), konec(1), tolerancexy, Function(r) utok(0, r) & "" <> tokid)
+            Dim nalez = najitUsek(konec(0), konec(1), tolerancexy, -1, tokid)
             If nalez IsNot Nothing Then
                 pole(2, t) = utok(0, nalez(0))
                 pole(3, t) = Math.Round(utok(4, nalez(0)) - nalez(1) * delkaUseku(nalez(0)), 3)
@@ -290,17 +310,34 @@ Partial Public Class FrmMain
     End Function
 
     ''' <summary>
+    ''' Úseky ze seznamu kromě úseku krome, jejichž styčník konec (0 horní, 1 dolní) je v bodě bod.
+    ''' </summary>
+    Private Function navazujici(ByVal useky As List(Of Integer), ByVal bod() As Double, ByVal konec As Integer, ByVal krome As Integer) As List(Of Integer)
+        Dim vysledek As New List(Of Integer)
+        For Each q In useky
+            If q <> krome AndAlso shodnyBod(bodNaUseku(utok(2, q), konec), bod) Then vysledek.Add(q)
+        Next
+        Return vysledek
+    End Function
+
+    ''' <summary>
     ''' Km styčníků z délek linií: od dolního úseku toku (úsek, jehož dolní styčník není horním
     ''' styčníkem jiného úseku toku) proti toku; Y od km 0, F od km dolního styčníku dolního úseku.
     ''' </summary>
     Private Sub kmStycniku()
         nacist(utok, souborutok, "UTOK")
         nacistGeometrii()
-        For Each skupina In Enumerable.Range(0, UBound(utok, 2) + 1).GroupBy(Function(r) utok(0, r) & "")
-            Dim useky = skupina.Where(Function(r) utokgeom.ContainsKey(utok(2, r) & "")).ToList()
-            Dim dolni = useky.Where(Function(r) Not useky.Exists(Function(q) q <> r AndAlso shodnyBod(bodNaUseku(utok(2, r), 1), bodNaUseku(utok(2, q), 0)))).ToList()
+        For Each skupina In skupiny(utok, 0)
+            Dim tokid = utok(0, skupina(0)) & ""
+            Dim useky As New List(Of Integer), dolni As New List(Of Integer)
+            For Each r In skupina
+                If utokgeom.ContainsKey(utok(2, r) & "") Then useky.Add(r)
+            Next
+            For Each r In useky
+                If navazujici(useky, bodNaUseku(utok(2, r), 1), 0, r).Count = 0 Then dolni.Add(r)
+            Next
             If dolni.Count <> 1 Then
-                upozorneni("tok " & skupina.Key & " nemá jeden dolní úsek s geometrií, km styčníků se pro něj nepočítají!")
+                upozorneni("tok " & tokid & " nemá jeden dolní úsek s geometrií, km styčníků se pro něj nepočítají!")
                 Continue For
             End If
             Dim km As Double = If(paramstkm = "F" AndAlso cislo(utok(5, dolni(0))), utok(5, dolni(0)), 0)
@@ -311,11 +348,11 @@ Partial Public Class FrmMain
                 utok(4, r0) = Math.Round(km, 3)
                 hotove += 1
                 Dim horni = bodNaUseku(utok(2, r0), 0)
-                Dim dalsi = useky.Where(Function(q) shodnyBod(bodNaUseku(utok(2, q), 1), horni)).ToList()
+                Dim dalsi = navazujici(useky, horni, 1, -1)
                 If dalsi.Count <> 1 Or hotove >= useky.Count Then Exit Do
                 r0 = dalsi(0)
             Loop
-            If hotove < skupina.Count() Then upozorneni("tok " & skupina.Key & ": km styčníků určeny jen pro " & hotove & " z " & skupina.Count() & " úseků (větvení nebo chybějící geometrie)!")
+            If hotove < skupina.Count Then upozorneni("tok " & tokid & ": km styčníků určeny jen pro " & hotove & " z " & skupina.Count & " úseků (větvení nebo chybějící geometrie)!")
         Next
         zmenit("UTOK")
     End Sub

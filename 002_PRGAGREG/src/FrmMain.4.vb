@@ -24,8 +24,7 @@ Partial Public Class FrmMain
         nacistGeometrii()
         For p = 0 To UBound(prfjev, 2)
             If (paramxy = "F" And prfjev(6, p) & "" <> "") OrElse Not (cislo(prfjev(11, p)) And cislo(prfjev(12, p))) Then Continue For
-            Dim pp = p
-            Dim nalez = najitUsek(prfjev(11, p), prfjev(12, p), paramxybuffer, Function(r) vyhovujeRozsirene(pp, r))
+            Dim nalez = najitUsek(prfjev(11, p), prfjev(12, p), paramxybuffer, p)
             If nalez Is Nothing Then
                 upozorneni("profil " & prfjev(0, p) & " leží dál než " & paramxybuffer & " m od úseků toků, jeho poloha se neurčí!")
                 Continue For
@@ -266,15 +265,19 @@ Partial Public Class FrmMain
         Next
         ' úseky po toku: úsek až po všech, které do něj ústí
         Dim plo(n) As Double, dlk(n) As Double
-        Dim fronta As New Queue(Of Integer)(Enumerable.Range(0, n + 1).Where(Function(r) zbyva(r) = 0))
+        Dim fronta As New Queue(Of Integer)
+        For r = 0 To n
+            If zbyva(r) = 0 Then fronta.Enqueue(r)
+        Next
         Do While fronta.Count > 0
             Dim r = fronta.Dequeue()
             If paramkm2 = "X" AndAlso utok(3, r) & "" = anoneAno AndAlso cislo(utok(13, r)) AndAlso cislo(utok(14, r)) Then
                 plo(r) = utok(13, r)
                 dlk(r) = utok(14, r)
             Else
-                plo(r) = vlastni(r) + utokpritoky(r).Sum(Function(u) plo(u))
-                dlk(r) = Math.Max(delkaUseku(r), utokpritoky(r).Select(Function(u) dlk(u) + (1 - utokvtok(u)) * delkaUseku(r)).DefaultIfEmpty(0).Max())
+                Dim povodi = povodiVPoloze(r, 1, vlastni, plo, dlk)
+                plo(r) = povodi(0)
+                dlk(r) = povodi(1)
             End If
             If utokdolni(r) > -1 Then
                 zbyva(utokdolni(r)) -= 1
@@ -291,14 +294,27 @@ Partial Public Class FrmMain
             Dim r = utokidx(prfjev(6, p))
             Dim c As Double = prfjev(7, p)
             If paramkm2 = "X" And utok(3, r) & "" = anoneAno Then Continue For
-            Dim nad = utokpritoky(r).Where(Function(u) utokvtok(u) <= c + 0.000001).ToList()
-            Dim ploprf As Double = nad.Sum(Function(u) plo(u)) + c * vlastni(r)
-            Dim dlkprf As Double = Math.Max(c * delkaUseku(r), nad.Select(Function(u) dlk(u) + (c - utokvtok(u)) * delkaUseku(r)).DefaultIfEmpty(0).Max())
-            If paramkm2 <> "F" Or Not cislo(prfjev(22, p)) Then prfjev(22, p) = Math.Round(ploprf, 3)
-            If paramkm2 <> "F" Or Not cislo(prfjev(23, p)) Then prfjev(23, p) = Math.Round(dlkprf, 3)
+            Dim povodi = povodiVPoloze(r, c, vlastni, plo, dlk)
+            If paramkm2 <> "F" Or Not cislo(prfjev(22, p)) Then prfjev(22, p) = Math.Round(povodi(0), 3)
+            If paramkm2 <> "F" Or Not cislo(prfjev(23, p)) Then prfjev(23, p) = Math.Round(povodi(1), 3)
         Next
         zmenit("UTOK")
         zmenit("PRF_JEV")
     End Sub
+
+    ''' <summary>
+    ''' Plocha povodí a délka toku v poloze c úseku r (1 = dolní styčník) z ploch plo a délek dlk
+    ''' úseků, které do něj ústí nad polohou: {plocha, délka}.
+    ''' </summary>
+    Private Function povodiVPoloze(ByVal r As Integer, ByVal c As Double, ByVal vlastni() As Double, ByVal plo() As Double, ByVal dlk() As Double) As Double()
+        Dim plocha As Double = 0, delka As Double = c * delkaUseku(r), nad = 0
+        For Each u In utokpritoky(r)
+            If utokvtok(u) > c + 0.000001 Then Continue For
+            plocha += plo(u)
+            delka = Math.Max(delka, dlk(u) + (c - utokvtok(u)) * delkaUseku(r))
+            nad += 1
+        Next
+        Return {plocha + c * vlastni(r), If(nad = 0, Math.Max(delka, 0), delka)}
+    End Function
 
 End Class

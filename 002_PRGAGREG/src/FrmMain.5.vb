@@ -47,7 +47,10 @@ Partial Public Class FrmMain
         For i = 0 To UBound(radaqm, 2)
             rady.Add(radaqm(0, i) & "")
         Next
-        Dim profilyqm = Enumerable.Range(0, UBound(prfjev, 2) + 1).Where(Function(p) rady.Contains(prfjev(0, p) & "") And prfjev(26, p) & "" <> prfqmpR).ToList()
+        Dim profilyqm As New List(Of Integer)
+        For p = 0 To UBound(prfjev, 2)
+            If rady.Contains(prfjev(0, p) & "") And prfjev(26, p) & "" <> prfqmpR Then profilyqm.Add(p)
+        Next
         If paramq = "U" Or paramq = "V" Then
             nacist(utok, souborutok, "UTOK")
             For r = 0 To UBound(utok, 2)
@@ -151,16 +154,19 @@ Partial Public Class FrmMain
             useky.Add(utok(2, r) & "")
             odkazy.Add(utok(15, r) & "")
         Next
-        Dim ponechat = Enumerable.Range(0, UBound(prfjev, 2) + 1).Where(Function(p) useky.Contains(prfjev(6, p) & "")).ToList()
         If paramprftrim = "Q" Then
-            For Each p In ponechat
-                odkazy.Add(prfjev(24, p) & "")
+            For p = 0 To UBound(prfjev, 2)
+                If useky.Contains(prfjev(6, p) & "") Then odkazy.Add(prfjev(24, p) & "")
             Next
-            ponechat = Enumerable.Range(0, UBound(prfjev, 2) + 1).Where(Function(p) useky.Contains(prfjev(6, p) & "") Or odkazy.Contains(prfjev(0, p) & "")).ToList()
         End If
         Dim radky As New List(Of Object())
-        For Each p In ponechat
-            radky.Add(Enumerable.Range(0, UBound(prfjev, 1) + 1).Select(Function(c) prfjev(c, p)).ToArray())
+        For p = 0 To UBound(prfjev, 2)
+            If Not (useky.Contains(prfjev(6, p) & "") Or (paramprftrim = "Q" And odkazy.Contains(prfjev(0, p) & ""))) Then Continue For
+            Dim radek(UBound(prfjev, 1)) As Object
+            For c = 0 To UBound(prfjev, 1)
+                radek(c) = prfjev(c, p)
+            Next
+            radky.Add(radek)
         Next
         logtext = ClassProgress.zpracProgress(startproc, ProgressUk.Value, "odstraněno profilů mimo oblast: " & UBound(prfjev, 2) + 1 - radky.Count, Nothing, Nothing, Nothing, souborlog, starttime, prgname)
         prfjev = poleRadku(radky, UBound(prfjev, 1))
@@ -180,9 +186,17 @@ Partial Public Class FrmMain
                 nad(q) += 1
             Next
         Next
-        Dim poradi = Enumerable.Range(0, np + 1).Where(Function(p) prfzaver(p) >= 0).OrderBy(Function(p) nad(p)).ThenBy(Function(p) p).ToList()
+        Dim poradi(1, np) As Object
         For p = 0 To np
-            prfjev(14, p) = If(poradi.Contains(p), Format(poradi.IndexOf(p) + 1, "00000"), "")
+            poradi(0, p) = nad(p)
+            poradi(1, p) = p
+        Next
+        poradi = ClassArrays.raditPole2d(poradi, "0;1", "N;N", "A;A", LblUkN)
+        Dim n = 0
+        For k = 0 To np
+            Dim p As Integer = poradi(1, k)
+            If prfzaver(p) >= 0 Then n += 1
+            prfjev(14, p) = If(prfzaver(p) >= 0, Format(n, "00000"), "")
         Next
         zmenit("PRF_JEV")
     End Sub
@@ -210,8 +224,10 @@ Partial Public Class FrmMain
         Dim pocnad(np) As Integer
         For p = 0 To np
             Dim n = prfdolni(p), s = profilPoToku(prfdolni(p), dvsS), dolni = poToku(p)
-            Dim x = dolni.FindIndex(Function(q) nadrze.ContainsKey(q))
-            If x > -1 Then x = dolni(x)
+            Dim x = -1
+            For Each q In dolni
+                If x = -1 AndAlso nadrze.ContainsKey(q) Then x = q
+            Next
             prfjev(29, p) = If(n > -1, prfjev(0, n), "")
             If prfjev(13, p) & "" <> dvsS Then prfjev(1, p) = If(s > -1, prfjev(1, s), "")
             prfjev(30, p) = If(s > -1, prfjev(1, s), "")
@@ -262,7 +278,7 @@ Partial Public Class FrmMain
                 radky.Add({vymezuzH & "_" & utok(2, r), If(p > -1, prfjev(0, p), ""), utok(2, r), vymezuzH})
             End If
             If utokdolni(r) = -1 And cislo(utok(4, r)) Then
-                Dim p = If(prfnauseku.ContainsKey(r), prfnauseku(r).Last(), -1)
+                Dim p = If(prfnauseku.ContainsKey(r), prfnauseku(r)(prfnauseku(r).Count - 1), -1)
                 radky.Add({vymezuzD & "_" & utok(2, r), If(p > -1, prfjev(0, p), ""), utok(2, r), vymezuzD})
             End If
         Next

@@ -376,7 +376,9 @@ Partial Public Class FrmMain
                 Continue For
             End If
             'opatření na úseku toku snižuje vstupy do úseku o svou účinnost
-            For Each o In radkySkupiny(opatreniuseku, prfjev(6, k), uk).Concat(radkySkupiny(opatreniuseku, prfjev(6, k), ""))
+            Dim opatreni As New List(Of Integer)(radkySkupiny(opatreniuseku, prfjev(6, k), uk))
+            opatreni.AddRange(radkySkupiny(opatreniuseku, prfjev(6, k), ""))
+            For Each o In opatreni
                 If IsNumeric(opautok(4, o)) Then
                     For m As Integer = 1 To 12
                         jakvstdatu(m, r) = jakvstdatu(m, r) * (1 - opautok(4, o) / 100)

@@ -42,18 +42,17 @@ Partial Public Class FrmMain
             Dim zasoba As List(Of Double) = hodnotyRady(skupina, 9)
             If rnadrz > -1 AndAlso zasoba.Count > 0 Then
                 Dim zo As Double = nadrz(4, rnadrz)
-                u = useky(zasoba.Select(Function(z) z <= 0).ToList())
+                u = useky(vPasmu(zasoba, zo, 1))
                 pridatStat(statMZASPORMES, id, temaNADS, nazvy(9), u(0))
                 pridatStat(statMZASPORMESP, id, temaNADS, nazvy(9), Math.Round(100 * u(0) / zasoba.Count, 3))
                 pridatStat(statMZASPORPOC, id, temaNADS, nazvy(9), u(1))
                 If Mid(paramzbsp, 1, 1) = "Y" Then
-                    pridatStat(statMZASOBMMIN, id, temaNADS, nazvy(9), zasoba.Min())
-                    pridatStat(statMZASOBMMINCELK, id, temaNADS, nazvy(9), Math.Round(100 * zasoba.Min() / zo, 3))
+                    pridatStat(statMZASOBMMIN, id, temaNADS, nazvy(9), souhrn(zasoba)(1))
+                    pridatStat(statMZASOBMMINCELK, id, temaNADS, nazvy(9), Math.Round(100 * souhrn(zasoba)(1) / zo, 3))
                 End If
                 If Mid(paramzbsp, 2, 1) = "Y" Then pridatStat(statMZASPORDLK, id, temaNADS, nazvy(9), u(2))
                 For s = 0 To 2
-                    Dim stav As Integer = s
-                    u = useky(zasoba.Select(Function(z) If(z <= 0, 1, If(z >= zo, 2, 0)) = stav).ToList())
+                    u = useky(vPasmu(zasoba, zo, s))
                     pridatStat(statkpoc(s), id, temaNADS, stavy(s), u(0))
                     pridatStat(statkproc(s), id, temaNADS, stavy(s), Math.Round(100 * u(0) / zasoba.Count, 3))
                     pridatStat(statspoc(s), id, temaNADS, stavy(s), u(1))
@@ -76,9 +75,10 @@ Partial Public Class FrmMain
                 Dim rada As List(Of Double) = hodnotyRady(skupina, j + 5)
                 If rada.Count = 0 Then Continue For
                 Dim id As Object = prfvscas(0, skupina(0))
-                pridatStat(typhodnAVG, id, temaOST, grukCVSarr(j), Math.Round(rada.Average(), 3))
-                pridatStat(typhodnMAX, id, temaOST, grukCVSarr(j), rada.Max())
-                pridatStat(typhodnMIN, id, temaOST, grukCVSarr(j), rada.Min())
+                Dim sr() As Double = souhrn(rada)
+                pridatStat(typhodnAVG, id, temaOST, grukCVSarr(j), Math.Round(sr(0) / rada.Count, 3))
+                pridatStat(typhodnMAX, id, temaOST, grukCVSarr(j), sr(2))
+                pridatStat(typhodnMIN, id, temaOST, grukCVSarr(j), sr(1))
                 For k = 0 To 4
                     pridatStat(typy(k), id, temaOST, grukCVSarr(j), kvantil(rada, procenta(k)))
                 Next
@@ -100,25 +100,26 @@ Partial Public Class FrmMain
             Dim id As Object = prfvscas(0, skupina(0))
             For k = 0 To 3
                 Dim rada As List(Of Double) = hodnotyRady(skupina, sloupce(k))
-                If rada.Count > 0 Then pridatStat(prumery(k), id, temaQ, nazvy(sloupce(k)), Math.Round(rada.Average(), 3))
+                If rada.Count > 0 Then pridatStat(prumery(k), id, temaQ, nazvy(sloupce(k)), Math.Round(souhrn(rada)(0) / rada.Count, 3))
             Next
             Dim zasoba As List(Of Double) = hodnotyRady(skupina, 9)
             If zasoba.Count > 0 Then
-                pridatStat(statMZASP, id, temaNADS, nazvy(9), zasoba.First())
-                pridatStat(statMZASK, id, temaNADS, nazvy(9), zasoba.Last())
-                pridatStat(statMZASR, id, temaNADS, nazvy(9), Math.Round(zasoba.Last() - zasoba.First(), 3))
+                pridatStat(statMZASP, id, temaNADS, nazvy(9), zasoba(0))
+                pridatStat(statMZASK, id, temaNADS, nazvy(9), zasoba(zasoba.Count - 1))
+                pridatStat(statMZASR, id, temaNADS, nazvy(9), Math.Round(zasoba(zasoba.Count - 1) - zasoba(0), 3))
             End If
             Dim koty As List(Of Double) = hodnotyRady(skupina, 25)
             If koty.Count > 0 Then
-                pridatStat(statKTAMAX, id, temaNAD, nazvy(25), koty.Max())
-                pridatStat(statKTAMIN, id, temaNAD, nazvy(25), koty.Min())
+                pridatStat(statKTAMAX, id, temaNAD, nazvy(25), souhrn(koty)(2))
+                pridatStat(statKTAMIN, id, temaNAD, nazvy(25), souhrn(koty)(1))
             End If
             Dim energie As List(Of Double) = hodnotyRady(skupina, 23)
             If energie.Count > 0 Then
-                pridatStat(statEVYRCELK, id, temaEVYR, nazvy(23), Math.Round(energie.Sum(), 3))
-                pridatStat(statEVYRPORKPOC, id, temaEVYR, nazvy(23), energie.Where(Function(e) e <= 0).Count())
-                pridatStat(statEVYRMIN, id, temaEVYR, nazvy(23), energie.Min())
-                pridatStat(statEVYRMAX, id, temaEVYR, nazvy(23), energie.Max())
+                Dim sr() As Double = souhrn(energie)
+                pridatStat(statEVYRCELK, id, temaEVYR, nazvy(23), Math.Round(sr(0), 3))
+                pridatStat(statEVYRPORKPOC, id, temaEVYR, nazvy(23), useky(vPasmu(energie, 0, 1))(0))
+                pridatStat(statEVYRMIN, id, temaEVYR, nazvy(23), sr(1))
+                pridatStat(statEVYRMAX, id, temaEVYR, nazvy(23), sr(2))
             End If
         Next
     End Sub
@@ -139,7 +140,7 @@ Partial Public Class FrmMain
             For k = 0 To 1
                 For r = 0 To UBound(grafypq, 2)
                     If grafypq(1, r) = id AndAlso grafypq(2, r) = typobdR AndAlso grafypq(3, r) = cary(k) AndAlso grafypq(4, r) = 95 Then
-                        pridatStat(rezervy(k), id, temaREZ, cary(k), Math.Round(grafypq(6, r) - If(pozadavek.Count > 0, pozadavek.Average(), 0), 3))
+                        pridatStat(rezervy(k), id, temaREZ, cary(k), Math.Round(grafypq(6, r) - If(pozadavek.Count > 0, souhrn(pozadavek)(0) / pozadavek.Count, 0), 3))
                         Exit For
                     End If
                 Next
@@ -254,7 +255,11 @@ Partial Public Class FrmMain
         Dim vysledek As New List(Of Integer())
         Dim zac As Integer = 0
         For kon = 0 To UBound(pole, 2)
-            If kon < UBound(pole, 2) AndAlso sloupce.All(Function(s) pole(s, kon + 1) = pole(s, kon)) Then Continue For
+            Dim stejne As Boolean = kon < UBound(pole, 2)
+            For Each s In sloupce
+                If stejne AndAlso pole(s, kon + 1) <> pole(s, kon) Then stejne = False
+            Next
+            If stejne Then Continue For
             vysledek.Add({zac, kon})
             zac = kon + 1
         Next
@@ -270,6 +275,30 @@ Partial Public Class FrmMain
             If CStr(prfvscas(sloupec, i)) <> "" Then rada.Add(prfvscas(sloupec, i))
         Next
         Return rada
+    End Function
+
+    ''' <summary>
+    ''' Součet, nejmenší a největší hodnota neprázdné řady.
+    ''' </summary>
+    Private Function souhrn(ByVal rada As List(Of Double)) As Double()
+        Dim vysledek() As Double = {0, rada(0), rada(0)}
+        For Each h In rada
+            vysledek(0) += h
+            If h < vysledek(1) Then vysledek(1) = h
+            If h > vysledek(2) Then vysledek(2) = h
+        Next
+        Return vysledek
+    End Function
+
+    ''' <summary>
+    ''' Kroky řady, ve kterých je hodnota v pásmu stav: 1 nejvýše 0, 2 aspoň zo, 0 mezi nimi.
+    ''' </summary>
+    Private Function vPasmu(ByVal rada As List(Of Double), ByVal zo As Double, ByVal stav As Integer) As List(Of Boolean)
+        Dim kroky As New List(Of Boolean)
+        For Each z In rada
+            kroky.Add(If(z <= 0, 1, If(z >= zo, 2, 0)) = stav)
+        Next
+        Return kroky
     End Function
 
     ''' <summary>

@@ -161,7 +161,11 @@ Partial Public Class FrmConfig
                     Next
                     ' The rows are walked from a copy of the list: Mono's collection may not grow
                     ' while it is walked.
-                    For Each dgr As DataGridViewRow In dg.Rows.Cast(Of DataGridViewRow).ToList()
+                    Dim radky As New List(Of DataGridViewRow)
+                    For Each dgr As DataGridViewRow In dg.Rows
+                        radky.Add(dgr)
+                    Next
+                    For Each dgr As DataGridViewRow In radky
                         For Each dgc As DataGridViewCell In dgr.Cells
                             If dgc.GetType = GetType(DataGridViewComboBoxCell) AndAlso dg.Columns(dgc.ColumnIndex).HeaderText = "Sestavení" AndAlso Not dgc.Value Is Nothing AndAlso dgc.Value.ToString.ToUpper = sest.ToUpper Then
                                 ' Each matching row is duplicated with all its cell values, then

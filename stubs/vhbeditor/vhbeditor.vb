@@ -8,7 +8,11 @@ Module Vhbeditor
 
     Sub Main(argumenty() As String)
         Threading.Thread.Sleep(2000)
-        If Not argumenty.Any(Function(a) String.Equals(a, "mode=check", StringComparison.OrdinalIgnoreCase)) Then Exit Sub
+        Dim kontrola As Boolean = False
+        For Each a In argumenty
+            If String.Equals(a, "mode=check", StringComparison.OrdinalIgnoreCase) Then kontrola = True
+        Next
+        If Not kontrola Then Exit Sub
         Dim protokol As New Text.StringBuilder
         protokol.AppendLine("Kontrola dat úlohy: " & String.Join(" ", argumenty))
         For Each a In argumenty

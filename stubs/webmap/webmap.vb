@@ -5,10 +5,10 @@
 ' UI waits for that window (WaitForInputIdle) of a program that must still be running.
 Module Webmap
 
-    Sub Main()
+    Sub Main(argumenty() As String)
         Threading.Thread.Sleep(2000)
         ' The project path is the whole argument text; it may hold spaces.
-        Dim projekt As String = String.Join(" ", Environment.GetCommandLineArgs().Skip(1)).Trim(""""c)
+        Dim projekt As String = String.Join(" ", argumenty).Trim(""""c)
         If IO.File.Exists(projekt) Then IO.File.AppendAllText(projekt, "// uloženo " & Now.ToString("s") & vbCrLf)
     End Sub
 
