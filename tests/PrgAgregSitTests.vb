@@ -227,7 +227,7 @@ Public Class PrgAgregSitTests
     Public Sub UtokJHFlagsTheReachesWithoutACounterpart(ByVal volba As String, ByVal tabulka As String, ByVal usek As String, ByVal priznak As String)
         ' U3/J3 lose their PREVOD row; AD fills only empty flags, and J1a's N stays
         Dim u As String = ulohaZeVzoru("VHB")
-        File.WriteAllLines(Path.Combine(u, "prevod.txt"), File.ReadAllLines(Path.Combine(u, "prevod.txt")).Where(Function(r) Not r.StartsWith("U3;")))
+        File.WriteAllLines(Path.Combine(u, "prevod.txt"), Filter(File.ReadAllLines(Path.Combine(u, "prevod.txt")), "U3;", False))
         nastavit(u, "utok_jh.txt", "EX_JH", "N", "T1", "Hlavní potok", "J1a")
         agregace(u, "UtokJH:" & volba)
         Dim tok As String = If(usek.EndsWith("3"), "T2", "T1"), nazev As String = If(tok = "T2", "Přítok", "Hlavní potok")

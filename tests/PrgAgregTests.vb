@@ -25,7 +25,10 @@ Public Class PrgAgregTests
 
     ''' <summary>The index of the first row of a table whose leading columns are the key, -1 if none.</summary>
     Private Shared Function radek(ByVal radky() As String, ByVal klic() As String) As Integer
-        Return Array.FindIndex(radky, 1, Function(x) klic.Select(Function(k, j) Split(x, ";")(j) = k).All(Function(b) b))
+        For r = 1 To UBound(radky)
+            If (radky(r) & ";").StartsWith(String.Join(";", klic) & ";", StringComparison.Ordinal) Then Return r
+        Next
+        Return -1
     End Function
 
     Friend Shared Function hodnota(ByVal uloha As String, ByVal soubor As String, ByVal sloupec As String, ByVal ParamArray klic() As String) As String
@@ -169,7 +172,11 @@ Public Class PrgAgregTests
                                              parametry.TxtData.Text = uloha
                                              parametry.SpustitToolStripMenuItem.PerformClick()
                                          End If
-                                         For Each dialog In Application.OpenForms.OfType(Of DLLTOOLS.FrmMsgBox)().ToList()
+                                         Dim otazky As New List(Of Form)
+                                         For Each f As Form In Application.OpenForms
+                                             If TypeOf f Is DLLTOOLS.FrmMsgBox Then otazky.Add(f)
+                                         Next
+                                         For Each dialog In otazky
                                              otazek += 1
                                              CType(dialog.Controls.Find("BtnYes", True)(0), Button).PerformClick()
                                          Next

@@ -16,10 +16,12 @@ Public Class PrgSijakTests
     ''' <summary>The value of a column in the row of a profile that holds the other values (indicator, month).</summary>
     Private Shared Function hodnota(ByVal slozka As String, ByVal soubor As String, ByVal sloupec As String, ByVal profil As String, ByVal ParamArray dalsi() As String) As Double
         Dim radky() As String = File.ReadAllLines(Path.Combine(slozka, soubor))
-        Dim hlavicka As List(Of String) = radky(0).Split(";"c).ToList()
-        For Each radek In radky.Skip(1)
-            Dim pole() As String = radek.Split(";"c)
-            If pole(0) = profil AndAlso dalsi.All(Function(h) pole.Contains(h)) Then Return Double.Parse(pole(hlavicka.IndexOf(sloupec)), New CultureInfo("cs-CZ"))
+        For r = 1 To UBound(radky)
+            Dim pole() As String = radky(r).Split(";"c), shoda As Boolean = pole(0) = profil
+            For Each h In dalsi
+                If Array.IndexOf(pole, h) = -1 Then shoda = False
+            Next
+            If shoda Then Return Double.Parse(pole(Array.IndexOf(radky(0).Split(";"c), sloupec)), New CultureInfo("cs-CZ"))
         Next
         Throw New Exception(soubor & ": no row for " & profil & " " & String.Join(" ", dalsi))
     End Function
@@ -111,7 +113,10 @@ Public Class PrgSijakTests
         Dim volby As New Timer With {.Interval = 20}, odpoved As New Timer With {.Interval = 20}
         AddHandler volby.Tick,
             Sub()
-                Dim parametry As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "FrmParams" AndAlso f.Visible)
+                Dim parametry As Form = Nothing
+                For Each f As Form In Application.OpenForms
+                    If f.Name = "FrmParams" AndAlso f.Visible Then parametry = f
+                Next
                 If parametry IsNot Nothing Then
                     parametry.Controls.Find("TxtData", True)(0).Text = slozka
                     CType(parametry.Controls.Find("ChkQV", True)(0), CheckBox).Checked = False
@@ -125,7 +130,10 @@ Public Class PrgSijakTests
             End Sub
         AddHandler odpoved.Tick,
             Sub()
-                Dim otazka As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f Is DLLTOOLS.FrmMsgBox AndAlso f.Visible)
+                Dim otazka As Form = Nothing
+                For Each f As Form In Application.OpenForms
+                    If TypeOf f Is DLLTOOLS.FrmMsgBox AndAlso f.Visible Then otazka = f
+                Next
                 If otazka IsNot Nothing Then
                     odpoved.Stop()
                     CType(otazka.Controls.Find("BtnYes", True)(0), Button).PerformClick()

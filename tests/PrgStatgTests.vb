@@ -10,13 +10,14 @@ Public Class PrgStatgTests
 
     Private Shared ReadOnly nazvyVoleb() As String = {"ZBS", "ZBSP", "CPQ", "CPQQ", "HZP", "HKH", "PPH", "PPHN", "CRAM", "CRAMA", "OV", "PPOOV",
         "STATS", "STATY", "RQP", "JakVSJ", "JakCRJ", "JakPPJ", "JakCRJA", "JakVZO", "CRHN", "NOVN", "MVEL", "CRAMD", "GfUDat"}
+    Private Const mesice As String = "M01;M02;M03;M04;M05;M06;M07;M08;M09;M10;M11;M12"
 
     ''' <summary>A task folder with the tables given as "file|line|line...".</summary>
     Friend Shared Function uloha(ParamArray tabulky() As String) As String
         Dim slozka As String = novaUloha()
         For Each tabulka In tabulky
             Dim radky() As String = tabulka.Split("|"c)
-            File.WriteAllLines(Path.Combine(slozka, radky(0)), radky.Skip(1))
+            File.WriteAllText(Path.Combine(slozka, radky(0)), String.Join(vbLf, radky, 1, radky.Length - 1) & vbLf)
         Next
         Return slozka
     End Function
@@ -26,7 +27,10 @@ Public Class PrgStatgTests
     ''' the error file, "" when there is none.
     ''' </summary>
     Friend Shared Function statistiky(slozka As String, ParamArray volby() As String) As String
-        Dim hodnoty() As String = Enumerable.Repeat("N", nazvyVoleb.Length).ToArray()
+        Dim hodnoty(nazvyVoleb.Length - 1) As String
+        For i = 0 To UBound(hodnoty)
+            hodnoty(i) = "N"
+        Next
         For Each volba In volby
             hodnoty(Array.IndexOf(nazvyVoleb, volba.Split("="c)(0))) = volba.Split("="c)(1)
         Next
@@ -120,7 +124,6 @@ Public Class PrgStatgTests
 
     <Fact>
     Public Sub InfluenceOfWithdrawalsAndDischargesAlongTheStream()
-        Dim mesice As String = String.Join(";", Enumerable.Range(1, 12).Select(Function(m) "M" & m.ToString("00")))
         Dim slozka As String = uloha("prf_jev.txt|PRFJEV_ID;NAZ_PRF;TOK_ID;RICKM;TYP_PVS|J1;Horní;T1;10;S|J2;Dolní;T1;4;P",
                                      "prfjev_ag.txt|PRFJEV_ID;AGR;" & mesice & ";PRUM|J2;OVL;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1;-1|J1;ODZ;5;5;5;5;5;5;5;5;5;5;5;5;5|J1;OVL;1;2;3;4;5;6;7;8;9;10;11;12;6,5")
         Assert.Equal("", statistiky(slozka, "OV=Y", "PPOOV=Y"))
@@ -206,14 +209,13 @@ Public Class PrgStatgTests
         Dim slozka As String = uloha(String.Join("|", casy))
         Assert.Equal("", statistiky(slozka, "RQP=Y"))
         ' flows exceeded in 95 % of 20 steps (between ranks 19 and 20) less the required flow 1
-        Assert.Equal({"QREZZARUC;A;REZ;MQO;Celá řada;R;-0,34;", "QREZPOTENC;A;REZ;MQP;Celá řada;R;0,32;"}, radky(slozka, "stat_prf.txt").Skip(1))
+        Assert.Equal({"STAT;ID;TEMA;GRUK;OBDOBI;TYPOBD;HODNOTA;POPIS", "QREZZARUC;A;REZ;MQO;Celá řada;R;-0,34;", "QREZPOTENC;A;REZ;MQP;Celá řada;R;0,32;"}, radky(slozka, "stat_prf.txt"))
         ' the curves are gathered, not written
         Assert.False(File.Exists(Path.Combine(slozka, "graf_prf.txt")))
     End Sub
 
     <Fact>
     Public Sub UserDataInTheGraphs()
-        Dim mesice As String = String.Join(";", Enumerable.Range(1, 12).Select(Function(m) "M" & m.ToString("00")))
         Dim slozka As String = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC|R;2020;1|R;2020;2|R;2020;3", "prf_jev.txt|PRFJEV_ID;PRFVS_ID|J1;R",
                                      "jev_poz.txt|PRFJEV_ID;POZ_ID;TYP_UZV|J1;MQ01;MQ|J1;K01;KTA", "zdr_poz.txt|ZDR_ID;NAZ_ZDR|Z1;Stanice",
                                      "poz_dat.txt|POZ_ID;ZDR_ID;ROK;" & mesice & "|MQ01;Z1;2020;5;6;;7|K01;Z1;2020;;101|MQ01;Z1;2019;9",
@@ -236,7 +238,7 @@ Public Class PrgStatgTests
         Assert.Contains("KONCP90;J1;U1;Celá řada;R;10;NEK 5: nevyhovuje", stat)
         Assert.Contains("KONCP90;J1;U1;Celá řada;R;10;MAX 12: vyhovuje", stat)
         ' the observed values; U2 has no limit
-        Assert.Equal({"KONCP90;J1;U1;Celá řada;R;4;NEK 5: vyhovuje", "KONCP90;J1;U1;Celá řada;R;4;MAX 12: vyhovuje"}, radky(slozka, "statj_radaj.txt").Skip(1))
+        Assert.Equal({"STAT;ID;UKJAK_ID;OBDOBI;TYPOBD;HODNOTA;POPIS", "KONCP90;J1;U1;Celá řada;R;4;NEK 5: vyhovuje", "KONCP90;J1;U1;Celá řada;R;4;MAX 12: vyhovuje"}, radky(slozka, "statj_radaj.txt"))
     End Sub
 
     <Fact>
@@ -325,7 +327,12 @@ Public Class PrgStatgUiTests
         ' the build's aggregation (PRGAGREG writes PRFJEV_AG, which PRGSTATG reads), then the statistics
         Dim polozky As New List(Of String())
         For Each program In {"PRGAGREG.exe", "PRGSTATG.exe"}
-            polozky.Add(okno.MenuRun.DropDownItems.Cast(Of ToolStripItem)().Select(Function(mi) Split(mi.Tag, "#")).First(Function(t) InStr(t(1), program) > 0))
+            For Each mi As ToolStripItem In okno.MenuRun.DropDownItems
+                If InStr(Split(mi.Tag, "#")(1), program) > 0 Then
+                    polozky.Add(Split(mi.Tag, "#"))
+                    Exit For
+                End If
+            Next
         Next
         Dim slozka As String = ulohaZeVzoru(UI.ModulePublic.uimode)
         UI.ModulePublic.adresarvar = slozka
@@ -341,7 +348,8 @@ Public Class PrgStatgUiTests
         Finally
             UI.ModulePublic.adresarexe = exe
         End Try
-        Dim tabulky() As String = Directory.GetFiles(slozka, "*.txt").Where(Function(f) Path.GetFileName(f) Like "graf*" Or Path.GetFileName(f) Like "stat*").ToArray()
+        Dim tabulky As New List(Of String)(Directory.GetFiles(slozka, "graf*.txt"))
+        tabulky.AddRange(Directory.GetFiles(slozka, "stat*.txt"))
         Assert.NotEmpty(tabulky)
         For Each tabulka In tabulky
             Assert.True(File.ReadAllLines(tabulka).Length > 1, tabulka)

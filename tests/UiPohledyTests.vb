@@ -22,7 +22,16 @@ Public Class UiPohledyTests
     End Sub
 
     Private Function seznam() As String()
-        Return pohled.ListViewData.Items.Cast(Of ListViewItem).Select(Function(p) CStr(p.Tag)).ToArray()
+        Return hodnoty(pohled.ListViewData.Items, "Tag").ToArray()
+    End Function
+
+    ''' <summary>The file view opened last.</summary>
+    Private Shared Function prohlizec() As DLLTOOLS.FrmFileView
+        Dim posledni As DLLTOOLS.FrmFileView = Nothing
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is DLLTOOLS.FrmFileView Then posledni = f
+        Next
+        Return posledni
     End Function
 
     ''' <summary>Profiles of a task, one a row, PRFVS_ID S on every other one.</summary>
@@ -36,9 +45,15 @@ Public Class UiPohledyTests
 
     <Fact>
     Public Sub DataModelViewsListTheTablesCodesOrTheBuildsOnes()
-        Dim cfg = File.ReadAllLines(souborprgcfg).Select(Function(r) r.Split("#"c))
-        Dim tabulky = cfg.Where(Function(r) r(0) = "FILE" AndAlso r.Length > 3 AndAlso r(3) <> "").Select(Function(r) r(1)).ToArray()
-        Dim tabulkyVhb = cfg.Where(Function(r) r(0) = "ULOHACOPYCOMPARE" AndAlso r(1) = "VHB" AndAlso r(8) <> "Y").Select(Function(r) r(2))
+        Dim tabulky As New List(Of String), tabulkyVhb As New List(Of String), vlastni As New List(Of String)
+        For Each radek In File.ReadAllLines(souborprgcfg)
+            Dim r() As String = radek.Split("#"c)
+            If r(0) = "FILE" AndAlso r.Length > 3 AndAlso r(3) <> "" Then tabulky.Add(r(1))
+            If r(0) = "ULOHACOPYCOMPARE" AndAlso r(1) = "VHB" AndAlso r(8) <> "Y" Then tabulkyVhb.Add(r(2))
+        Next
+        For Each t In tabulky
+            If tabulkyVhb.Contains(t) Then vlastni.Add(t)
+        Next
 
         bezZprav(Sub() klik(okno.MenuAdminDMS))
         Assert.Equal("Výpis datového modelu - přehled tabulek", pohled.Text)
@@ -60,7 +75,7 @@ Public Class UiPohledyTests
         ' the build's own tables, from the help menu
         bezZprav(Sub() klik(polozka(okno.MenuNap, "Datový model - přehled tabulek")))
         Assert.True(pohled.WBMenuFS.Checked)
-        Assert.Equal(tabulky.Where(Function(t) tabulkyVhb.Contains(t)), seznam())
+        Assert.Equal(vlastni, seznam())
         Assert.DoesNotContain("JAKVST_DAT", seznam())
     End Sub
 
@@ -76,21 +91,21 @@ Public Class UiPohledyTests
         bezZprav(Sub() udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
         Assert.Equal("2500 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/3", pohled.WBMenuDNum.Text)
-        bezZprav(Sub() pohled.WBMenuDNext.PerformClick())
+        bezZprav(AddressOf pohled.WBMenuDNext.PerformClick)
         Assert.Equal("2/3", pohled.WBMenuDNum.Text)
-        bezZprav(Sub() pohled.WBMenuDLast.PerformClick())
+        bezZprav(AddressOf pohled.WBMenuDLast.PerformClick)
         Assert.Equal("3/3", pohled.WBMenuDNum.Text)
-        bezZprav(Sub() pohled.WBMenuDPrev.PerformClick())
+        bezZprav(AddressOf pohled.WBMenuDPrev.PerformClick)
         Assert.Equal("2/3", pohled.WBMenuDNum.Text)
 
         ' field 1 (PRFVS_ID) holds S on every other row
         pohled.WBMenuDFiltr.Text = "1:S"
-        bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
+        bezZprav(AddressOf pohled.WBMenuDDo.PerformClick)
         Assert.Equal("1250 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/2", pohled.WBMenuDNum.Text)
 
         ' the filter typed into the dialog of the record count: Profil 7, 70-79, 700-799
-        provest(Sub() pohled.WBMenuDInfo.PerformClick(), vstup("Profil 7"))
+        provest(AddressOf pohled.WBMenuDInfo.PerformClick, vstup("Profil 7"))
         Assert.Equal("111 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal(Color.Red, pohled.WBMenuDInfo.ForeColor)
         pohled.WBMenuDFiltr.Text = ""
@@ -99,7 +114,7 @@ Public Class UiPohledyTests
     <Fact>
     Public Sub HelpMenuOpensThePdfTheLinkAndTheStartDialogWritesItsSettings()
         bezZprav(Sub() klik(polozka(okno.MenuNap, "Licenční podmínky")))
-        Dim pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
+        Dim pdf = prohlizec()
         Assert.Equal("Licenční podmínky", pdf.Text)
         Assert.Equal(exe & "\licence.pdf", CObj(pdf.Controls.Find("PdfView", True)(0)).src)
         pdf.Close()
@@ -119,7 +134,7 @@ Public Class UiPohledyTests
         Assert.Contains("UISTARTDLG#Y", File.ReadAllLines(souboruicfg))
         Assert.Contains("UICHECKWM3#Y", File.ReadAllLines(souboruicfg))
         ' the help it opens is the menu's first
-        pdf = Application.OpenForms.OfType(Of DLLTOOLS.FrmFileView).Last()
+        pdf = prohlizec()
         Assert.Equal("Uživatelská příručka", pdf.Text)
         pdf.Close()
         uicheckwm3 = "N"
@@ -136,7 +151,7 @@ Public Class UiPohledyTests
         Dim protokol As String = Nothing
         Assert.Equal("", provest(Sub() klik(polozka(okno.MenuEdit, "Kontrola dat")),
                                  Sub(f)
-                                     Assert.True(TypeOf f Is DLLTOOLS.FrmFileView, f.Controls.Find("LblMsg", True).Select(Function(c) c.Text).FirstOrDefault())
+                                     Assert.IsType(Of DLLTOOLS.FrmFileView)(f)
                                      protokol = f.Controls.Find("TextView", True)(0).Text
                                      f.Close()
                                  End Sub))
@@ -147,7 +162,7 @@ Public Class UiPohledyTests
 
         ' the editor itself, with the row's closing message; its button does the same
         Dim editor = polozka(okno.MenuEdit, "Editor dat")
-        Assert.Equal(editor.Tag, okno.PnlL2B.Controls.OfType(Of Button).First(Function(b) b.Text = "Editor").Tag)
+        Assert.Equal(editor.Tag, okno.PnlL2B.Controls(hodnoty(okno.PnlL2B.Controls, "Text").IndexOf("Editor")).Tag)
         Assert.Equal("Editor dat byl ukončen.", provest(Sub() klik(editor), Dialogy.ano))
         Assert.Equal(FormWindowState.Normal, okno.WindowState)
     End Sub
@@ -162,7 +177,10 @@ Public Class UiPohledyTests
         Dim zpravy = provest(Sub() klik(polozka(okno.MenuEdit, "Projekt WebMap v datech úlohy")),
                              Dialogy.seznam("Povodí Labe [X: -800000/-430000, Y: -1100000/-935000]"), Dialogy.ano)
         Assert.Contains(vbLf & "Soubory projektu WebMap byly doplněny", zpravy)
-        Dim meze = File.ReadAllLines(projekt).Select(Function(r) r.Trim()).Where(Function(r) r Like "[xy]_m*")
+        Dim meze As New List(Of String)
+        For Each r In File.ReadAllLines(projekt)
+            If r.Trim() Like "[xy]_m*" Then meze.Add(r.Trim())
+        Next
         Assert.Equal({"x_min -800000", "y_min -1100000", "x_max -430000", "y_max -935000"}, meze)
         Assert.True(File.Exists(Path.Combine(slozka, "uloha.cf3")))
     End Sub
@@ -180,7 +198,7 @@ Public Class UiPohledyTests
         ' the extent of all the map areas
         Assert.Contains("  x_min -700000", File.ReadAllLines(projekt))
         Dim system = File.ReadAllLines(souborwm3src)
-        Assert.Contains(system, Function(r) r.StartsWith("// uloženo "))
+        Assert.Contains(vbLf & "// uloženo ", vbLf & String.Join(vbLf, system))
         Assert.Contains("  x_min -905000", system)
         Assert.Contains("  y_min -1230000", system)
     End Sub

@@ -24,7 +24,11 @@ Public MustInherit Class UiSpravaTest
     End Sub
 
     Public Shadows Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+        Dim formy As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            formy.Add(f)
+        Next
+        For Each f In formy
             If f IsNot okno And f.Visible Then f.Hide()
         Next
         For Each soubor In {"prg.cfg", "ui.cfg"}
@@ -54,18 +58,34 @@ Public MustInherit Class UiSpravaTest
         params = {"UI.exe"}
         konfiguraceNacist(True, False, "")
         Dim uloziste = Path.GetDirectoryName(uloha)
-        Dim slozka = okno.LstUloziste.Items.Cast(Of ListViewItem).FirstOrDefault(Function(p) p.Text = uloziste)
-        If slozka Is Nothing Then slozka = okno.LstUloziste.Items.Add(uloziste)
-        slozka.Selected = True
+        Dim i = hodnoty(okno.LstUloziste.Items, "Text").IndexOf(uloziste)
+        If i = -1 Then i = okno.LstUloziste.Items.Add(uloziste).Index
+        okno.LstUloziste.Items(i).Selected = True
         vybrat(okno, Path.GetFileName(uloha))
     End Sub
 
     Protected Shared Function polozka(menu As ToolStripMenuItem, text As String) As ToolStripMenuItem
-        Return menu.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(p) p.Text = text)
+        For Each p As ToolStripItem In menu.DropDownItems
+            If TypeOf p Is ToolStripMenuItem AndAlso p.Text = text Then Return p
+        Next
+        Return Nothing
     End Function
 
     Protected Shared Function radky(soubor As String, klic As String) As String()
-        Return File.ReadAllLines(soubor).Where(Function(r) r.StartsWith(klic)).ToArray()
+        Dim vysledek As New List(Of String)
+        For Each r In File.ReadAllLines(soubor)
+            If r.StartsWith(klic) Then vysledek.Add(r)
+        Next
+        Return vysledek.ToArray()
+    End Function
+
+    ''' <summary>The rows of a grid with the code in their first cell.</summary>
+    Protected Shared Function radkyKodu(g As DataGridView, kod As String) As List(Of DataGridViewRow)
+        Dim vysledek As New List(Of DataGridViewRow)
+        For Each r As DataGridViewRow In g.Rows
+            If r.Cells(0).Value = kod Then vysledek.Add(r)
+        Next
+        Return vysledek
     End Function
 
     ''' <summary>Raises a control's event as the user's click or key does, through its On... method.</summary>
@@ -87,8 +107,12 @@ Public MustInherit Class UiSpravaTest
     ''' <summary>Visual Basic's InputBox: types the text and clicks OK.</summary>
     Protected Shared Function vstup(text As String) As Action(Of Form)
         Return Sub(f)
-                   f.Controls.OfType(Of TextBox).First().Text = text
-                   f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                   Dim ok As Button = Nothing
+                   For Each c As Control In f.Controls
+                       If TypeOf c Is TextBox Then c.Text = text
+                       If TypeOf c Is Button AndAlso c.Text = "OK" Then ok = c
+                   Next
+                   ok.PerformClick()
                End Sub
     End Function
 
@@ -132,7 +156,10 @@ Public Class UiSpravaTests
                 Dim k As FrmConfig = f
                 Assert.Equal("VHB", k.DGSestaveni.Rows(0).Cells(0).Value)
                 Assert.Equal("N", k.CmbUIAdmin.Text)
-                Dim prirucka = k.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = "VHB" And r.Cells(3).Value = "napoveda.pdf")
+                Dim prirucka As DataGridViewRow = Nothing
+                For Each r In radkyKodu(k.DGUlohaHelp, "VHB")
+                    If r.Cells(3).Value = "napoveda.pdf" Then prirucka = r
+                Next
                 ' right click opens the row editor, whose right click opens the list editor
                 udalost(k.DGUlohaHelp, "OnCellMouseClick", pravyKlik(2, prirucka.Index))
                 Assert.Equal("Příručka;Licence", prirucka.Cells(2).Value)
@@ -158,11 +185,21 @@ Public Class UiSpravaTests
         Assert.Contains("ULOHAHELP#VHB#1#Příručka;Licence#napoveda.pdf#N#Příručka k aplikaci", File.ReadAllLines(souborprgcfg))
         Assert.Contains(zamek, File.ReadAllLines(souborprgcfg))
         ' the data model rows come back whole, with every field of the editor's columns
-        Assert.Equal(radky(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"), "FILE#").Select(Function(r) r.TrimEnd("#"c)).OrderBy(Function(r) r), radky(souborprgcfg, "FILE#").Select(Function(r) r.TrimEnd("#"c)).OrderBy(Function(r) r))
+        Assert.Equal(modelDat(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg")), modelDat(souborprgcfg))
         Assert.Equal({radky(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ui.cfg"), "UIMODE#")(0), "UIADMIN#N", "UIADMINR#Y", "UILOCKS#N", "UISTARTDLG#N", "UICOLORVSU#Y", "UICHECKWM3#N", "VMPOCETSLOUPCU#3"}, File.ReadAllLines(souboruicfg))
         ' the main window was built again from the saved files
         Assert.NotNull(polozka(okno.MenuNap, "Příručka;Licence"))
     End Sub
+
+    ''' <summary>The data model rows (FILE#) of a configuration without their trailing empty fields, sorted.</summary>
+    Private Shared Function modelDat(soubor As String) As String()
+        Dim vysledek() As String = radky(soubor, "FILE#")
+        For i = 0 To UBound(vysledek)
+            vysledek(i) = vysledek(i).TrimEnd("#"c)
+        Next
+        Array.Sort(vysledek)
+        Return vysledek
+    End Function
 
     <Fact>
     Public Sub ConfigEditorAddsCopiesRenamesAndDeletesABuildWithItsRows()
@@ -174,18 +211,17 @@ Public Class UiSpravaTests
                 Dim g = k.DGSestaveni
                 k.TabsConfig.SelectedTab = k.TabSestaveni
                 Application.DoEvents()
-                Dim pocet = Function(kod As String) k.DGUlohaEdit.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells(0).Value = kod)
-                Dim vhb As Integer = pocet("VHB")
+                Dim vhb As Integer = radkyKodu(k.DGUlohaEdit, "VHB").Count
                 ' a new build, its rows copied from VHB (Mono's grid reads the cells of its new-row
                 ' line as empty, so the row is added first)
                 Dim nova = g.Rows.Add()
                 prepsat(g, nova, "TST")
-                Assert.Equal(vhb, pocet("TST"))
+                Assert.Equal(vhb, radkyKodu(k.DGUlohaEdit, "TST").Count)
                 Assert.Equal(sestaveni & ";TST", k.CmbUIMode.Text)
                 ' renamed with its rows
                 prepsat(g, nova, "TS2")
-                Assert.Equal(vhb, pocet("TS2"))
-                Assert.Equal(0, pocet("TST"))
+                Assert.Equal(vhb, radkyKodu(k.DGUlohaEdit, "TS2").Count)
+                Assert.Equal(0, radkyKodu(k.DGUlohaEdit, "TST").Count)
                 ' the row editor keeps the build code from editing
                 udalost(g, "OnCellMouseClick", pravyKlik(0, nova))
                 ' deleted with its rows (the Delete key: the grid asks, then removes the row)
@@ -193,8 +229,8 @@ Public Class UiSpravaTests
                 udalost(g, "OnUserDeletingRow", mazani)
                 Assert.False(mazani.Cancel)
                 g.Rows.RemoveAt(nova)
-                Assert.Equal(0, pocet("TS2"))
-                Assert.Equal(vhb, pocet("VHB"))
+                Assert.Equal(0, radkyKodu(k.DGUlohaEdit, "TS2").Count)
+                Assert.Equal(vhb, radkyKodu(k.DGUlohaEdit, "VHB").Count)
                 Assert.Equal(sestaveni, k.CmbUIMode.Text)
                 ' a copy kept to the file
                 prepsat(g, g.Rows.Add(), "KOP")
@@ -215,11 +251,11 @@ Public Class UiSpravaTests
         Assert.Equal(5, zpravy.Length)
         Assert.StartsWith("Kód sestavení ""TST"" bude změněn na ""TS2""", zpravy(1))
         Assert.StartsWith("Sestavení ""TS2"" bude odstraněno", zpravy(2))
-        Assert.Equal(radky(souborprgcfg, "ULOHAEDIT#VHB#").Select(Function(r) r.Substring(14)), radky(souborprgcfg, "ULOHAEDIT#KOP#").Select(Function(r) r.Substring(14)))
+        Assert.Equal(String.Join(vbLf, radky(souborprgcfg, "ULOHAEDIT#VHB#")), Replace(String.Join(vbLf, radky(souborprgcfg, "ULOHAEDIT#KOP#")), "ULOHAEDIT#KOP#", "ULOHAEDIT#VHB#"))
         Assert.Empty(radky(souborprgcfg, "ULOHAEDIT#TS"))
         Assert.Contains("UIMODE#" & sestaveni & ";KOP", File.ReadAllLines(souboruicfg))
         ' the reloaded main window offers the new build
-        Assert.Contains(okno.MenuSestaveni.DropDownItems.Cast(Of ToolStripItem), Function(p) p.Tag = "SESTAVENI#KOP")
+        Assert.Contains("SESTAVENI#KOP", hodnoty(okno.MenuSestaveni.DropDownItems, "Tag"))
     End Sub
 
     ''' <summary>A code typed into a cell of the build grid, as the grid's own editing does it.</summary>
@@ -236,11 +272,16 @@ Public Class UiSpravaTests
             Sub(f)
                 Dim k As FrmConfig = f
                 k.TabsConfig.SelectedTab = k.TabUlohaHelp
-                Dim vhb = Function() k.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(0).Value = "VHB").Select(Function(r) CInt(r.Cells(1).Value)).ToArray()
-                k.DGUlohaHelp.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value = "VHB").Cells(1).Value = "99"
+                radkyKodu(k.DGUlohaHelp, "VHB")(0).Cells(1).Value = "99"
                 udalost(k.TabsConfig, "OnDoubleClick", EventArgs.Empty)
-                Assert.Equal(vhb().OrderBy(Function(n) n), vhb())
-                Assert.Equal(99, vhb().Last())
+                Dim vhb As New List(Of Integer)
+                For Each r In radkyKodu(k.DGUlohaHelp, "VHB")
+                    vhb.Add(CInt(r.Cells(1).Value))
+                Next
+                Dim serazene As New List(Of Integer)(vhb)
+                serazene.Sort()
+                Assert.Equal(serazene, vhb)
+                Assert.Equal(99, vhb(vhb.Count - 1))
                 k.BtnSDMC.PerformClick()
                 Dim pohled = Global.UI.My.MyProject.Forms.FrmViewHtml
                 Assert.Equal("Výpis datového modelu - číselníky", pohled.Text)

@@ -98,7 +98,7 @@ Friend Class Dialogy
         Return Sub(f)
                    Dim s As FrmFiles = f
                    For i = 0 To s.ChkLstBoxFiles.Items.Count - 1
-                       s.ChkLstBoxFiles.SetItemChecked(i, nazvy.Contains(s.ChkLstBoxFiles.Items(i)))
+                       s.ChkLstBoxFiles.SetItemChecked(i, Array.IndexOf(nazvy, s.ChkLstBoxFiles.Items(i)) > -1)
                    Next
                    kliknout(s.LblCloseOk)
                End Sub
@@ -180,6 +180,25 @@ Friend Module UlohyPriprava
         Next
         Assert.Equal(nazev, okno.TxtUlohaID.Text)
     End Sub
+
+    ''' <summary>A property (Text, Tag...) of each item of a list or menu, in order.</summary>
+    Public Function hodnoty(polozky As IEnumerable, vlastnost As String) As List(Of String)
+        Dim vysledek As New List(Of String)
+        For Each p In polozky
+            vysledek.Add(CStr(CallByName(p, vlastnost, CallType.Get)))
+        Next
+        Return vysledek
+    End Function
+
+    ''' <summary>The names of the files of a folder, sorted.</summary>
+    Public Function nazvySouboru(slozka As String) As String()
+        Dim nazvy() As String = Directory.GetFiles(slozka)
+        For i = 0 To UBound(nazvy)
+            nazvy(i) = Path.GetFileName(nazvy(i))
+        Next
+        Array.Sort(nazvy)
+        Return nazvy
+    End Function
 
     ''' <summary>A click on a menu item that the user can reach.</summary>
     Public Sub klik(polozka As ToolStripMenuItem)
@@ -377,11 +396,11 @@ Public Class UlohaTests
         vybrat(okno, "A")
         provest(AddressOf okno.BtnUlohaDel.PerformClick, Dialogy.ano, Dialogy.ano)
         Assert.False(Directory.Exists(Path.Combine(slozka, "A")))
-        Assert.Equal({"B"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+        Assert.Equal({"B"}, hodnoty(okno.LstVarianta.Items, "Text"))
 
         uloha(slozka, "E")
         provest(AddressOf okno.BtnUlohaRefresh.PerformClick)
-        Assert.Equal({"B", "E"}, okno.LstVarianta.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+        Assert.Equal({"B", "E"}, hodnoty(okno.LstVarianta.Items, "Text"))
         Assert.Equal("B", okno.TxtUlohaID.Text)
     End Sub
 
@@ -463,7 +482,7 @@ Public Class ExportImportTests
         Dim slozka As String = slozkaUloh(okno, "A")
         Dim cil As String = slozkaUloh(okno)
         Dim export As String = Path.Combine(cil, "A-export")
-        okno.LstUloziste.Items.Cast(Of ListViewItem).First(Function(p) p.Text = slozka).Selected = True
+        okno.LstUloziste.Items(hodnoty(okno.LstUloziste.Items, "Text").IndexOf(slozka)).Selected = True
         vybrat(okno, "A")
         provest(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A-export"), Dialogy.seznam("Složka"), Dialogy.cesta(okno.FolderBrowserDialog, cil), Dialogy.ano)
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(export, "prf_jev.txt")))
@@ -483,7 +502,7 @@ Public Class ExportImportTests
         Dim zip As String = Path.Combine(slozka, "A.zip")
         provest(Sub() klik(okno.MenuUlohaExpimpExp), Dialogy.vstup("A"), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.SaveFileDialog, zip), Dialogy.ano)
         Using archiv = IO.Compression.ZipFile.OpenRead(zip)
-            Assert.Contains("A/prf_jev.txt", archiv.Entries.Select(Function(p) p.FullName.Replace("\", "/")))
+            Assert.True(archiv.GetEntry("A/prf_jev.txt") IsNot Nothing OrElse archiv.GetEntry("A\prf_jev.txt") IsNot Nothing)
         End Using
 
         provest(Sub() klik(okno.MenuUlohaExpimpImp), Dialogy.seznam("Soubor zip"), Dialogy.cesta(okno.OpenFileDialog, zip), Dialogy.vstup("Z"), Dialogy.ano)
@@ -501,14 +520,15 @@ Public Class ExportImportTests
     <Fact>
     Public Sub UpdateSetIsMadeOfChosenFilesAndImportedIntoATask()
         Dim slozka As String = slozkaUloh(okno, "A", "B")
-        Dim profil As String = File.ReadAllLines(Path.Combine(slozka, "A", "prf_jev.txt")).Last()
+        Dim profily() As String = File.ReadAllLines(Path.Combine(slozka, "A", "prf_jev.txt"))
+        Dim profil As String = profily(UBound(profily))
         File.AppendAllText(Path.Combine(slozka, "A", "prf_jev.txt"), "P004" & profil.Substring(4) & vbCrLf)
         vybrat(okno, "A")
         Dim cil As String = Path.Combine(pripravit(), "sady-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(cil)
         aktualizacniSada("A-upd", cil, "prf_jev.txt")
         Dim sada As String = Path.Combine(cil, "A-upd")
-        Assert.Equal({"aktualizace.inf", "prf_jev.txt", "uloha.log"}, Directory.GetFiles(sada).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Assert.Equal({"aktualizace.inf", "prf_jev.txt", "uloha.log"}, nazvySouboru(sada))
         Assert.Contains("SESTAVENI#VHB", File.ReadAllLines(Path.Combine(sada, "aktualizace.inf")))
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "prf_jev.txt")), File.ReadAllText(Path.Combine(sada, "prf_jev.txt")))
 
@@ -540,8 +560,8 @@ Public Class ExportImportTests
         Dim outbox As String = Path.Combine(slozka, "outbox")
         Environment.SetEnvironmentVariable("MAPIMAIL_OUTBOX", outbox)
         provest(Sub() klik(okno.MenuUlohaMail), Dialogy.soubory("uloha.inf", "oblast.txt"))
-        Dim zprava As String = Directory.GetDirectories(outbox).Single()
-        Assert.Equal({"message.txt", "oblast.txt", "uloha.inf"}, Directory.GetFiles(zprava).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p))
+        Dim zprava As String = Assert.Single(Directory.GetDirectories(outbox))
+        Assert.Equal({"message.txt", "oblast.txt", "uloha.inf"}, nazvySouboru(zprava))
         Assert.Contains("Subject: VHB - úloha: A", File.ReadAllText(Path.Combine(zprava, "message.txt")))
 
         aktualizacniSada("A-upd", slozka, "oblast.txt")
@@ -604,15 +624,15 @@ Public Class SestaveniTests
         Dim slozka As String = slozkaUloh(okno, "A", "B")
         vybrat(okno, "B")
         Assert.True(okno.MenuSestaveni.Available)
-        Dim polozky = okno.MenuSestaveni.DropDownItems.Cast(Of ToolStripItem)()
-        Assert.Equal({"VHB - Vodohospodářská bilance", "JAK - Jakost vody"}, polozky.Select(Function(p) p.Text))
+        Dim polozky = okno.MenuSestaveni.DropDownItems
+        Assert.Equal({"VHB - Vodohospodářská bilance", "JAK - Jakost vody"}, hodnoty(polozky, "Text"))
 
-        polozky.Last().PerformClick()
+        polozky(polozky.Count - 1).PerformClick()
         Assert.Equal("VSTOOLS.UI (sestavení JAK)", okno.Text)
         Assert.Equal("Hydrologické podmínky", okno.LblUlohaT3.Text)
-        Assert.Equal({adresardata}, okno.LstUloziste.Items.Cast(Of ListViewItem).Select(Function(p) p.Text))
+        Assert.Equal({adresardata}, hodnoty(okno.LstUloziste.Items, "Text"))
 
-        polozky.First().PerformClick()
+        polozky(0).PerformClick()
         Assert.Equal("Časový rozsah řešení", okno.LblUlohaT3.Text)
         Assert.Equal(slozka, okno.LstUloziste.SelectedItems(0).Text)
         Assert.Equal("B", okno.TxtUlohaID.Text)
@@ -625,7 +645,7 @@ Public Class SestaveniTests
         okno.SplitContainerLR.SplitterDistance = 320
         ' What closing the window saves.
         setUlozit()
-        okno.LstUloziste.Items.Cast(Of ListViewItem).First(Function(p) p.Text = adresardata).Selected = True
+        okno.LstUloziste.Items(hodnoty(okno.LstUloziste.Items, "Text").IndexOf(adresardata)).Selected = True
         okno.SplitContainerLR.SplitterDistance = 250
 
         uimode = ""
