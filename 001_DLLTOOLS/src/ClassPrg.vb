@@ -164,10 +164,12 @@ Public Class ClassPrg
     ''' <summary>
     ''' Loads the table that soubor describes ({path, header, types, code}, as nacistKonfiguraci
     ''' sets it), with sirkapole as ClassIO.nacistSoubor takes it (room for columns the program adds
-    ''' after the header). Throws when prg.cfg has no row for it, when its file is missing, or when
-    ''' it cannot be read.
+    ''' after the header). A table that is not povinna is an empty array (-1, -1) without its prg.cfg
+    ''' row or its file. Throws when prg.cfg has no row for it, when its file is missing, or when it
+    ''' cannot be read.
     ''' </summary>
-    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "", Optional ByVal sirkapole As Integer = -1) As Object
+    Public Shared Function nacistTabulku(ByVal soubor() As Object, ByVal odd As String, ByRef ukazatel As Object, Optional ByVal filtr As String = "", Optional ByVal sirkapole As Integer = -1, Optional ByVal povinna As Boolean = True) As Object
+        If Not povinna AndAlso (soubor(0) & "" = "" OrElse Not File.Exists(soubor(0))) Then Return New Object(-1, -1) {}
         If soubor Is Nothing OrElse CStr(soubor(0)) = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & soubor(3) & "!")
         If Not File.Exists(soubor(0)) Then Throw New Exception("Tabulka " & soubor(3) & " (soubor " & soubor(0) & ") nebyla nalezena!")
         Dim tabulka As Object = ClassIO.nacistSouborF(soubor(0), soubor(1), soubor(2), odd, sirkapole, filtr, "", ukazatel)
@@ -176,13 +178,95 @@ Public Class ClassPrg
     End Function
 
     ''' <summary>
-    ''' Ends the run as the UI expects: an error (chyba not empty) or a stop by the user is logged
-    ''' and written into souborerr, warnings into soubormsg. Neither file is deleted here.
+    ''' Writes pole into the table that soubor describes (as nacistTabulku takes it), afresh or
+    ''' appended to its file (pripojit); Nothing writes the header alone. Throws when prg.cfg has no
+    ''' row for it or when it cannot be written.
     ''' </summary>
-    Public Shared Sub ukoncitVypocet(ByVal chyba As String, ByVal ukoncit As Boolean, ByVal varovani As Boolean,
+    Public Shared Sub zapsatTabulku(ByVal pole As Object, ByVal soubor() As Object, ByVal odd As String, ByVal ukazatel As Object, Optional ByVal pripojit As Boolean = False)
+        If soubor(0) & "" = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & soubor(3) & "!")
+        If pole Is Nothing Then pole = New Object(0, -1) {}
+        If ClassIO.zapsatSoubor(pole, soubor(0), pripojit, odd, "ALL", soubor(1), soubor(2), ukazatel) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
+    End Sub
+
+    ''' <summary>
+    ''' The key of a row: its values, each followed by "|".
+    ''' </summary>
+    Public Shared Function klic(ByVal ParamArray hodnoty() As Object) As String
+        Dim vysledek As String = ""
+        For Each hodnota In hodnoty
+            vysledek &= CStr(hodnota) & "|"
+        Next
+        Return vysledek
+    End Function
+
+    ''' <summary>
+    ''' The rows of a table by the key (klic) of their values in the given columns, each key with its
+    ''' rows in the order of the table.
+    ''' </summary>
+    Public Shared Function rejstrik(ByVal pole As Object, ByVal ParamArray sloupce() As Integer) As Dictionary(Of String, List(Of Integer))
+        Dim rej As New Dictionary(Of String, List(Of Integer))
+        Dim hodnoty(UBound(sloupce)) As Object
+        For r As Integer = 0 To UBound(pole, 2)
+            For s As Integer = 0 To UBound(sloupce)
+                hodnoty(s) = pole(sloupce(s), r)
+            Next
+            Dim k As String = klic(hodnoty)
+            If Not rej.ContainsKey(k) Then rej.Add(k, New List(Of Integer))
+            rej(k).Add(r)
+        Next
+        Return rej
+    End Function
+
+    ''' <summary>
+    ''' The rows of the key of the values in a rejstrik; an empty list when there are none.
+    ''' </summary>
+    Public Shared Function radky(ByVal rej As Dictionary(Of String, List(Of Integer)), ByVal ParamArray hodnoty() As Object) As List(Of Integer)
+        Dim nalezene As List(Of Integer) = Nothing
+        If rej.TryGetValue(klic(hodnoty), nalezene) Then Return nalezene
+        Return New List(Of Integer)
+    End Function
+
+    ''' <summary>
+    ''' The first row of the key of the values in a rejstrik, -1 when there is none.
+    ''' </summary>
+    Public Shared Function radek(ByVal rej As Dictionary(Of String, List(Of Integer)), ByVal ParamArray hodnoty() As Object) As Integer
+        Dim nalezene As List(Of Integer) = radky(rej, hodnoty)
+        Return If(nalezene.Count > 0, nalezene(0), -1)
+    End Function
+
+    ''' <summary>
+    ''' A step of the run: chosen and not stopped by the user, its text goes to the progress and the
+    ''' log (as zpracProgress takes them). False when it is not chosen or the run is stopped, also
+    ''' while its progress was shown.
+    ''' </summary>
+    Public Shared Function krok(ByVal zvoleno As Boolean, ByRef ukoncit As Boolean, ByVal startproc As String, ByVal procenta As Double, ByVal text As String,
+                                ByVal ukprogressbar As Object, ByVal uklabel As Object, ByVal uklabelt As Object,
+                                ByVal souborlog As String, ByVal starttime As DateTime, ByVal prgname As String) As Boolean
+        If Not zvoleno Or ukoncit Then Return False
+        ClassProgress.zpracProgress(startproc, procenta, text, ukprogressbar, uklabel, uklabelt, souborlog, starttime, prgname)
+        Return Not ukoncit
+    End Function
+
+    ''' <summary>
+    ''' A warning: logged as "! upozornění: text" (the progress stays as it is) and varovani set, so
+    ''' that the run ends with soubormsg.
+    ''' </summary>
+    Public Shared Sub upozorneni(ByRef varovani As Boolean, ByVal text As String, ByVal souborlog As String, ByVal prgname As String)
+        ClassProgress.zpracProgress("", 0, "! upozornění: " & text, Nothing, Nothing, Nothing, souborlog, , prgname)
+        varovani = True
+    End Sub
+
+    ''' <summary>
+    ''' Ends the run as the UI expects: tables are no longer rewritten (paramlock "N"), an error
+    ''' (vyjimka, the exception that ended the work, else Nothing) or a stop by the user is logged and
+    ''' written into souborerr, warnings into soubormsg. Neither file is deleted here.
+    ''' </summary>
+    Public Shared Sub ukoncitVypocet(ByVal vyjimka As Exception, ByVal ukoncit As Boolean, ByVal varovani As Boolean, ByRef paramlock As Object,
                                      ByVal souborerr As String, ByVal soubormsg As String, ByVal souborlog As String,
                                      ByVal startproc As String, ByVal starttime As DateTime, ByVal prgname As String,
                                      ByRef ukprogressbar As Object, ByRef uklabel As Object, ByRef uklabelt As Object)
+        paramlock = "N"
+        Dim chyba As String = If(vyjimka Is Nothing, "", vyjimka.Message)
         If chyba = "" And ukoncit Then chyba = "Výpočet byl ukončen na žádost uživatele."
         If chyba <> "" Then
             ClassProgress.zpracProgress(startproc, 100, "! chyba: " & chyba, ukprogressbar, uklabel, uklabelt, souborlog, starttime, prgname)

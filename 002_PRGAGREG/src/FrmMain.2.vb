@@ -46,7 +46,7 @@ Partial Public Class FrmMain
                                     FrmParams.GroupKm, FrmParams.GroupPrfTrim, FrmParams.GroupKm2, FrmParams.GroupUtokJH, FrmParams.GroupUtokTok,
                                     FrmParams.GroupPrfKota, FrmParams.GroupStKm, FrmParams.ChkPram, FrmParams.ChkPrfDist, FrmParams.ChkPorRes,
                                     FrmParams.ChkPrfRel, FrmParams.ChkVymezUz) Then Exit Sub
-        Dim chyba As String = ""
+        Dim chyba As Exception = Nothing
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)
             nacistVolby()
@@ -73,11 +73,9 @@ Partial Public Class FrmMain
             If krok(paramagr = "A" Or paramagr = "I" Or paramagr = "AI" Or paramagr = "C", 80, "agregace užívání vody (" & paramagr & ")") Then agregaceMnozstvi()
             If krok(paramagr = "J" Or paramagr = "JX" Or paramagr = "K", 90, "agregace vstupů jakosti (" & paramagr & ")") Then agregaceJakosti()
             If krok(zmeny.Count > 0, 95, "zápis tabulek " & Join(zmeny.ToArray(), ", ")) Then zapsatTabulky()
-        Catch ex As Exception
-            chyba = ex.Message
+        Catch chyba
         End Try
-        paramlock = "N"
-        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
 
     ''' <summary>
@@ -110,7 +108,7 @@ Partial Public Class FrmMain
         paramprfrel = ClassPrg.hodnotaVolby(FrmParams.ChkPrfRel)
         paramvymezuz = ClassPrg.hodnotaVolby(FrmParams.ChkVymezUz)
         If paramxy = "Y" Or paramxy = "F" Then
-            If Not cislo(paramxybuffer) Then Throw New Exception("Poloměr bufferu """ & paramxybuffer & """ není číslo!")
+            If Not ClassPrg.jeCislo(paramxybuffer) Then Throw New Exception("Poloměr bufferu """ & paramxybuffer & """ není číslo!")
             paramxybuffer = CDbl(paramxybuffer)
         End If
     End Sub
@@ -120,14 +118,11 @@ Partial Public Class FrmMain
     ''' ukončen uživatelem.
     ''' </summary>
     Private Function krok(ByVal zvoleno As Boolean, ByVal procenta As Double, ByVal text As String) As Boolean
-        If Not zvoleno Or ukoncit Then Return False
-        logtext = ClassProgress.zpracProgress(startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-        Return True
+        Return ClassPrg.krok(zvoleno, ukoncit, startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
     End Function
 
     Private Sub upozorneni(ByVal text As String)
-        logtext = ClassProgress.zpracProgress(startproc, ProgressUk.Value, "! upozornění: " & text, Nothing, Nothing, Nothing, souborlog, starttime, prgname)
-        varovani = True
+        ClassPrg.upozorneni(varovani, text, souborlog, prgname)
     End Sub
 
     ''' <summary>
@@ -137,11 +132,7 @@ Partial Public Class FrmMain
     Private Sub nacist(ByRef pole(,) As Object, ByVal soubor() As Object, ByVal kod As String, Optional ByVal povinna As Boolean = True)
         If nactene.Contains(kod) Then Exit Sub
         If soubor(3) Is Nothing Then soubor(3) = kod
-        If Not povinna AndAlso (soubor(0) & "" = "" OrElse Not System.IO.File.Exists(soubor(0))) Then
-            pole = New Object(UBound(Split(soubor(1) & "", ";")), -1) {}
-        Else
-            pole = ClassPrg.nacistTabulku(soubor, odd, LblUkN)
-        End If
+        pole = ClassPrg.nacistTabulku(soubor, odd, LblUkN, , , povinna)
         nactene.Add(kod)
     End Sub
 
@@ -153,25 +144,18 @@ Partial Public Class FrmMain
         Return UBound(Split(soubor(1) & "", ";"))
     End Function
 
-    Private Sub zapsat(ByVal pole(,) As Object, ByVal soubor() As Object, ByVal kod As String)
-        sirkaTabulky(soubor, kod)
-        If ClassIO.zapsatSoubor(pole, soubor(0), False, odd, "ALL", soubor(1), soubor(2), LblUkN) = -1 Then
-            Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
-        End If
-    End Sub
-
     ''' <summary>
     ''' Přepíše vstupní tabulky změněné výpočtem; během zápisu nelze aplikaci ukončit.
     ''' </summary>
     Private Sub zapsatTabulky()
         paramlock = "Y"
-        If zmeny.Contains("PRF_JEV") Then zapsat(prfjev, souborprfjev, "PRF_JEV")
-        If zmeny.Contains("UTOK") Then zapsat(utok, souborutok, "UTOK")
-        If zmeny.Contains("UTOK_JH") Then zapsat(utokjh, souborutokjh, "UTOK_JH")
-        If zmeny.Contains("TOK") Then zapsat(tok, soubortok, "TOK")
-        If zmeny.Contains("PRFJEV_REL") Then zapsat(prfjevrel, souborprfjevrel, "PRFJEV_REL")
-        If zmeny.Contains("RADA_QM") Then zapsat(radaqm, souborradaqm, "RADA_QM")
-        If zmeny.Contains("VYMEZ_UZ") Then zapsat(vymezuz, souborvymezuz, "VYMEZ_UZ")
+        If zmeny.Contains("PRF_JEV") Then ClassPrg.zapsatTabulku(prfjev, souborprfjev, odd, LblUkN)
+        If zmeny.Contains("UTOK") Then ClassPrg.zapsatTabulku(utok, souborutok, odd, LblUkN)
+        If zmeny.Contains("UTOK_JH") Then ClassPrg.zapsatTabulku(utokjh, souborutokjh, odd, LblUkN)
+        If zmeny.Contains("TOK") Then ClassPrg.zapsatTabulku(tok, soubortok, odd, LblUkN)
+        If zmeny.Contains("PRFJEV_REL") Then ClassPrg.zapsatTabulku(prfjevrel, souborprfjevrel, odd, LblUkN)
+        If zmeny.Contains("RADA_QM") Then ClassPrg.zapsatTabulku(radaqm, souborradaqm, odd, LblUkN)
+        If zmeny.Contains("VYMEZ_UZ") Then ClassPrg.zapsatTabulku(vymezuz, souborvymezuz, odd, LblUkN)
         paramlock = "N"
     End Sub
 
@@ -179,18 +163,11 @@ Partial Public Class FrmMain
         If Not zmeny.Contains(kod) Then zmeny.Add(kod)
     End Sub
 
-    ''' <summary>
-    ''' Vyplněná číselná hodnota (IsNumeric pod Mono uznává i prázdný text).
-    ''' </summary>
-    Private Function cislo(ByVal hodnota) As Boolean
-        Return hodnota IsNot Nothing AndAlso Not TypeOf hodnota Is Boolean AndAlso Trim(hodnota.ToString()) <> "" AndAlso IsNumeric(hodnota)
-    End Function
-
     ' *************************************************************************************************
     ' SÍŤ ÚSEKŮ A PROFILŮ: ÚSEK POD ÚSEKEM (STEJNÝ TOK NEBO SOUTOK PODLE TABULKY TOKŮ), PROFILY PO TOKU
     ' *************************************************************************************************
     Private Function delkaUseku(ByVal r As Integer) As Double
-        If cislo(utok(4, r)) And cislo(utok(5, r)) Then Return utok(4, r) - utok(5, r)
+        If ClassPrg.jeCislo(utok(4, r)) And ClassPrg.jeCislo(utok(5, r)) Then Return utok(4, r) - utok(5, r)
         Return 0
     End Function
 
@@ -223,10 +200,10 @@ Partial Public Class FrmMain
         ReDim utokzaver(n)
         For r = 0 To n
             utokdolni(r) = -1
-            If Not (cislo(utok(4, r)) And cislo(utok(5, r))) Then Continue For
+            If Not (ClassPrg.jeCislo(utok(4, r)) And ClassPrg.jeCislo(utok(5, r))) Then Continue For
             ' úsek téhož toku, jehož horní styčník je dolním styčníkem úseku
             For Each q In potoku(utok(0, r) & "")
-                If q <> r AndAlso cislo(utok(4, q)) AndAlso Math.Abs(utok(4, q) - utok(5, r)) < eps Then
+                If q <> r AndAlso ClassPrg.jeCislo(utok(4, q)) AndAlso Math.Abs(utok(4, q) - utok(5, r)) < eps Then
                     utokdolni(r) = q
                     utokvtok(r) = 0
                     Exit For
@@ -235,10 +212,10 @@ Partial Public Class FrmMain
             ' nejnižší úsek toku ústí do recipientu v km soutoku
             If utokdolni(r) = -1 AndAlso tokidx.ContainsKey(utok(0, r) & "") Then
                 Dim t = tokidx(utok(0, r))
-                If cislo(tok(3, t)) AndAlso potoku.ContainsKey(tok(2, t) & "") Then
+                If ClassPrg.jeCislo(tok(3, t)) AndAlso potoku.ContainsKey(tok(2, t) & "") Then
                     Dim km As Double = tok(3, t)
                     For Each q In potoku(tok(2, t) & "")
-                        If cislo(utok(4, q)) AndAlso cislo(utok(5, q)) AndAlso utok(5, q) < km - eps AndAlso km <= utok(4, q) + eps Then
+                        If ClassPrg.jeCislo(utok(4, q)) AndAlso ClassPrg.jeCislo(utok(5, q)) AndAlso utok(5, q) < km - eps AndAlso km <= utok(4, q) + eps Then
                             utokdolni(r) = q
                             utokvtok(r) = If(delkaUseku(q) > 0, Math.Min(1, (utok(4, q) - km) / delkaUseku(q)), 0)
                             Exit For
@@ -282,7 +259,7 @@ Partial Public Class FrmMain
             If prfjev(0, p) & "" <> "" AndAlso Not prfidx.ContainsKey(prfjev(0, p)) Then prfidx.Add(prfjev(0, p), p)
             prfdolni(p) = -1
             prfzaver(p) = -1
-            If utokidx.ContainsKey(prfjev(6, p) & "") AndAlso cislo(prfjev(7, p)) Then
+            If utokidx.ContainsKey(prfjev(6, p) & "") AndAlso ClassPrg.jeCislo(prfjev(7, p)) Then
                 Dim r = utokidx(prfjev(6, p))
                 prfzaver(p) = utokzaver(r) + (1 - prfjev(7, p)) * delkaUseku(r)
                 If Not prfnauseku.ContainsKey(r) Then prfnauseku.Add(r, New List(Of Integer))
@@ -412,7 +389,7 @@ Partial Public Class FrmMain
                 Dim p = prfidx(objjev(1, o))
                 mistni(10, p, 1) += 1
                 For m = 1 To 12
-                    If Not cislo(objjev(12 + m, o)) Then Continue For
+                    If Not ClassPrg.jeCislo(objjev(12 + m, o)) Then Continue For
                     Dim q As Double = naprutok(objjev(12 + m, o), objjev(4, o), m)
                     mistni(kat, p, m) += q
                     mistni(0, p, m) += q
@@ -434,8 +411,8 @@ Partial Public Class FrmMain
             Dim zana = radekTabulky(nazana, nadrz(0, nd)), stna = radekTabulky(nastna, nadrz(0, nd))
             For m = 1 To 12
                 Dim objz = If(zana > -1, nazana(m, zana), nadrz(4, nd)), objs = If(stna > -1, nastna(m, stna), nadrz(3, nd))
-                If cislo(objz) Then mistni(7, p, m) += naprutok(objz, prmOBM, m)
-                If cislo(objs) Then mistni(8, p, m) += naprutok(objs, prmOBM, m)
+                If ClassPrg.jeCislo(objz) Then mistni(7, p, m) += naprutok(objz, prmOBM, m)
+                If ClassPrg.jeCislo(objs) Then mistni(8, p, m) += naprutok(objs, prmOBM, m)
             Next
             For m = 1 To 12
                 mistni(9, p, m) = mistni(7, p, m) + mistni(8, p, m)
@@ -558,7 +535,7 @@ Partial Public Class FrmMain
     ''' Zapíše hlavičku tabulky a za ni řádky polí (zapisagdat zapisuje jen řádky do souboru 1).
     ''' </summary>
     Private Sub zapsatAgregace(ByVal soubor() As Object, ByVal kod As String, ByVal typ As String, ByVal ParamArray pole() As Object)
-        zapsat(New Object(0, -1) {}, soubor, kod)
+        ClassPrg.zapsatTabulku(Nothing, soubor, odd, LblUkN)
         FileOpen(1, soubor(0), OpenMode.Append)
         Try
             For Each kategorie In pole
@@ -619,11 +596,11 @@ Partial Public Class FrmMain
                         If sce(1, i) & "" = jakvst(2, v) & "" And (sce(2, i) & "" = "" Or sce(2, i) & "" = ukjak(0, u) & "") Then s = i
                     Next
                     If s = -1 And paramagr = "JX" Then Continue For
-                    If s > -1 AndAlso cislo(sce(3, s)) Then koef = sce(3, s)
+                    If s > -1 AndAlso ClassPrg.jeCislo(sce(3, s)) Then koef = sce(3, s)
                 End If
                 Dim p = prfidx(jakvst(1, v))
                 For m = 1 To 12
-                    If Not cislo(jakvstdat(m, d)) Then Continue For
+                    If Not ClassPrg.jeCislo(jakvstdat(m, d)) Then Continue For
                     mistni(kat, p, m) += jakvstdat(m, d) * koef
                     mistni(12, p, m) += jakvstdat(m, d) * koef
                 Next
@@ -663,10 +640,10 @@ Partial Public Class FrmMain
         jakvstagost = poleRadku(radky(11), 15)
         jakvstaglce = poleRadku(radky(12), 15)
         paramlock = "Y"
-        Dim soubor = If(paramagr = "K", souborjakvstagk, souborjakvstag), kod = If(paramagr = "K", "JAKVST_AGK", "JAKVST_AG")
-        zapsat(New Object(15, -1) {}, soubor, kod)
+        Dim soubor = If(paramagr = "K", souborjakvstagk, souborjakvstag)
+        ClassPrg.zapsatTabulku(Nothing, soubor, odd, LblUkN)
         For Each pole In {jakvstaglce, jakvstaglvy, jakvstaglpl, jakvstaglna, jakvstagnat, jakvstagpln, jakvstagple, jakvstagobv, jakvstagpru, jakvstagryb, jakvstagatm, jakvstagosn, jakvstagost}
-            If ClassIO.zapsatSoubor(pole, soubor(0), True, odd, "ALL", soubor(1), soubor(2), LblUkN) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
+            ClassPrg.zapsatTabulku(pole, soubor, odd, LblUkN, True)
         Next
         ' agregace v profilech míst vymezení území
         If UBound(vymezuz, 2) > -1 Then
@@ -684,7 +661,7 @@ Partial Public Class FrmMain
                 Next
             Next
             vymezuzjakvstag = poleRadku(mista, 16)
-            zapsat(vymezuzjakvstag, souborvymezuzjakvstag, "VYMEZUZ_JAKVSTAG")
+            ClassPrg.zapsatTabulku(vymezuzjakvstag, souborvymezuzjakvstag, odd, LblUkN)
         End If
         paramlock = "N"
     End Sub

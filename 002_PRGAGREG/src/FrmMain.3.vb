@@ -163,8 +163,8 @@ Partial Public Class FrmMain
     End Function
 
     Private Function souradniceProfilu(ByVal p As Integer) As Double()
-        If cislo(prfjev(11, p)) And cislo(prfjev(12, p)) Then Return {prfjev(11, p), prfjev(12, p)}
-        If cislo(prfjev(20, p)) And cislo(prfjev(21, p)) Then Return {prfjev(20, p), prfjev(21, p)}
+        If ClassPrg.jeCislo(prfjev(11, p)) And ClassPrg.jeCislo(prfjev(12, p)) Then Return {prfjev(11, p), prfjev(12, p)}
+        If ClassPrg.jeCislo(prfjev(20, p)) And ClassPrg.jeCislo(prfjev(21, p)) Then Return {prfjev(20, p), prfjev(21, p)}
         Return Nothing
     End Function
 
@@ -181,14 +181,14 @@ Partial Public Class FrmMain
         ' km soutoků přítoků na každém toku
         Dim soutoky As New Dictionary(Of String, List(Of Double))
         For t = 0 To UBound(tok, 2)
-            If tok(2, t) & "" = "" Or Not cislo(tok(3, t)) Then Continue For
+            If tok(2, t) & "" = "" Or Not ClassPrg.jeCislo(tok(3, t)) Then Continue For
             If Not soutoky.ContainsKey(tok(2, t)) Then soutoky.Add(tok(2, t), New List(Of Double))
             soutoky(tok(2, t)).Add(tok(3, t))
         Next
         If paramutoktok = "U" Then
             ' úseky mezi ústím, soutoky přítoků a pramenem (DLK_TOK)
             For t = 0 To UBound(tok, 2)
-                If Not cislo(tok(4, t)) Then
+                If Not ClassPrg.jeCislo(tok(4, t)) Then
                     upozorneni("tok " & tok(0, t) & " nemá délku, úseky se pro něj nevytvoří!")
                     Continue For
                 End If
@@ -203,7 +203,7 @@ Partial Public Class FrmMain
         Else
             ' hrubé úseky: po sobě jdoucí jemné úseky toku mezi soutoky
             nacist(utokjh, souborutokjh, "UTOK_JH")
-            Dim potoku = Enumerable.Range(0, UBound(utokjh, 2) + 1).Where(Function(r) cislo(utokjh(4, r)) And cislo(utokjh(5, r))).GroupBy(Function(r) utokjh(0, r) & "")
+            Dim potoku = Enumerable.Range(0, UBound(utokjh, 2) + 1).Where(Function(r) ClassPrg.jeCislo(utokjh(4, r)) And ClassPrg.jeCislo(utokjh(5, r))).GroupBy(Function(r) utokjh(0, r) & "")
             For Each skupina In potoku
                 Dim jemne = skupina.OrderBy(Function(r) CDbl(utokjh(5, r))).ToList()
                 Dim zacatek = 0
@@ -244,11 +244,11 @@ Partial Public Class FrmMain
         Dim pole(sirka, toky.Count - 1) As Object
         For t = 0 To toky.Count - 1
             Dim tokid = toky(t)
-            Dim useky = Enumerable.Range(0, UBound(utok, 2) + 1).Where(Function(r) utok(0, r) & "" = tokid AndAlso cislo(utok(5, r))).OrderBy(Function(r) CDbl(utok(5, r))).ToList()
+            Dim useky = Enumerable.Range(0, UBound(utok, 2) + 1).Where(Function(r) utok(0, r) & "" = tokid AndAlso ClassPrg.jeCislo(utok(5, r))).OrderBy(Function(r) CDbl(utok(5, r))).ToList()
             pole(0, t) = tokid
             pole(1, t) = utok(1, Enumerable.Range(0, UBound(utok, 2) + 1).First(Function(r) utok(0, r) & "" = tokid))
             If useky.Count = 0 Then Continue For
-            pole(4, t) = useky.Max(Function(r) If(cislo(utok(4, r)), CDbl(utok(4, r)), 0))
+            pole(4, t) = useky.Max(Function(r) If(ClassPrg.jeCislo(utok(4, r)), CDbl(utok(4, r)), 0))
             ' recipient: úsek jiného toku u dolního styčníku nejnižšího úseku
             Dim konec = If(utokgeom.ContainsKey(utok(2, useky(0)) & ""), bodNaUseku(utok(2, useky(0)), 1), Nothing)
             If konec Is Nothing Then Continue For
@@ -303,7 +303,7 @@ Partial Public Class FrmMain
                 upozorneni("tok " & skupina.Key & " nemá jeden dolní úsek s geometrií, km styčníků se pro něj nepočítají!")
                 Continue For
             End If
-            Dim km As Double = If(paramstkm = "F" AndAlso cislo(utok(5, dolni(0))), utok(5, dolni(0)), 0)
+            Dim km As Double = If(paramstkm = "F" AndAlso ClassPrg.jeCislo(utok(5, dolni(0))), utok(5, dolni(0)), 0)
             Dim r0 = dolni(0), hotove = 0
             Do
                 utok(5, r0) = Math.Round(km, 3)
@@ -345,7 +345,7 @@ Partial Public Class FrmMain
         nacistSit()
         For r = 0 To UBound(utok, 2)
             Dim t = radekTabulky(tok, utok(0, r))
-            Dim uPramene = t = -1 OrElse Not cislo(tok(4, t)) OrElse (cislo(utok(4, r)) AndAlso utok(4, r) >= tok(4, t) - 0.0005)
+            Dim uPramene = t = -1 OrElse Not ClassPrg.jeCislo(tok(4, t)) OrElse (ClassPrg.jeCislo(utok(4, r)) AndAlso utok(4, r) >= tok(4, t) - 0.0005)
             utok(3, r) = If(utokpritoky(r).Count = 0 And uPramene, anoneAno, anoneNe)
         Next
         zmenit("UTOK")

@@ -23,7 +23,7 @@ Partial Public Class FrmMain
         nacist(utok, souborutok, "UTOK")
         nacistGeometrii()
         For p = 0 To UBound(prfjev, 2)
-            If (paramxy = "F" And prfjev(6, p) & "" <> "") OrElse Not (cislo(prfjev(11, p)) And cislo(prfjev(12, p))) Then Continue For
+            If (paramxy = "F" And prfjev(6, p) & "" <> "") OrElse Not (ClassPrg.jeCislo(prfjev(11, p)) And ClassPrg.jeCislo(prfjev(12, p))) Then Continue For
             Dim pp = p
             Dim nalez = najitUsek(prfjev(11, p), prfjev(12, p), paramxybuffer, Function(r) vyhovujeRozsirene(pp, r))
             If nalez Is Nothing Then
@@ -51,7 +51,7 @@ Partial Public Class FrmMain
     Private Function prevest(ByVal id As Object, ByVal cis As Double, ByVal zjemne As Boolean) As Object()
         Dim zdroj = If(zjemne, 1, 0), zod = If(zjemne, 4, 2), cod = If(zjemne, 2, 4)
         For i = 0 To UBound(prevod, 2)
-            If prevod(zdroj, i) & "" <> id & "" OrElse Not (cislo(prevod(zod, i)) And cislo(prevod(zod + 1, i)) And cislo(prevod(cod, i)) And cislo(prevod(cod + 1, i))) Then Continue For
+            If prevod(zdroj, i) & "" <> id & "" OrElse Not (ClassPrg.jeCislo(prevod(zod, i)) And ClassPrg.jeCislo(prevod(zod + 1, i)) And ClassPrg.jeCislo(prevod(cod, i)) And ClassPrg.jeCislo(prevod(cod + 1, i))) Then Continue For
             Dim od As Double = prevod(zod, i), po As Double = prevod(zod + 1, i)
             If cis < Math.Min(od, po) - 0.000001 Or cis > Math.Max(od, po) + 0.000001 Then Continue For
             Dim t As Double = If(po <> od, (cis - od) / (po - od), 0)
@@ -88,7 +88,7 @@ Partial Public Class FrmMain
             If Not zhlavni And Not (paramxyoptai = "Y" And prfjev(15, p) & "" <> "") Then Continue For
             If zhlavni And jenNevyplnene And prfjev(15, p) & "" <> "" Then Continue For
             Dim id = If(zhlavni, prfjev(6, p), prfjev(15, p)), cis = If(zhlavni, prfjev(7, p), prfjev(16, p))
-            If Not cislo(cis) Then Continue For
+            If Not ClassPrg.jeCislo(cis) Then Continue For
             Dim zjemne = paramxy = "H" Or paramxy = "I"
             If paramxyoptai = "Y" And idjemne.Contains(id & "") Then zjemne = True
             If paramxyoptai = "Y" And Not idjemne.Contains(id & "") And idhrube.Contains(id & "") Then zjemne = False
@@ -136,16 +136,16 @@ Partial Public Class FrmMain
         nacistSit()
         For p = 0 To UBound(prfjev, 2)
             If paramkm = "Y" Or paramkm = "F" Then
-                If (paramkm = "F" And cislo(prfjev(8, p))) OrElse Not utokidx.ContainsKey(prfjev(6, p) & "") OrElse Not cislo(prfjev(7, p)) Then Continue For
+                If (paramkm = "F" And ClassPrg.jeCislo(prfjev(8, p))) OrElse Not utokidx.ContainsKey(prfjev(6, p) & "") OrElse Not ClassPrg.jeCislo(prfjev(7, p)) Then Continue For
                 Dim r = utokidx(prfjev(6, p))
-                If Not cislo(utok(4, r)) Then Continue For
+                If Not ClassPrg.jeCislo(utok(4, r)) Then Continue For
                 prfjev(8, p) = Math.Round(utok(4, r) - prfjev(7, p) * delkaUseku(r), 3)
                 prfjev(3, p) = utok(0, r)
             Else
-                If (paramkm = "S" And prfjev(6, p) & "" <> "") OrElse prfjev(3, p) & "" = "" OrElse Not cislo(prfjev(8, p)) Then Continue For
+                If (paramkm = "S" And prfjev(6, p) & "" <> "") OrElse prfjev(3, p) & "" = "" OrElse Not ClassPrg.jeCislo(prfjev(8, p)) Then Continue For
                 Dim km As Double = prfjev(8, p), nalezen = False
                 For r = 0 To UBound(utok, 2)
-                    If utok(0, r) & "" = prfjev(3, p) & "" AndAlso cislo(utok(4, r)) AndAlso cislo(utok(5, r)) AndAlso km >= utok(5, r) - 0.0005 AndAlso km <= utok(4, r) + 0.0005 Then
+                    If utok(0, r) & "" = prfjev(3, p) & "" AndAlso ClassPrg.jeCislo(utok(4, r)) AndAlso ClassPrg.jeCislo(utok(5, r)) AndAlso km >= utok(5, r) - 0.0005 AndAlso km <= utok(4, r) + 0.0005 Then
                         prfjev(6, p) = utok(2, r)
                         prfjev(7, p) = Math.Round(If(delkaUseku(r) > 0, Math.Max(0, Math.Min(1, (utok(4, r) - km) / delkaUseku(r))), 0), 6)
                         nalezen = True
@@ -162,7 +162,7 @@ Partial Public Class FrmMain
         nacist(prfjev, souborprfjev, "PRF_JEV")
         nacistGeometrii()
         For p = 0 To UBound(prfjev, 2)
-            If (paramxy = "R" And cislo(prfjev(20, p))) OrElse prfjev(6, p) & "" = "" OrElse Not cislo(prfjev(7, p)) Then Continue For
+            If (paramxy = "R" And ClassPrg.jeCislo(prfjev(20, p))) OrElse prfjev(6, p) & "" = "" OrElse Not ClassPrg.jeCislo(prfjev(7, p)) Then Continue For
             Dim bod = bodNaUseku(prfjev(6, p), prfjev(7, p))
             If bod Is Nothing Then
                 upozorneni("úsek " & prfjev(6, p) & " profilu " & prfjev(0, p) & " nemá geometrii, souřadnice se neurčí!")
@@ -183,7 +183,7 @@ Partial Public Class FrmMain
         If bod Is Nothing Then Return Nothing
         Dim nejblizsi As Object = Nothing, vzd As Double = Double.MaxValue
         For i = 0 To UBound(kota, 2)
-            If Not (cislo(kota(1, i)) And cislo(kota(2, i)) And cislo(kota(3, i))) Then Continue For
+            If Not (ClassPrg.jeCislo(kota(1, i)) And ClassPrg.jeCislo(kota(2, i)) And ClassPrg.jeCislo(kota(3, i))) Then Continue For
             Dim d As Double = vzdalenost(bod(0), bod(1), kota(1, i), kota(2, i))
             If d < vzd Then
                 vzd = d
@@ -210,7 +210,7 @@ Partial Public Class FrmMain
                     horni = bodNaUseku(utok(2, r) & "", 0)
                     dolni = bodNaUseku(utok(2, r) & "", 1)
                 End If
-                If horni Is Nothing And cislo(utok(6, r)) And cislo(utok(7, r)) And cislo(utok(8, r)) And cislo(utok(9, r)) Then
+                If horni Is Nothing And ClassPrg.jeCislo(utok(6, r)) And ClassPrg.jeCislo(utok(7, r)) And ClassPrg.jeCislo(utok(8, r)) And ClassPrg.jeCislo(utok(9, r)) Then
                     horni = {utok(6, r), utok(7, r)}
                     dolni = {utok(8, r), utok(9, r)}
                 End If
@@ -221,13 +221,13 @@ Partial Public Class FrmMain
                 utok(10, r) = kotaBodu(horni)
                 utok(11, r) = kotaBodu(dolni)
                 Dim delka As Double = If(delkaUseku(r) > 0, delkaUseku(r), If(geometrie AndAlso utokgeom.ContainsKey(utok(2, r) & ""), utokmif(5, utokgeom(utok(2, r))(0)) / 1000, 0))
-                If delka > 0 And cislo(utok(10, r)) And cislo(utok(11, r)) Then utok(12, r) = Math.Round((utok(10, r) - utok(11, r)) / delka, 3)
+                If delka > 0 And ClassPrg.jeCislo(utok(10, r)) And ClassPrg.jeCislo(utok(11, r)) Then utok(12, r) = Math.Round((utok(10, r) - utok(11, r)) / delka, 3)
             Next
             zmenit("UTOK")
         Else
             nacist(prfjev, souborprfjev, "PRF_JEV")
             For p = 0 To UBound(prfjev, 2)
-                If paramprfkota = "F" And cislo(prfjev(10, p)) Then Continue For
+                If paramprfkota = "F" And ClassPrg.jeCislo(prfjev(10, p)) Then Continue For
                 Dim vyska = kotaBodu(souradniceProfilu(p))
                 If vyska IsNot Nothing Then prfjev(10, p) = vyska
             Next
@@ -257,7 +257,7 @@ Partial Public Class FrmMain
         For r = 0 To n
             zbyva(r) = utokpritoky(r).Count
             Dim ih = radekTabulky(hlgp, utok(21, r))
-            If ih = -1 OrElse Not cislo(hlgp(2, ih)) Then
+            If ih = -1 OrElse Not ClassPrg.jeCislo(hlgp(2, ih)) Then
                 upozorneni("úsek " & utok(2, r) & " nemá hydrologické povodí s plochou (" & utok(21, r) & ")!")
             Else
                 Dim h = utok(21, r) & ""
@@ -269,7 +269,7 @@ Partial Public Class FrmMain
         Dim fronta As New Queue(Of Integer)(Enumerable.Range(0, n + 1).Where(Function(r) zbyva(r) = 0))
         Do While fronta.Count > 0
             Dim r = fronta.Dequeue()
-            If paramkm2 = "X" AndAlso utok(3, r) & "" = anoneAno AndAlso cislo(utok(13, r)) AndAlso cislo(utok(14, r)) Then
+            If paramkm2 = "X" AndAlso utok(3, r) & "" = anoneAno AndAlso ClassPrg.jeCislo(utok(13, r)) AndAlso ClassPrg.jeCislo(utok(14, r)) Then
                 plo(r) = utok(13, r)
                 dlk(r) = utok(14, r)
             Else
@@ -283,19 +283,19 @@ Partial Public Class FrmMain
         Loop
         For r = 0 To n
             If paramkm2 = "X" And utok(3, r) & "" = anoneAno Then Continue For
-            If paramkm2 <> "F" Or Not cislo(utok(13, r)) Then utok(13, r) = Math.Round(plo(r), 3)
-            If paramkm2 <> "F" Or Not cislo(utok(14, r)) Then utok(14, r) = Math.Round(dlk(r), 3)
+            If paramkm2 <> "F" Or Not ClassPrg.jeCislo(utok(13, r)) Then utok(13, r) = Math.Round(plo(r), 3)
+            If paramkm2 <> "F" Or Not ClassPrg.jeCislo(utok(14, r)) Then utok(14, r) = Math.Round(dlk(r), 3)
         Next
         For p = 0 To UBound(prfjev, 2)
-            If Not utokidx.ContainsKey(prfjev(6, p) & "") OrElse Not cislo(prfjev(7, p)) Then Continue For
+            If Not utokidx.ContainsKey(prfjev(6, p) & "") OrElse Not ClassPrg.jeCislo(prfjev(7, p)) Then Continue For
             Dim r = utokidx(prfjev(6, p))
             Dim c As Double = prfjev(7, p)
             If paramkm2 = "X" And utok(3, r) & "" = anoneAno Then Continue For
             Dim nad = utokpritoky(r).Where(Function(u) utokvtok(u) <= c + 0.000001).ToList()
             Dim ploprf As Double = nad.Sum(Function(u) plo(u)) + c * vlastni(r)
             Dim dlkprf As Double = Math.Max(c * delkaUseku(r), nad.Select(Function(u) dlk(u) + (c - utokvtok(u)) * delkaUseku(r)).DefaultIfEmpty(0).Max())
-            If paramkm2 <> "F" Or Not cislo(prfjev(22, p)) Then prfjev(22, p) = Math.Round(ploprf, 3)
-            If paramkm2 <> "F" Or Not cislo(prfjev(23, p)) Then prfjev(23, p) = Math.Round(dlkprf, 3)
+            If paramkm2 <> "F" Or Not ClassPrg.jeCislo(prfjev(22, p)) Then prfjev(22, p) = Math.Round(ploprf, 3)
+            If paramkm2 <> "F" Or Not ClassPrg.jeCislo(prfjev(23, p)) Then prfjev(23, p) = Math.Round(dlkprf, 3)
         Next
         zmenit("UTOK")
         zmenit("PRF_JEV")

@@ -16,7 +16,7 @@ Partial Public Class FrmMain
             Dim h = radekTabulky(prfjevhlg, prfjev(0, p))
             hodnota = If(h > -1, prfjevhlg(3, h), Nothing)
         End If
-        If cislo(hodnota) AndAlso hodnota > 0 Then Return CDbl(hodnota)
+        If ClassPrg.jeCislo(hodnota) AndAlso hodnota > 0 Then Return CDbl(hodnota)
         Return Nothing
     End Function
 
@@ -52,7 +52,7 @@ Partial Public Class FrmMain
             nacist(utok, souborutok, "UTOK")
             For r = 0 To UBound(utok, 2)
                 If paramq = "V" And utok(15, r) & "" <> "" Then Continue For
-                Dim vyber = If(cislo(utok(13, r)) AndAlso utok(13, r) > 0, vybratRadu(utok(13, r), profilyqm), Nothing)
+                Dim vyber = If(ClassPrg.jeCislo(utok(13, r)) AndAlso utok(13, r) > 0, vybratRadu(utok(13, r), profilyqm), Nothing)
                 utok(15, r) = If(vyber Is Nothing, "", vyber(0))
                 utok(16, r) = If(vyber Is Nothing, "", vyber(1))
                 utok(17, r) = If(vyber Is Nothing, typqmprN, typqmprR)
@@ -64,7 +64,7 @@ Partial Public Class FrmMain
         For p = 0 To UBound(prfjev, 2)
             Dim jeqm = profilyqm.Contains(p)
             If paramq = "Y" And Not jeqm And prfjev(13, p) & "" <> dvsS Then Continue For
-            If paramq = "F" And (prfjev(24, p) & "" <> "" And cislo(prfjev(25, p)) Or prfjev(26, p) & "" = prfqmpR) Then Continue For
+            If paramq = "F" And (prfjev(24, p) & "" <> "" And ClassPrg.jeCislo(prfjev(25, p)) Or prfjev(26, p) & "" = prfqmpR) Then Continue For
             If jeqm Then
                 prfjev(24, p) = prfjev(0, p)
                 prfjev(25, p) = 1
@@ -108,11 +108,11 @@ Partial Public Class FrmMain
         Dim nove As New List(Of Object())
         Dim prevedene As New HashSet(Of String)
         For p = 0 To UBound(prfjev, 2)
-            If prfjev(24, p) & "" = "" OrElse Not cislo(prfjev(25, p)) OrElse prfjev(24, p) & "" = prfjev(0, p) & "" OrElse prfjev(26, p) & "" = prfqmpP OrElse prfjev(26, p) & "" = prfqmpR Then Continue For
+            If prfjev(24, p) & "" = "" OrElse Not ClassPrg.jeCislo(prfjev(25, p)) OrElse prfjev(24, p) & "" = prfjev(0, p) & "" OrElse prfjev(26, p) & "" = prfqmpP OrElse prfjev(26, p) & "" = prfqmpR Then Continue For
             Dim pocet = 0
             For i = 0 To UBound(radaqm, 2)
                 If radaqm(0, i) & "" <> prfjev(24, p) & "" Then Continue For
-                nove.Add({prfjev(0, p), radaqm(1, i), radaqm(2, i), If(cislo(radaqm(3, i)), Math.Round(radaqm(3, i) * prfjev(25, p), 4), radaqm(3, i))})
+                nove.Add({prfjev(0, p), radaqm(1, i), radaqm(2, i), If(ClassPrg.jeCislo(radaqm(3, i)), Math.Round(radaqm(3, i) * prfjev(25, p), 4), radaqm(3, i))})
                 pocet += 1
             Next
             If pocet = 0 Then
@@ -261,7 +261,7 @@ Partial Public Class FrmMain
                 Dim p = prvniProfil(r, 0)
                 radky.Add({vymezuzH & "_" & utok(2, r), If(p > -1, prfjev(0, p), ""), utok(2, r), vymezuzH})
             End If
-            If utokdolni(r) = -1 And cislo(utok(4, r)) Then
+            If utokdolni(r) = -1 And ClassPrg.jeCislo(utok(4, r)) Then
                 Dim p = If(prfnauseku.ContainsKey(r), prfnauseku(r).Last(), -1)
                 radky.Add({vymezuzD & "_" & utok(2, r), If(p > -1, prfjev(0, p), ""), utok(2, r), vymezuzD})
             End If

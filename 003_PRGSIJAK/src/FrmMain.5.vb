@@ -31,7 +31,7 @@ Partial Public Class FrmMain
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
                                     FrmParams.ChkQvscas, FrmParams.ChkQV, FrmParams.ChkMtdjX, FrmParams.GroupPrfcasjAT,
                                     FrmParams.GroupUtokcasj, FrmParams.ChkRadaJakT, FrmParams.ChkOdbourVst, FrmParams.ChkOpa) Then Exit Sub
-        Dim chyba As String = ""
+        Dim chyba As Exception = Nothing
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)
             paramqvscas = ClassPrg.hodnotaVolby(FrmParams.ChkQvscas)
@@ -73,11 +73,9 @@ Partial Public Class FrmMain
                 paramlock = "Y"
                 sloucitVstupy()
             End If
-        Catch ex As Exception
-            chyba = ex.Message
+        Catch chyba
         End Try
-        paramlock = "N"
-        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
 
     Private Sub nacistTabulky()
@@ -85,20 +83,20 @@ Partial Public Class FrmMain
         ukjak = ClassPrg.nacistTabulku(souborukjak, odd, LblUkN)
         jakvst = ClassPrg.nacistTabulku(souborjakvst, odd, LblUkN)
         jakvstdat = ClassPrg.nacistTabulku(souborjakvstdat, odd, LblUkN)
-        utok = nacistVolitelne(souborutok)
-        nadrz = nacistVolitelne(soubornadrz)
-        nazdrz = nacistVolitelne(soubornazdrz)
-        nazdro = nacistVolitelne(soubornazdro)
-        vymezuz = nacistVolitelne(souborvymezuz)
-        sredp = nacistVolitelne(souborsredp)
-        radaqovl = nacistVolitelne(souborradaqovl)
-        sutmtdj = nacistVolitelne(souborsutmtdj)
-        sutmtdjkf = nacistVolitelne(souborsutmtdjkf)
-        snamtdj = nacistVolitelne(souborsnamtdj)
-        snamtdjkf = nacistVolitelne(souborsnamtdjkf)
+        utok = ClassPrg.nacistTabulku(souborutok, odd, LblUkN, povinna:=False)
+        nadrz = ClassPrg.nacistTabulku(soubornadrz, odd, LblUkN, povinna:=False)
+        nazdrz = ClassPrg.nacistTabulku(soubornazdrz, odd, LblUkN, povinna:=False)
+        nazdro = ClassPrg.nacistTabulku(soubornazdro, odd, LblUkN, povinna:=False)
+        vymezuz = ClassPrg.nacistTabulku(souborvymezuz, odd, LblUkN, povinna:=False)
+        sredp = ClassPrg.nacistTabulku(souborsredp, odd, LblUkN, povinna:=False)
+        radaqovl = ClassPrg.nacistTabulku(souborradaqovl, odd, LblUkN, povinna:=False)
+        sutmtdj = ClassPrg.nacistTabulku(souborsutmtdj, odd, LblUkN, povinna:=False)
+        sutmtdjkf = ClassPrg.nacistTabulku(souborsutmtdjkf, odd, LblUkN, povinna:=False)
+        snamtdj = ClassPrg.nacistTabulku(souborsnamtdj, odd, LblUkN, povinna:=False)
+        snamtdjkf = ClassPrg.nacistTabulku(souborsnamtdjkf, odd, LblUkN, povinna:=False)
         'průtokové řady: z výstupů simulace množství (PRFVS_ID) nebo z řad RADA_QM (PRFQM_ID)
         If paramqvscas = "Y" Then nacistPrutoky(ClassPrg.nacistTabulku(souborprfvscas, odd, LblUkN), "VS", 8)
-        radaqm = nacistVolitelne(souborradaqm, paramqvscas <> "Y")
+        radaqm = ClassPrg.nacistTabulku(souborradaqm, odd, LblUkN, , , paramqvscas <> "Y")
         nacistPrutoky(radaqm, "QM", 3)
         'řádky jednoho úseku za sebou se vzestupným průtokem (rychlostVQ)
         If paramqv = "Y" Then utokqv = raditPole2d(ClassPrg.nacistTabulku(souborutokqv, odd, LblUkN), "0;1", "C;N", "A;A")
@@ -116,23 +114,14 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' A table that a task may leave out: without its file it is empty (the prg.cfg row must still
-    ''' be there); a required one is loaded as nacistTabulku does.
-    ''' </summary>
-    Private Function nacistVolitelne(ByVal soubor() As Object, Optional ByVal povinne As Boolean = False) As Object
-        If Not povinne AndAlso CStr(soubor(0)) <> "" AndAlso Not File.Exists(soubor(0)) Then Return New Object(UBound(Split(soubor(1), ";")), -1) {}
-        Return ClassPrg.nacistTabulku(soubor, odd, LblUkN)
-    End Function
-
-    ''' <summary>
     ''' Monthly flows of a series table (id, year, month in columns 0-2) by the key "rada|id|year|month|":
     ''' the mean of the rows of a month (a table with daily rows gives the monthly mean).
     ''' </summary>
     Private Sub nacistPrutoky(ByVal pole As Object, ByVal rada As String, ByVal sloupecq As Integer)
         Dim pocty As New Dictionary(Of String, Integer)
         For r As Integer = 0 To UBound(pole, 2)
-            If Not IsNumeric(pole(sloupecq, r)) OrElse Not IsNumeric(pole(1, r)) OrElse Not IsNumeric(pole(2, r)) Then Continue For
-            Dim klic As String = klicRadku(rada, pole(0, r), pole(1, r), pole(2, r))
+            If Not ClassPrg.jeCislo(pole(sloupecq, r)) OrElse Not ClassPrg.jeCislo(pole(1, r)) OrElse Not ClassPrg.jeCislo(pole(2, r)) Then Continue For
+            Dim klic As String = ClassPrg.klic(rada, pole(0, r), pole(1, r), pole(2, r))
             If prutoky.ContainsKey(klic) Then
                 prutoky(klic) = (prutoky(klic) * pocty(klic) + pole(sloupecq, r)) / (pocty(klic) + 1)
                 pocty(klic) += 1
@@ -145,37 +134,6 @@ Partial Public Class FrmMain
             krokdo = Math.Max(krokdo, pole(1, r) * 12 + pole(2, r) - 1)
         Next
     End Sub
-
-    Private Function klicRadku(ByVal ParamArray hodnoty() As Object) As String
-        Dim klic As String = ""
-        For Each hodnota In hodnoty
-            klic &= CStr(hodnota) & "|"
-        Next
-        Return klic
-    End Function
-
-    ''' <summary>
-    ''' Rows of a table grouped by the values of the given columns (key as klicRadku makes it).
-    ''' </summary>
-    Private Function seskupit(ByVal pole As Object, ByVal ParamArray sloupce() As Integer) As Dictionary(Of String, List(Of Integer))
-        Dim skupiny As New Dictionary(Of String, List(Of Integer))
-        For r As Integer = 0 To UBound(pole, 2)
-            Dim hodnoty(UBound(sloupce)) As Object
-            For s As Integer = 0 To UBound(sloupce)
-                hodnoty(s) = pole(sloupce(s), r)
-            Next
-            Dim klic As String = klicRadku(hodnoty)
-            If Not skupiny.ContainsKey(klic) Then skupiny.Add(klic, New List(Of Integer))
-            skupiny(klic).Add(r)
-        Next
-        Return skupiny
-    End Function
-
-    Private Function radkySkupiny(ByVal skupiny As Dictionary(Of String, List(Of Integer)), ByVal ParamArray hodnoty() As Object) As List(Of Integer)
-        Dim radky As List(Of Integer) = Nothing
-        If skupiny.TryGetValue(klicRadku(hodnoty), radky) Then Return radky
-        Return New List(Of Integer)
-    End Function
 
     ''' <summary>
     ''' The twelve monthly values of a row (M01..M12 from column prvni on); without a row, twelve
@@ -222,16 +180,16 @@ Partial Public Class FrmMain
         navaznostProfilu()
 
         ReDim typpvs(n), typnadrze(n), zdrzeniprofilu(n), objemprofilu(n), radaprofilu(n), koefprofilu(n), qvprofilu(n), rychlostprofilu(n)
-        Dim useky = seskupit(utok, 2)
-        Dim qv = seskupit(utokqv, 0)
-        Dim mista = seskupit(vymezuz, 1)
-        Dim nadrze = seskupit(nadrz, 2)
-        Dim zdrzeni = seskupit(nazdrz, 0)
-        Dim objemy = seskupit(nazdro, 0)
+        Dim useky = ClassPrg.rejstrik(utok, 2)
+        Dim qv = ClassPrg.rejstrik(utokqv, 0)
+        Dim mista = ClassPrg.rejstrik(vymezuz, 1)
+        Dim nadrze = ClassPrg.rejstrik(nadrz, 2)
+        Dim zdrzeni = ClassPrg.rejstrik(nazdrz, 0)
+        Dim objemy = ClassPrg.rejstrik(nazdro, 0)
         exvymezuzh = False
         For k As Integer = 0 To n
             Dim usek As Object = prfjev(6, k)
-            prfjev(62, k) = If(IsNumeric(prfjev(33, k)), prfjev(33, k), 0)
+            prfjev(62, k) = If(ClassPrg.jeCislo(prfjev(33, k)), prfjev(33, k), 0)
             prfjev(84, k) = -1
             prfjev(85, k) = 0
             prfjev(88, k) = "N"
@@ -239,15 +197,15 @@ Partial Public Class FrmMain
             'úsek toku: koeficient x modelu R1 a rychlost proudění bez Q-V charakteristiky
             prfjev(69, k) = 0
             rychlostprofilu(k) = 0
-            For Each r In radkySkupiny(useky, usek)
-                If IsNumeric(utok(20, r)) Then prfjev(69, k) = utok(20, r)
-                If IsNumeric(utok(19, r)) Then rychlostprofilu(k) = utok(19, r)
+            For Each r In ClassPrg.radky(useky, usek)
+                If ClassPrg.jeCislo(utok(20, r)) Then prfjev(69, k) = utok(20, r)
+                If ClassPrg.jeCislo(utok(19, r)) Then rychlostprofilu(k) = utok(19, r)
             Next
-            qvprofilu(k) = If(radkySkupiny(qv, usek).Count > 0, radkySkupiny(qv, usek)(0), -1)
+            qvprofilu(k) = ClassPrg.radek(qv, usek)
 
             'místa vymezení území: H = horní profil vymezeného území
             prfjev(79, k) = ""
-            For Each r In radkySkupiny(mista, prfjev(0, k))
+            For Each r In ClassPrg.radky(mista, prfjev(0, k))
                 If prfjev(79, k) <> vymezuzH Then prfjev(79, k) = vymezuz(3, r)
             Next
             If prfjev(79, k) = vymezuzH Then
@@ -257,7 +215,7 @@ Partial Public Class FrmMain
             'profily zápisu časových řad pro místa vymezení (V) nebo konce úseků (A)
             Dim konecuseku As Boolean = prfjev(61, k) = -1 OrElse prfjev(6, prfjev(61, k)) <> usek
             If paramaktcasjutok = "V" Then
-                prfjev(87, k) = If(radkySkupiny(mista, prfjev(0, k)).Count > 0, "Y", "N")
+                prfjev(87, k) = If(ClassPrg.radky(mista, prfjev(0, k)).Count > 0, "Y", "N")
             ElseIf paramaktcasjutok = "A" Then
                 prfjev(87, k) = If(konecuseku, "Y", "N")
             Else
@@ -275,29 +233,26 @@ Partial Public Class FrmMain
 
             'nádrž v profilu (PRFVS_ID profilu) nebo nádrž nad profilem (jiný PRFVS_ID)
             typnadrze(k) = "N"
-            For Each r In radkySkupiny(nadrze, prfjev(0, k))
+            For Each r In ClassPrg.radky(nadrze, prfjev(0, k))
                 If typnadrze(k) <> "Y" Then typnadrze(k) = If(CStr(nadrz(0, r)) = CStr(prfjev(1, k)), "Y", "R")
             Next
-            zdrzeniprofilu(k) = mesice(nazdrz, radkySkupiny(zdrzeni, prfjev(0, k)), 1)
-            objemprofilu(k) = mesice(nazdro, radkySkupiny(objemy, prfjev(0, k)), 1)
+            zdrzeniprofilu(k) = mesice(nazdrz, ClassPrg.radky(zdrzeni, prfjev(0, k)), 1)
+            objemprofilu(k) = mesice(nazdro, ClassPrg.radky(objemy, prfjev(0, k)), 1)
 
             'průtoková řada profilu
             radaprofilu(k) = ""
             koefprofilu(k) = 1
-            If paramqvscas = "Y" AndAlso prutoky.ContainsKey(klicRadku("VS", prfjev(1, k))) Then
-                radaprofilu(k) = klicRadku("VS", prfjev(1, k))
-            ElseIf prutoky.ContainsKey(klicRadku("QM", prfjev(24, k))) Then
-                radaprofilu(k) = klicRadku("QM", prfjev(24, k))
-                If IsNumeric(prfjev(25, k)) Then koefprofilu(k) = prfjev(25, k)
+            If paramqvscas = "Y" AndAlso prutoky.ContainsKey(ClassPrg.klic("VS", prfjev(1, k))) Then
+                radaprofilu(k) = ClassPrg.klic("VS", prfjev(1, k))
+            ElseIf prutoky.ContainsKey(ClassPrg.klic("QM", prfjev(24, k))) Then
+                radaprofilu(k) = ClassPrg.klic("QM", prfjev(24, k))
+                If ClassPrg.jeCislo(prfjev(25, k)) Then koefprofilu(k) = prfjev(25, k)
             End If
             prfjev(80, k) = If(radaprofilu(k) <> "" OrElse prfjev(79, k) = "H", "Y", "N")
-            If prfjev(80, k) <> "Y" Then
-                zpracProgress(startproc, 5, "! upozornění: profil " & prfjev(0, k) & " nemá průtokovou řadu, simulace jím neprochází", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-                varovani = True
-            End If
+            If prfjev(80, k) <> "Y" Then ClassPrg.upozorneni(varovani, "profil " & prfjev(0, k) & " nemá průtokovou řadu, simulace jím neprochází", souborlog, prgname)
         Next
         If exvymezuzh Then vymezuzcasj = ClassPrg.nacistTabulku(souborvymezuzcasj, odd, LblUkN)
-        qovlprofilu = seskupit(radaqovl, 0, 2, 3)
+        qovlprofilu = ClassPrg.rejstrik(radaqovl, 0, 2, 3)
     End Sub
 
     ''' <summary>
@@ -320,22 +275,18 @@ Partial Public Class FrmMain
     ''' previous run removed and the buffer of the per-input results emptied.
     ''' </summary>
     Private Sub zalozitVystupy()
-        zalozit(souborprfcasj)
-        If paramaktcasjprf = "X" Then zalozit(souborprfjp)
-        If paramaktcasjutok = "V" OrElse paramaktcasjutok = "A" Then zalozit(souborvymezuzcasj)
+        ClassPrg.zapsatTabulku(Nothing, souborprfcasj, odd, LblUkN)
+        If paramaktcasjprf = "X" Then ClassPrg.zapsatTabulku(Nothing, souborprfjp, odd, LblUkN)
+        If paramaktcasjutok = "V" OrElse paramaktcasjutok = "A" Then ClassPrg.zapsatTabulku(Nothing, souborvymezuzcasj, odd, LblUkN)
         If paramodbourvst = "Y" Then
-            zalozit(souborprfcasjv)
-            zalozit(souborprfjv)
+            ClassPrg.zapsatTabulku(Nothing, souborprfcasjv, odd, LblUkN)
+            ClassPrg.zapsatTabulku(Nothing, souborprfjv, odd, LblUkN)
         End If
         For Each soubor In docasneSoubory()
             File.Delete(soubor)
         Next
         ReDim prfcasjv(15, -1)
         idxprfcasjv = -1
-    End Sub
-
-    Private Sub zalozit(ByVal soubor() As Object)
-        If zapsatSoubor(New Object(0, -1) {}, soubor(0), False, odd, "ALL", soubor(1), soubor(2)) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
     End Sub
 
     'dočasné soubory zapisprfcasjvtmp (prfcasjv_tmp.<profil>.txt)
@@ -356,28 +307,27 @@ Partial Public Class FrmMain
         Dim n As Integer = UBound(prfjev, 2)
         Dim uk As Object = ukjak(0, jaku)
         jakvstdatu = filtrovatPole2d(jakvstdat, "13", CStr(uk))
-        Dim vstupy = seskupit(jakvst, 0)
-        Dim opatreniuseku = seskupit(opautok, 1, 2)
+        Dim vstupy = ClassPrg.rejstrik(jakvst, 0)
+        Dim opatreniuseku = ClassPrg.rejstrik(opautok, 1, 2)
         Dim vstupyprofilu(n) As List(Of Integer)
         For k As Integer = 0 To n
             vstupyprofilu(k) = New List(Of Integer)
         Next
         For r As Integer = 0 To UBound(jakvstdatu, 2)
             For m As Integer = 1 To 12
-                If Not IsNumeric(jakvstdatu(m, r)) Then jakvstdatu(m, r) = 0
+                If Not ClassPrg.jeCislo(jakvstdatu(m, r)) Then jakvstdatu(m, r) = 0
             Next
             Dim k As Integer = -1
-            For Each v In radkySkupiny(vstupy, jakvstdatu(0, r))
+            For Each v In ClassPrg.radky(vstupy, jakvstdatu(0, r))
                 If idxprofilu.ContainsKey(CStr(jakvst(1, v))) Then k = idxprofilu(CStr(jakvst(1, v)))
             Next
             If k = -1 Then
-                zpracProgress(startproc, 10, "! upozornění: vstup " & jakvstdatu(0, r) & " nemá v tabulce " & souborjakvst(3) & " profil z tabulky " & souborprfjev(3) & ", není zahrnut do simulace", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-                varovani = True
+                ClassPrg.upozorneni(varovani, "vstup " & jakvstdatu(0, r) & " nemá v tabulce " & souborjakvst(3) & " profil z tabulky " & souborprfjev(3) & ", není zahrnut do simulace", souborlog, prgname)
                 Continue For
             End If
             'opatření na úseku toku snižuje vstupy do úseku o svou účinnost
-            For Each o In radkySkupiny(opatreniuseku, prfjev(6, k), uk).Concat(radkySkupiny(opatreniuseku, prfjev(6, k), ""))
-                If IsNumeric(opautok(4, o)) Then
+            For Each o In ClassPrg.radky(opatreniuseku, prfjev(6, k), uk).Concat(ClassPrg.radky(opatreniuseku, prfjev(6, k), ""))
+                If ClassPrg.jeCislo(opautok(4, o)) Then
                     For m As Integer = 1 To 12
                         jakvstdatu(m, r) = jakvstdatu(m, r) * (1 - opautok(4, o) / 100)
                     Next
@@ -386,16 +336,16 @@ Partial Public Class FrmMain
             vstupyprofilu(k).Add(r)
         Next
 
-        Dim redukce = seskupit(sredp, 0, 1)
-        Dim opatreninadrzi = seskupit(opanad, 1, 2)
-        Dim zdrzeniopatreni = seskupit(opanadz, 0, 1)
-        Dim objemyopatreni = seskupit(opanado, 0, 1)
-        Dim koncentrace = seskupit(radajakt, 0, 1)
+        Dim redukce = ClassPrg.rejstrik(sredp, 0, 1)
+        Dim opatreninadrzi = ClassPrg.rejstrik(opanad, 1, 2)
+        Dim zdrzeniopatreni = ClassPrg.rejstrik(opanadz, 0, 1)
+        Dim objemyopatreni = ClassPrg.rejstrik(opanado, 0, 1)
+        Dim koncentrace = ClassPrg.rejstrik(radajakt, 0, 1)
         For k As Integer = 0 To n
             prfjev(82, k) = vstupyprofilu(k).ToArray()
             prfjev(53, k) = 0
-            For Each r In radkySkupiny(redukce, prfjev(6, k), uk)
-                If IsNumeric(sredp(2, r)) Then prfjev(53, k) = sredp(2, r)
+            For Each r In ClassPrg.radky(redukce, prfjev(6, k), uk)
+                If ClassPrg.jeCislo(sredp(2, r)) Then prfjev(53, k) = sredp(2, r)
             Next
             prfjev(75, k) = metoda(utmtdj, prfjev(6, k), uk, sutmtdj, sutmtdjkf, True)
             'bez metody nebo bez rychlosti proudění se v úseku neodbourává
@@ -405,15 +355,15 @@ Partial Public Class FrmMain
             prfjev(86, k) = objemprofilu(k)
             Dim typ As String = typnadrze(k)
             'opatření na nádrži: doby zdržení a objemy podle opatření
-            Dim opatreni = radkySkupiny(opatreninadrzi, prfjev(0, k), uk)
-            If opatreni.Count = 0 Then opatreni = radkySkupiny(opatreninadrzi, prfjev(0, k), "")
+            Dim opatreni = ClassPrg.radky(opatreninadrzi, prfjev(0, k), uk)
+            If opatreni.Count = 0 Then opatreni = ClassPrg.radky(opatreninadrzi, prfjev(0, k), "")
             If opatreni.Count > 0 Then
-                prfjev(71, k) = mesice(opanadz, radkySkupiny(zdrzeniopatreni, opanad(0, opatreni(0)), prfjev(0, k)), 2)
-                prfjev(86, k) = mesice(opanado, radkySkupiny(objemyopatreni, opanad(0, opatreni(0)), prfjev(0, k)), 2)
+                prfjev(71, k) = mesice(opanadz, ClassPrg.radky(zdrzeniopatreni, opanad(0, opatreni(0)), prfjev(0, k)), 2)
+                prfjev(86, k) = mesice(opanado, ClassPrg.radky(objemyopatreni, opanad(0, opatreni(0)), prfjev(0, k)), 2)
                 If typ = "N" Then typ = "Y"
             End If
             prfjev(70, k) = If(prfjev(76, k) Is Nothing, "N", typ)
-            prfjev(81, k) = If(radkySkupiny(koncentrace, prfjev(0, k), uk).Count > 0, "Y", "N")
+            prfjev(81, k) = If(ClassPrg.radky(koncentrace, prfjev(0, k), uk).Count > 0, "Y", "N")
         Next
         ReDim prfcasj(23, n)
         For k As Integer = 0 To n
@@ -485,8 +435,7 @@ Partial Public Class FrmMain
             prfcasj(12, k) = If((prfjev(13, k) = pvsS OrElse prfjev(87, k) = "Y") AndAlso IsNumeric(q), CObj(0), "")
             prfcasj(18, k) = If(qvprofilu(k) > -1 AndAlso IsNumeric(q), rychlostVQ(CStr(prfjev(6, k)), q, qvprofilu(k)), rychlostprofilu(k))
             prfcasj(22, k) = prfjev(82, k)
-            Dim zdroje = radkySkupiny(qovlprofilu, prfjev(0, k), rok, mesic)
-            prfjev(89, k) = If(zdroje.Count > 0, zdroje(0), -1)
+            prfjev(89, k) = ClassPrg.radek(qovlprofilu, prfjev(0, k), rok, mesic)
         Next
     End Sub
 
@@ -558,7 +507,7 @@ Partial Public Class FrmMain
             Next
             If usek Then pole(0, i) = prfjev(6, profily(i))
         Next
-        If zapsatSoubor(pole, soubor(0), True, odd, "ALL", soubor(1), soubor(2)) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
+        ClassPrg.zapsatTabulku(pole, soubor, odd, Nothing, True)
     End Sub
 
     ''' <summary>
@@ -571,7 +520,7 @@ Partial Public Class FrmMain
             Dim pole As Object = nacistSoubor(soubor, souborprfcasjvtmp(1), souborprfcasjvtmp(2), odd, -1, LblUkN)
             If UBound(pole, 1) = -1 Then Throw New Exception("Chyba při načítání dočasného souboru " & soubor & "!")
             pole = raditPole2d(pole, "3;4;1;2", "C;C;N;N", "A;A;A;A")
-            If zapsatSoubor(pole, souborprfcasjv(0), True, odd, "ALL", souborprfcasjv(1), souborprfcasjv(2)) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & souborprfcasjv(3) & "!")
+            ClassPrg.zapsatTabulku(pole, souborprfcasjv, odd, Nothing, True)
             Dim jv(13, UBound(pole, 2)) As Object
             Dim n As Integer = -1
             For r As Integer = 0 To UBound(pole, 2)
@@ -592,7 +541,7 @@ Partial Public Class FrmMain
                 If pole(14, r) < jv(12, n) Then jv(12, n) = pole(14, r)
             Next
             ReDim Preserve jv(13, n)
-            If zapsatSoubor(jv, souborprfjv(0), True, odd, "ALL", souborprfjv(1), souborprfjv(2)) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & souborprfjv(3) & "!")
+            ClassPrg.zapsatTabulku(jv, souborprfjv, odd, Nothing, True)
             File.Delete(soubor)
         Next
     End Sub

@@ -14,7 +14,7 @@ Partial Public Class FrmMain
                                     FrmParams.ChkSTATS, FrmParams.ChkSTATY, FrmParams.ChkRQP, FrmParams.ChkJakVSJ, FrmParams.ChkJakCRJ, FrmParams.ChkJakPPJ,
                                     FrmParams.ChkJakCRJA, FrmParams.ChkJakVZO, FrmParams.ChkCRHN, FrmParams.ChkNOVN, FrmParams.ChkMVEL, FrmParams.ChkCRAMD,
                                     FrmParams.ChkGfUDat) Then Exit Sub
-        Dim chyba As String = ""
+        Dim chyba As Exception = Nothing
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)
             If Not pokracovat(0, "Načtení voleb a konfigurace, data: " & adresarvar) Then Exit Try
@@ -75,15 +75,15 @@ Partial Public Class FrmMain
 
             ' výstupní tabulky počítaných voleb se zapisují znovu (rutiny do nich připisují)
             paramlock = "Y"
-            If nadrze Or cpq Or cram Or mvel Or ov Or gfudat Then novaTabulka(souborgrafprf, "GRAF_PRF")
-            If statistikyprf Then novaTabulka(souborstatprf, "STAT_PRF")
-            If gfudat Then novaTabulka(souborpozcas, "POZ_CAS")
-            If ppoov Then novaTabulka(souborgraftok, "GRAF_TOK")
-            If jakcrj Then novaTabulka(souborgrafjprf, "GRAFJ_PRF")
-            If jakppj Then novaTabulka(souborgrafjtok, "GRAFJ_TOK")
+            If nadrze Or cpq Or cram Or mvel Or ov Or gfudat Then ClassPrg.zapsatTabulku(Nothing, souborgrafprf, odd, LblUkN)
+            If statistikyprf Then ClassPrg.zapsatTabulku(Nothing, souborstatprf, odd, LblUkN)
+            If gfudat Then ClassPrg.zapsatTabulku(Nothing, souborpozcas, odd, LblUkN)
+            If ppoov Then ClassPrg.zapsatTabulku(Nothing, souborgraftok, odd, LblUkN)
+            If jakcrj Then ClassPrg.zapsatTabulku(Nothing, souborgrafjprf, odd, LblUkN)
+            If jakppj Then ClassPrg.zapsatTabulku(Nothing, souborgrafjtok, odd, LblUkN)
             If jakvsj Then
-                novaTabulka(souborstatjprf, "STATJ_PRF")
-                novaTabulka(souborstatjradaj, "STATJ_RADAJ")
+                ClassPrg.zapsatTabulku(Nothing, souborstatjprf, odd, LblUkN)
+                ClassPrg.zapsatTabulku(Nothing, souborstatjradaj, odd, LblUkN)
             End If
             paramlock = "N"
 
@@ -94,7 +94,7 @@ Partial Public Class FrmMain
                 ' profily podle PRFJEV_ID: rutiny grafů podélných profilů je procházejí s ukazatelem
                 prfjev = ClassArrays.raditPole2d(prfjev, "0", "C", "A", LblUkN)
                 ' úseky toků nejsou povinné, bez nich se tok bere z profilu
-                If CStr(souborutok(0)) <> "" AndAlso System.IO.File.Exists(souborutok(0)) Then utok = ClassPrg.nacistTabulku(souborutok, odd, LblUkN)
+                utok = ClassPrg.nacistTabulku(souborutok, odd, LblUkN, povinna:=False)
             End If
             If mnozstvi Then
                 prfvscas = ClassPrg.nacistTabulku(souborprfvscas, odd, LblUkN, "", 43)
@@ -190,7 +190,7 @@ Partial Public Class FrmMain
                     If Not pokracovat(69, "Rezervy průtoků v profilech") Then Exit Try
                     RezervyPrutoku()
                 End If
-                If ClassIO.zapsatSoubor(stats, souborstatprf(0), True, odd, "ALL", souborstatprf(1), souborstatprf(2)) = -1 Then Err.Raise(75)
+                ClassPrg.zapsatTabulku(stats, souborstatprf, odd, Nothing, True)
             End If
 
             If jakvsj Or jakcrj Or jakppj Then
@@ -227,11 +227,9 @@ Partial Public Class FrmMain
                     StavyJakosti(jakpoz, 0, 1, 5, souborstatjradaj)
                 End If
             End If
-        Catch ex As Exception
-            chyba = ex.Message
+        Catch chyba
         End Try
-        paramlock = "N"
-        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
 
     Private Function zvoleno(ByVal volba As Control) As Boolean
@@ -242,18 +240,8 @@ Partial Public Class FrmMain
     ''' Zápis postupu do ukazatele a protokolu; False, když uživatel požádal o ukončení výpočtu.
     ''' </summary>
     Private Function pokracovat(ByVal procenta As Double, ByVal text As String) As Boolean
-        If ukoncit Then Return False
-        logtext = ClassProgress.zpracProgress(startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-        Return Not ukoncit
+        Return ClassPrg.krok(True, ukoncit, startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
     End Function
-
-    ''' <summary>
-    ''' Výstupní tabulka znovu jen s hlavičkou.
-    ''' </summary>
-    Private Sub novaTabulka(ByVal soubor() As Object, ByVal kod As String)
-        If CStr(soubor(0)) = "" Then Throw New Exception("V konfiguračním souboru chybí definice tabulky " & kod & "!")
-        If ClassIO.zapsatHlavicku(soubor(0), odd, soubor(1)) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
-    End Sub
 
     ''' <summary>
     ''' Statistiky jakosti celé řady a jednotlivých roků, s počtem prázdných hodnot.
@@ -266,14 +254,6 @@ Partial Public Class FrmMain
             End If
         Next
     End Sub
-
-    Private Function najitRadek(ByVal pole As Object, ByVal sloupec As Integer, ByVal hodnota As Object) As Integer
-        Dim r As Integer
-        For r = 0 To UBound(pole, 2)
-            If pole(sloupec, r) = hodnota Then Return r
-        Next
-        Return -1
-    End Function
 
     ' *************************************************************************************************
     ' DOPLNĚNÍ VYPOČTENÝCH SLOUPCŮ ČASOVÝCH ŘAD V PROFILECH (ZA HLAVIČKOU TABULKY PRFVS_CAS)
@@ -299,15 +279,17 @@ Partial Public Class FrmMain
             If CStr(prfvscas(3, i)) <> "" AndAlso prfvscas(3, i) > 0 Then krok = "D"
         Next
         prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
+        Dim rejnadrz = ClassPrg.rejstrik(nadrz, 0), rejstna = ClassPrg.rejstrik(nastna, 0), rejzana = ClassPrg.rejstrik(nazana, 0)
+        Dim rejjev = ClassPrg.rejstrik(prfjev, 1), rejhlg = ClassPrg.rejstrik(prfjevhlg, 0)
         id = Nothing
         For i = 0 To UBound(prfvscas, 2)
             If i = 0 OrElse prfvscas(0, i) <> id Then
                 id = prfvscas(0, i)
-                rnadrz = najitRadek(nadrz, 0, id)
-                rstna = najitRadek(nastna, 0, id)
-                rzana = najitRadek(nazana, 0, id)
-                rjev = najitRadek(prfjev, 1, id)
-                If rjev > -1 Then rjev = najitRadek(prfjevhlg, 0, prfjev(0, rjev))
+                rnadrz = ClassPrg.radek(rejnadrz, id)
+                rstna = ClassPrg.radek(rejstna, id)
+                rzana = ClassPrg.radek(rejzana, id)
+                rjev = ClassPrg.radek(rejjev, id)
+                If rjev > -1 Then rjev = ClassPrg.radek(rejhlg, prfjev(0, rjev))
                 koty = New Object() {-1, -1, -1, -1}
                 For k = 0 To UBound(nachar, 2)
                     If nachar(0, k) = id Then

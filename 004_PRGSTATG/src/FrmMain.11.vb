@@ -25,6 +25,7 @@ Partial Public Class FrmMain
         Dim statspoc() As Object = {statMZASSTAVBSPOC, statMZASSTAVPSPOC, statMZASSTAVRSPOC}
         Dim statsdlk() As Object = {statMZASSTAVBSDLK, statMZASSTAVPSDLK, statMZASSTAVRSDLK}
         Dim u() As Integer
+        Dim rejnadrz = ClassPrg.rejstrik(nadrz, 0)
         prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
         For Each skupina In skupiny(prfvscas, 0)
             Dim id As Object = prfvscas(0, skupina(0))
@@ -38,7 +39,7 @@ Partial Public Class FrmMain
                 pridatStat(statPOZPORMESP, id, temaPOZ, nazvy(11), Math.Round(100 * u(0) / poruchy.Count, 3))
                 pridatStat(statPOZPORPOC, id, temaPOZ, nazvy(11), u(1))
             End If
-            Dim rnadrz As Integer = najitRadek(nadrz, 0, id)
+            Dim rnadrz As Integer = ClassPrg.radek(rejnadrz, id)
             Dim zasoba As List(Of Double) = hodnotyRady(skupina, 9)
             If rnadrz > -1 AndAlso zasoba.Count > 0 Then
                 Dim zo As Double = nadrz(4, rnadrz)
@@ -167,13 +168,14 @@ Partial Public Class FrmMain
         Dim grafy(7, -1) As Object
         ReDim pozcas(6, -1)
         Dim n As Integer = -1
+        Dim rejjev = ClassPrg.rejstrik(prfjev, 0), rejzdr = ClassPrg.rejstrik(zdrpoz, 0)
         For r = 0 To UBound(jevpoz, 2)
-            Dim rjev As Integer = najitRadek(prfjev, 0, jevpoz(0, r))
+            Dim rjev As Integer = ClassPrg.radek(rejjev, jevpoz(0, r))
             If rjev = -1 Then Continue For
             Dim id As Object = prfjev(1, rjev)
             For d = 0 To UBound(pozdat, 2)
                 If pozdat(0, d) <> jevpoz(1, r) Then Continue For
-                Dim rzdr As Integer = najitRadek(zdrpoz, 0, pozdat(1, d))
+                Dim rzdr As Integer = ClassPrg.radek(rejzdr, pozdat(1, d))
                 Dim popis As Object = pozdat(0, d) & If(rzdr > -1, " " & zdrpoz(1, rzdr), "")
                 For m = 1 To 12
                     Dim klic As String = id & "|" & pozdat(2, d) & "|" & m

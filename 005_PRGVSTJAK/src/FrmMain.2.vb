@@ -1,5 +1,6 @@
 Imports DLLTOOLS
 Imports DLLTOOLS.ClassProgress
+Imports DLLTOOLS.ClassPrg
 
 Partial Public Class FrmMain
 
@@ -9,8 +10,8 @@ Partial Public Class FrmMain
     'typy vstupů (TYP_VST) v pořadí sloupců zdrvst* tabulky SOBYV_ZNEC
     Dim typyvst() As String = {"NAT", "OSN", "PLN", "PLE", "PRU", "RYB", "ATM", "OBV", "OST"}
 
-    'rejstříky řádků tabulek podle klíče (hodnoty klíčových sloupců oddělené "|")
-    Dim rejprfjev, rejobjjev, rejobjjevdat, rejjakzdr, rejjakzdrdat, rejopaobj, rejopaobjdat, rejopazdrdat As Dictionary(Of String, Integer)
+    'rejstříky řádků tabulek podle klíčových sloupců (ClassPrg.rejstrik)
+    Dim rejprfjev, rejobjjev, rejobjjevdat, rejjakzdr, rejjakzdrdat, rejopaobj, rejopaobjdat, rejopazdrdat As Dictionary(Of String, List(Of Integer))
 
     ''' <summary>
     ''' Výpočet vstupů znečištění do sítě toků z objektů (OBJ_JEV, OBJJEV_DAT) a zdrojů znečištění
@@ -28,7 +29,7 @@ Partial Public Class FrmMain
         If Not ClassPrg.nacistStart(Me, FrmParams, povparams, souborcfg, adresarvar, startproc, starttime,
                                     FrmParams.GroupDist, FrmParams.GroupOpa, FrmParams.ChkNat, FrmParams.ChkOst,
                                     FrmParams.ChkPrm, FrmParams.ChkOpaKc, FrmParams.ChkOpaXAnal) Then Exit Sub
-        Dim chyba As String = ""
+        Dim chyba As Exception = Nothing
         Try
             ClassPrg.nacistKonfiguraci(Me, souborcfg, adresarvar)
 
@@ -40,9 +41,9 @@ Partial Public Class FrmMain
             paramprm = If(FrmParams.ChkPrm.Enabled, ClassPrg.hodnotaVolby(FrmParams.ChkPrm), anoneNe)
             paramopakc = If(FrmParams.ChkOpaKc.Enabled, ClassPrg.hodnotaVolby(FrmParams.ChkOpaKc), anoneNe)
             paramopaxanal = ClassPrg.hodnotaVolby(FrmParams.ChkOpaXAnal)
-            krok(True, 0, "Volby výpočtu: vzdálenosti " & paramdist & ", opatření " & paramopa & ", přirozené vstupy " & paramnat & ", ostatní vstupy " & paramost &
-                 ", parametry zdrojů " & paramprm & ", statistika opatření " & paramopakc & ", analýza variant " & paramopaxanal)
-            krok(True, 5, "Načtení tabulek.")
+            krok(True, ukoncit, startproc, 0, "Volby výpočtu: vzdálenosti " & paramdist & ", opatření " & paramopa & ", přirozené vstupy " & paramnat & ", ostatní vstupy " & paramost &
+                 ", parametry zdrojů " & paramprm & ", statistika opatření " & paramopakc & ", analýza variant " & paramopaxanal, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+            krok(True, ukoncit, startproc, 5, "Načtení tabulek.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
             prfjev = ClassPrg.nacistTabulku(souborprfjev, odd, LblUkN)
             objjev = ClassPrg.nacistTabulku(souborobjjev, odd, LblUkN)
             objjevdat = ClassPrg.nacistTabulku(souborobjjevdat, odd, LblUkN)
@@ -65,23 +66,21 @@ Partial Public Class FrmMain
             End If
             rejprfjev = rejstrik(prfjev, 0)
             rejobjjev = rejstrik(objjev, 0)
-            rejobjjevdat = rejstrik(objjevdat, 1)
+            rejobjjevdat = rejstrik(objjevdat, 0, 1)
             rejjakzdr = rejstrik(jakzdr, 0)
-            rejjakzdrdat = rejstrik(jakzdrdat, 1)
+            rejjakzdrdat = rejstrik(jakzdrdat, 0, 1)
             rejopaobj = rejstrik(opaobj, 0)
-            rejopaobjdat = rejstrik(opaobjdat, 1)
-            rejopazdrdat = rejstrik(opazdrdat, 2)
-            If krok(paramdist <> anoneNe, 15, "Výpočet vzdáleností objektů k profilům.") Then vzdalenostiObjektu()
-            If krok(paramopa = "X", 20, "Výpočet vstupů znečištění alternativních variant opatření.") Then vstupyVariant()
-            If krok(paramopa <> "X", 20, "Výpočet vstupů znečištění" & If(paramopa = anoneAno, " s opatřeními plánu.", ".")) Then vstupyZnecisteni(paramopa = anoneAno)
-            If krok(paramprm = anoneAno, 70, "Uložení dopočtených parametrů zdrojů.") Then parametryZdroju()
-            If krok(paramopakc = anoneAno, 80, "Statistika aplikovaných opatření.") Then statistikaOpatreni()
-            If krok(paramopaxanal = anoneAno, 90, "Analýza alternativních variant opatření.") Then analyzaVariant()
-        Catch ex As Exception
-            chyba = ex.Message
+            rejopaobjdat = rejstrik(opaobjdat, 0, 1)
+            rejopazdrdat = rejstrik(opazdrdat, 0, 1, 2)
+            If krok(paramdist <> anoneNe, ukoncit, startproc, 15, "Výpočet vzdáleností objektů k profilům.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vzdalenostiObjektu()
+            If krok(paramopa = "X", ukoncit, startproc, 20, "Výpočet vstupů znečištění alternativních variant opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vstupyVariant()
+            If krok(paramopa <> "X", ukoncit, startproc, 20, "Výpočet vstupů znečištění" & If(paramopa = anoneAno, " s opatřeními plánu.", "."), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vstupyZnecisteni(paramopa = anoneAno)
+            If krok(paramprm = anoneAno, ukoncit, startproc, 70, "Uložení dopočtených parametrů zdrojů.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then parametryZdroju()
+            If krok(paramopakc = anoneAno, ukoncit, startproc, 80, "Statistika aplikovaných opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then statistikaOpatreni()
+            If krok(paramopaxanal = anoneAno, ukoncit, startproc, 90, "Analýza alternativních variant opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then analyzaVariant()
+        Catch chyba
         End Try
-        paramlock = "N"
-        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+        ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
 
     ''' <summary>
@@ -95,7 +94,7 @@ Partial Public Class FrmMain
                 If p > -1 AndAlso (jeCislo(objjev(11, o)) And jeCislo(objjev(12, o)) And jeCislo(prfjev(11, p)) And jeCislo(prfjev(12, p))) Then
                     objjev(5, o) = Math.Round(Math.Sqrt((objjev(11, o) - prfjev(11, p)) ^ 2 + (objjev(12, o) - prfjev(12, p)) ^ 2) / 1000, 3)
                 Else
-                    upozorneni("vzdálenost objektu " & objjev(0, o) & " k profilu " & objjev(1, o) & " nelze vypočítat (chybí profil nebo souřadnice)")
+                    upozorneni(varovani, "vzdálenost objektu " & objjev(0, o) & " k profilu " & objjev(1, o) & " nelze vypočítat (chybí profil nebo souřadnice)", souborlog, prgname)
                 End If
             End If
         Next
@@ -167,7 +166,7 @@ Partial Public Class FrmMain
             If ukoncit Then Exit Sub
             Dim o = radek(rejobjjev, jakzdr(1, s))
             If o = -1 Then
-                upozorneni("objekt " & jakzdr(1, s) & " zdroje " & jakzdr(0, s) & " nebyl nalezen, zdroj není zahrnut")
+                upozorneni(varovani, "objekt " & jakzdr(1, s) & " zdroje " & jakzdr(0, s) & " nebyl nalezen, zdroj není zahrnut", souborlog, prgname)
                 Continue For
             End If
             Dim io = If(splanem, radekPlanu("OBJ", objjev(0, o), varianta), -1)
@@ -368,7 +367,7 @@ Partial Public Class FrmMain
         jakvstdat = ClassPrg.nacistTabulku(souborjakvstdat, odd, LblUkN)
         Dim opavstdat = ClassPrg.nacistTabulku(souboropavstdat, odd, LblUkN)
         Dim rejvst = rejstrik(jakvstdat, 0)
-        Dim rejopavst = rejstrik(opavstdat, 1)
+        Dim rejopavst = rejstrik(opavstdat, 0, 1)
         Dim varianty As New List(Of String)
         For i = 0 To UBound(opavstdat, 2)
             If Not varianty.Contains(opavstdat(0, i)) Then varianty.Add(opavstdat(0, i))
@@ -387,7 +386,7 @@ Partial Public Class FrmMain
                 Dim r = v * (UBound(prfcasjv, 2) + 1) + p
                 Dim pomer As Double = 1
                 Dim ivst = radek(rejvst, prfcasjv(4, p))
-                Dim iopa = radek(rejopavst, varianty(v) & "|" & prfcasjv(4, p))
+                Dim iopa = radek(rejopavst, varianty(v), prfcasjv(4, p))
                 If ivst > -1 And iopa > -1 AndAlso cislo(jakvstdat(CInt(prfcasjv(2, p)), ivst), 0) <> 0 Then
                     pomer = cislo(opavstdat(CInt(prfcasjv(2, p)) + 1, iopa), 0) / jakvstdat(CInt(prfcasjv(2, p)), ivst)
                 End If
@@ -426,11 +425,11 @@ Partial Public Class FrmMain
         Dim idxdat, idxdatopa
         poloha = CInt(poloha)
         If objzdr = "OBJ" Then
-            idxdat = radek(rejobjjevdat, objjev(0, idx) & "|" & poloha)
-            idxdatopa = If(idxopa > -1, radek(rejopaobjdat, opaobj(0, idxopa) & "|" & poloha), -1)
+            idxdat = radek(rejobjjevdat, objjev(0, idx), poloha)
+            idxdatopa = If(idxopa > -1, radek(rejopaobjdat, opaobj(0, idxopa), poloha), -1)
         Else
-            idxdat = radek(rejjakzdrdat, jakzdr(0, idx) & "|" & poloha)
-            idxdatopa = If(idxopa > -1, radek(rejopazdrdat, opazdr(0, idxopa) & "|" & opazdr(1, idxopa) & "|" & poloha), -1)
+            idxdat = radek(rejjakzdrdat, jakzdr(0, idx), poloha)
+            idxdatopa = If(idxopa > -1, radek(rejopazdrdat, opazdr(0, idxopa), opazdr(1, idxopa), poloha), -1)
         End If
         Dim h = hodnotaParametru(objzdr, poloha, idx, idxdat, poloha, idxopa, idxdatopa, mesic, nasobitrok)
         If CStr(h) = "ERR" Then Throw New Exception("Chybná hodnota parametru na pozici " & poloha & " (" & If(objzdr = "OBJ", "objekt " & objjev(0, idx), "zdroj " & jakzdr(0, idx)) & ", měsíc " & mesic & ")!")
@@ -505,33 +504,9 @@ Partial Public Class FrmMain
         Return kzz
     End Function
 
-    'rejstřík řádků podle sloupců 0..posledni (klíč hodnoty oddělené "|"); první řádek klíče platí
-    Private Function rejstrik(pole, posledni) As Dictionary(Of String, Integer)
-        Dim rej As New Dictionary(Of String, Integer)
-        For i = 0 To UBound(pole, 2)
-            Dim klic = CStr(pole(0, i))
-            For c = 1 To posledni
-                klic &= "|" & pole(c, i)
-            Next
-            If Not rej.ContainsKey(klic) Then rej.Add(klic, i)
-        Next
-        Return rej
-    End Function
-
-    Private Function radek(rej As Dictionary(Of String, Integer), klic As Object) As Integer
-        Dim i As Integer
-        If rej.TryGetValue(CStr(klic), i) Then Return i
-        Return -1
-    End Function
-
     Private Function cislo(h, nahrada)
         If jeCislo(h) Then Return CDbl(h)
         Return nahrada
-    End Function
-
-    'hodnota je číslo (prázdná hodnota není číslo ani pod Mono, jehož IsNumeric("") je True)
-    Private Function jeCislo(h) As Boolean
-        Return IsNumeric(h) AndAlso CStr(h) <> ""
     End Function
 
     Private Function standard(pole, sloupec, idx)
@@ -539,24 +514,10 @@ Partial Public Class FrmMain
         Return ""
     End Function
 
-    'krok výpočtu, je-li zvolen a výpočet nebyl ukončen uživatelem; zapíše se do protokolu
-    Private Function krok(provest As Boolean, procenta As Double, text As String) As Boolean
-        If ukoncit Or Not provest Then Return False
-        logtext = zpracProgress(startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-        Return True
-    End Function
-
-    Private Sub upozorneni(text)
-        varovani = True
-        logtext = zpracProgress(startproc, ProgressUk.Value, "! upozornění: " & text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-    End Sub
-
-    'tabulka zapsaná celá znovu podle její definice v prg.cfg
+    'tabulka zapsaná celá znovu (ClassPrg.zapsatTabulku); během zápisu nelze aplikaci ukončit
     Private Sub zapsatTabulku(pole, soubor)
         paramlock = "Y"
-        If ClassIO.zapsatSoubor(pole, soubor(0), False, odd, "ALL", soubor(1), soubor(2), LblUkN) = -1 Then
-            Throw New Exception("Chyba při zápisu tabulky " & soubor(3) & " (soubor " & soubor(0) & ")!")
-        End If
+        ClassPrg.zapsatTabulku(pole, soubor, odd, LblUkN)
         paramlock = "N"
     End Sub
 
