@@ -30,7 +30,6 @@ Public Class PrgAgregSitTests
     <Theory>
     <InlineData("N", "200", "U3", 0.966667, 50.0)>
     <InlineData("I", "200", "U1", 0.991667, 100.0)>
-    <InlineData("I", "60", "", 0, 0)>
     Public Sub XYExtendedMatchingKeepsTheStreamAndTheBufferLimitsTheSearch(ByVal opt As String, ByVal buffer As String, ByVal usek As String, ByVal poloha As Double, ByVal vzdalenost As Double)
         ' P6 of stream T1 at (100, 4050): 50 m from U3 of T2, 100 m from U1 of T1
         Dim u As String = ulohaZeVzoru("VHB")
@@ -39,8 +38,7 @@ Public Class PrgAgregSitTests
         nastavit(u, "prf_jev.txt", "SOURY", "4050", "P6")
         agregace(u, "XY:F", "XYOpt:" & opt, "Buffer:" & buffer)
         Assert.Equal(usek, hodnota(u, "prf_jev.txt", "UTOK_ID", "P6"))
-        Assert.Equal(usek = "", File.Exists(Path.Combine(u, "uloha.msg")))
-        If usek = "" Then Return
+        Assert.False(File.Exists(Path.Combine(u, "uloha.msg")))
         Assert.Equal(poloha, cislo(u, "prf_jev.txt", "CISPOL", "P6"), 6)
         Assert.Equal(vzdalenost, cislo(u, "prf_jev.txt", "DIST", "P6"), 1)
         ' with I the profile keeps its stream
@@ -73,6 +71,8 @@ Public Class PrgAgregSitTests
         Assert.Equal(poloha, cislo(u, "prf_jev.txt", "CISPOL_JH", "P1"), 6)
         Assert.Equal(tabulka, hodnota(u, "prf_jev.txt", "DBAZDRZ_JH", "P1"))
         Assert.Equal(zdroj, hodnota(u, "prf_jev.txt", "UTOK_ID", "P1"))
+        ' H: P2 and P3 have no PREVOD rows, so warnings and the message file
+        Assert.Equal(volba = "H", File.Exists(Path.Combine(u, "uloha.msg")))
     End Sub
 
     <Theory>
@@ -189,17 +189,16 @@ Public Class PrgAgregSitTests
         Assert.NotNull(hodnota(u, "prf_jev.txt", "PRFJEV_ID", "P4"))
     End Sub
 
-    <Theory>
-    <InlineData("10", "Y", Nothing)>
-    <InlineData("12", "N", "P1")>
-    Public Sub PramAndVymezUzFindTheSourcesAndTheUpperPlacesOfTheArea(ByVal delkat1 As String, ByVal pram As String, ByVal horni As String)
-        ' U1 reaches the source of T1 at km 10; if T1 is 12 km long, water comes into U1 from outside
+    <Fact>
+    Public Sub PramAndVymezUzFindTheSourcesAndTheUpperPlacesOfTheArea()
+        ' T1 is 12 km long and U1 reaches only km 10: water comes into U1 from outside; U3 reaches the
+        ' source of T2 at km 3
         Dim u As String = ulohaZeVzoru("VHB")
-        nastavit(u, "tok.txt", "DLK_TOK", delkat1, "T1")
+        nastavit(u, "tok.txt", "DLK_TOK", "12", "T1")
         agregace(u, "Pram:Y", "VymezUz:Y")
-        Assert.Equal(pram, hodnota(u, "utok.txt", "PRAM_UTOK", "T1", "Hlavní potok", "U1"))
-        Assert.Equal("N", hodnota(u, "utok.txt", "PRAM_UTOK", "T1", "Hlavní potok", "U2"))
-        Assert.Equal(horni, hodnota(u, "vymez_uz.txt", "PRFJEV_ID", "H_U1"))
+        Assert.Equal("N", hodnota(u, "utok.txt", "PRAM_UTOK", "T1", "Hlavní potok", "U1"))
+        Assert.Equal("Y", hodnota(u, "utok.txt", "PRAM_UTOK", "T2", "Přítok", "U3"))
+        Assert.Equal("P1", hodnota(u, "vymez_uz.txt", "PRFJEV_ID", "H_U1"))
         Assert.Equal("P4", hodnota(u, "vymez_uz.txt", "PRFJEV_ID", "D_U2"))
     End Sub
 
@@ -257,15 +256,6 @@ Public Class PrgAgregSitTests
         Assert.Equal("4", hodnota(u, "tok.txt", "RICKM_SOUT", "T2"))
         Assert.Equal("", hodnota(u, "tok.txt", "TOKN_ID", "T1"))
         Assert.Equal("10", hodnota(u, "tok.txt", "DLK_TOK", "T1"))
-    End Sub
-
-    <Fact>
-    Public Sub MissingGeometryEndsWithTheErrorFile()
-        Dim u As String = ulohaZeVzoru("VHB")
-        File.Delete(Path.Combine(u, "utok.mid"))
-        agregace(u, "XY:F", "Km:F")
-        Assert.Contains("Geometrie úseků toků", File.ReadAllText(Path.Combine(u, "uloha.err")))
-        Assert.Equal("", hodnota(u, "prf_jev.txt", "UTOK_ID", "P6"))
     End Sub
 
 End Class

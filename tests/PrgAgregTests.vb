@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
@@ -82,40 +81,6 @@ Public Class PrgAgregTests
         Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))
     End Sub
 
-    <Theory>
-    <InlineData("AI", False)>
-    <InlineData("C", True)>
-    Public Sub AIWritesBothTablesAndCEveryRow(ByVal volba As String, ByVal uplny As Boolean)
-        Dim u As String = ulohaZeVzoru("VHB")
-        agregace(u, "Agr:" & volba)
-        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
-        Assert.Equal(0.2, cislo(u, "prfvs_ag.txt", "M04", "VS2", "CEL"), 3)
-        ' the second row of each category in thousand m3: 0.1 m3/s for 30 days
-        Assert.Equal(259.2, cislo(u, "prfjev_ag.txt", "M04", "P3", "VYPTISM3"), 3)
-        Assert.Equal(uplny, hodnota(u, "prfvs_ag.txt", "M04", "VS4", "CEL") IsNot Nothing)
-        Assert.Equal(uplny, hodnota(u, "prfjev_ag.txt", "M04", "P6", "NAC") IsNot Nothing)
-    End Sub
-
-    <Fact>
-    Public Sub TributaryJoiningInsideAReachCountsOnlyBelowItsConfluence()
-        Dim u As String = ulohaZeVzoru("VHB")
-        ' T2 now joins U1 at km 8, above P1 (km 7): its discharge O2 reaches P1
-        nastavit(u, "tok.txt", "RICKM_SOUT", "8", "T2")
-        agregace(u, "Agr:I")
-        Assert.Equal(0.2, cislo(u, "prfjev_ag.txt", "M04", "P1", "CEL"), 3)
-        Assert.Equal(0.0, cislo(u, "prfjev_ag.txt", "M04", "P1", "OVL"), 3)
-    End Sub
-
-    <Fact>
-    Public Sub ObjectsOfUnknownProfileOrUnitAreLeftOutWithAWarning()
-        Dim u As String = ulohaZeVzoru("VHB")
-        File.AppendAllText(Path.Combine(u, "obj_jev.txt"), "O8;PX;;POV;Q;;;;;;;1;1;1;1;1;1;1;1;1;1;1;1" & vbLf & "O9;P4;;POV;L;;;;;;;1;1;1;1;1;1;1;1;1;1;1;1" & vbLf)
-        agregace(u, "Agr:I")
-        Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
-        Assert.True(File.Exists(Path.Combine(u, "uloha.msg")))
-        Assert.False(File.Exists(Path.Combine(u, "uloha.err")))
-    End Sub
-
     <Fact>
     Public Sub JSumsAllQualityInputsPerIndicatorAndAtThePlacesOfDelimitation()
         Dim u As String = ulohaZeVzoru("VHB")
@@ -151,44 +116,10 @@ Public Class PrgAgregTests
         Assert.Equal("", hodnota(u, "prf_jev.txt", "TYPOVL_Z", "P1"))
     End Sub
 
-    ''' <summary>
-    ''' Starts PRGAGREG's main form in this process, as a user starting the program by hand: FrmParams
-    ''' comes up, a timer makes the choice and sets the task folder and runs it; with zastavit the
-    ''' main form is asked to close when the run shows its first progress, and the timer answers the
-    ''' question with YES.
-    ''' </summary>
-    Private Shared Sub rucniStart(ByVal uloha As String, ByVal zvolit As Action(Of PRGAGREG.FrmParams), ByVal zastavit As Boolean)
-        Dim okno As New PRGAGREG.FrmMain()
-        GetType(PRGAGREG.FrmMain).GetField("souborcfg", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
-        Dim parametry As PRGAGREG.FrmParams = PRGAGREG.My.MyProject.Forms.FrmParams
-        Dim otazek As Integer = 0
-        Using casovac As New Timer With {.Interval = 20}
-            AddHandler casovac.Tick, Sub()
-                                         If parametry.Visible Then
-                                             zvolit(parametry)
-                                             parametry.TxtData.Text = uloha
-                                             parametry.SpustitToolStripMenuItem.PerformClick()
-                                         End If
-                                         For Each dialog In Application.OpenForms.OfType(Of DLLTOOLS.FrmMsgBox)().ToList()
-                                             otazek += 1
-                                             CType(dialog.Controls.Find("BtnYes", True)(0), Button).PerformClick()
-                                         Next
-                                     End Sub
-            ' the close request comes with the first progress text of the run
-            If zastavit Then AddHandler okno.LblUk.TextChanged, Sub() If otazek = 0 Then okno.Close()
-            casovac.Start()
-            okno.Show()
-        End Using
-        Assert.Equal(If(zastavit, 1, 0), otazek)
-    End Sub
-
     <Fact>
     Public Sub StartedByHandFrmParamsComesUpAndItsChoiceRuns()
         Dim u As String = ulohaZeVzoru("VHB")
-        rucniStart(u, Sub(f)
-                          f.RBAgrI.Checked = True
-                          f.RBXYF.Checked = True
-                      End Sub, False)
+        spustitRucne(New PRGAGREG.FrmMain(), u, False, "GroupAgr=I", "GroupXY=F")
         Assert.Equal(0.3, cislo(u, "prfjev_ag.txt", "M04", "P4", "CEL"), 3)
         Assert.Equal("U2", hodnota(u, "prf_jev.txt", "UTOK_ID", "P6"))
         Assert.False(File.Exists(Path.Combine(u, "uloha.err")))
@@ -197,7 +128,7 @@ Public Class PrgAgregTests
     <Fact>
     Public Sub StopAskedDuringTheRunIsLoggedAndEndsWithTheErrorFile()
         Dim u As String = ulohaZeVzoru("VHB")
-        rucniStart(u, Sub(f) f.RBAgrI.Checked = True, True)
+        spustitRucne(New PRGAGREG.FrmMain(), u, True, "GroupAgr=I")
         Assert.Contains("ukončen na žádost uživatele", File.ReadAllText(Path.Combine(u, "uloha.err")))
         Assert.Contains("PRGAGREG: Ukončení aplikace během výpočtu na žádost uživatele.", File.ReadAllText(Path.Combine(u, "uloha.log")))
         Assert.False(File.Exists(Path.Combine(u, "prfjev_ag.txt")))

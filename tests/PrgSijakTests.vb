@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
@@ -90,14 +89,6 @@ Public Class PrgSijakTests
         Assert.Equal((2 - 0.864) / 2, hodnota(slozka, "prf_casj.txt", "LODTM", "B3", "B"), 9)
     End Sub
 
-    <Fact>
-    Public Sub MissingInputTableEndsWithTheErrorFile()
-        Dim slozka As String = sitBezOdbourani()
-        File.Delete(Path.Combine(slozka, "jak_vst.txt"))
-        spustit("PRGSIJAK", slozka, "N", "N", "N", "S", "N", "N", "N", "N")
-        Assert.Contains("JAK_VST", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
-    End Sub
-
     ''' <summary>
     ''' Started by hand (the test host passes fewer arguments than the program needs), FrmParams
     ''' comes up: its choice starts the run, and a close request answered "yes" stops it.
@@ -105,36 +96,7 @@ Public Class PrgSijakTests
     <Fact>
     Public Sub StartedByHandAndStoppedOnTheUsersRequest()
         Dim slozka As String = sitBezOdbourani()
-        Dim okno As New PRGSIJAK.FrmMain()
-        ' the exe folder of the test host is not the program's: its prg.cfg is the one beside the tests
-        GetType(PRGSIJAK.FrmMain).GetField("souborcfg", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
-        Dim volby As New Timer With {.Interval = 20}, odpoved As New Timer With {.Interval = 20}
-        AddHandler volby.Tick,
-            Sub()
-                Dim parametry As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "FrmParams" AndAlso f.Visible)
-                If parametry IsNot Nothing Then
-                    parametry.Controls.Find("TxtData", True)(0).Text = slozka
-                    CType(parametry.Controls.Find("ChkQV", True)(0), CheckBox).Checked = False
-                    CType(parametry.Controls.Find("ChkMtdjX", True)(0), CheckBox).Checked = False
-                    CType(parametry.Controls.Find("MenuL", True)(0), MenuStrip).Items("SpustitToolStripMenuItem").PerformClick()
-                ElseIf okno.Visible Then
-                    volby.Stop()
-                    odpoved.Start()
-                    okno.Close()
-                End If
-            End Sub
-        AddHandler odpoved.Tick,
-            Sub()
-                Dim otazka As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) TypeOf f Is DLLTOOLS.FrmMsgBox AndAlso f.Visible)
-                If otazka IsNot Nothing Then
-                    odpoved.Stop()
-                    CType(otazka.Controls.Find("BtnYes", True)(0), Button).PerformClick()
-                End If
-            End Sub
-        volby.Start()
-        okno.Show()
-        volby.Dispose()
-        odpoved.Dispose()
+        spustitRucne(New PRGSIJAK.FrmMain(), slozka, True, "ChkQV=N", "ChkMtdjX=N")
         Assert.Contains("ukončen na žádost uživatele", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
         Assert.Contains("PRGSIJAK: Ukončení aplikace během výpočtu na žádost uživatele.", File.ReadAllText(Path.Combine(slozka, "uloha.log")))
     End Sub

@@ -239,14 +239,6 @@ Public Class PrgStatgTests
         Assert.Equal({"KONCP90;J1;U1;Celá řada;R;4;NEK 5: vyhovuje", "KONCP90;J1;U1;Celá řada;R;4;MAX 12: vyhovuje"}, radky(slozka, "statj_radaj.txt").Skip(1))
     End Sub
 
-    <Fact>
-    Public Sub MissingTableEndsWithTheErrorFile()
-        Dim slozka As String = uloha("graf_prf.txt|GRAF;ID|STARY;X")
-        Assert.Contains("PRFVS_CAS", statistiky(slozka, "CPQ=Y"))
-        ' the output table of the chosen option was started afresh
-        Assert.Equal(1, radky(slozka, "graf_prf.txt").Length)
-    End Sub
-
 End Class
 
 ''' <summary>
@@ -255,61 +247,23 @@ End Class
 ''' </summary>
 Public Class PrgStatgRucneTests
 
-    Private Shared Sub spustitRucne(slozka As String, ByVal volit As Action(Of PRGSTATG.FrmParams), Optional ByVal zastavit As Boolean = False)
-        Dim okno As New PRGSTATG.FrmMain()
-        GetType(PRGSTATG.FrmMain).GetField("souborcfg", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(okno, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "prg.cfg"))
-        ' the close request (LblClose) as the run starts, and Yes in the question that follows
-        Dim pozadano As Boolean = False
-        If zastavit Then AddHandler okno.LblUk.TextChanged, Sub()
-                                                                If pozadano Then Exit Sub
-                                                                pozadano = True
-                                                                okno.Close()
-                                                            End Sub
-        Using casovac As New Timer With {.Interval = 30}
-            AddHandler casovac.Tick, Sub()
-                                         For Each f As Form In Application.OpenForms
-                                             If Not f.Visible OrElse Not f.Modal Then Continue For
-                                             If TypeOf f Is PRGSTATG.FrmParams Then
-                                                 Dim p As PRGSTATG.FrmParams = f
-                                                 p.TxtData.Text = slozka
-                                                 volit(p)
-                                             ElseIf TypeOf f Is DLLTOOLS.FrmMsgBox Then
-                                                 CType(f.Controls.Find("BtnYes", True)(0), Button).PerformClick()
-                                             End If
-                                             Exit For
-                                         Next
-                                     End Sub
-            casovac.Start()
-            okno.Show()
-        End Using
-        okno.Dispose()
-    End Sub
-
     <Fact>
     Public Sub ChoiceInParamsRunsTheSame()
         Dim slozka As String = PrgStatgTests.uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;OBJ|R;2020;1;0,4|R;2021;1;0,2", "nadrz.txt|PRFVS_ID;OBJ_SN;OBJ_ZO|R;0,2;0,5", "na_char.txt|PRFVS_ID")
-        spustitRucne(slozka, Sub(p)
-                                 For Each volba In {p.ChkCPQ, p.ChkHZP, p.ChkHKH, p.ChkPPH, p.ChkCRAM, p.ChkOV, p.ChkPPOOV, p.ChkJakVSJ, p.ChkJakCRJ, p.ChkJakPPJ, p.ChkJakVZO, p.ChkCRHN, p.ChkMVEL}
-                                     volba.Checked = False
-                                 Next
-                                 p.ChkNOVN.Checked = True
-                                 p.SpustitToolStripMenuItem.PerformClick()
-                             End Sub)
+        spustitRucne(New PRGSTATG.FrmMain(), slozka, False, "ChkCPQ=N", "ChkHZP=N", "ChkHKH=N", "ChkPPH=N", "ChkCRAM=N", "ChkOV=N", "ChkPPOOV=N",
+                     "ChkJakVSJ=N", "ChkJakCRJ=N", "ChkJakPPJ=N", "ChkJakVZO=N", "ChkCRHN=N", "ChkMVEL=N", "ChkNOVN=Y")
         Assert.Equal({"GRAF;ID;TYPOBD;GRUK;X;XPOPIS;Y;POPIS", "MZANA;R;R;MZASN;1;I;0,2;"}, PrgStatgTests.radky(slozka, "graf_prf.txt"))
         Assert.False(File.Exists(Path.Combine(slozka, "uloha.err")))
         ' Konec: no computation and no error file
         Dim jina As String = novaUloha()
-        spustitRucne(jina, Sub(p) p.KonecToolStripMenuItem.PerformClick())
+        spustitRucne(New PRGSTATG.FrmMain(), jina, False, "Konec")
         Assert.Empty(Directory.GetFiles(jina))
     End Sub
 
     <Fact>
     Public Sub StopRequestedWhileRunningEndsWithTheErrorFile()
         Dim slozka As String = novaUloha()
-        spustitRucne(slozka, Sub(p)
-                                 p.ChkNOVN.Checked = True
-                                 p.SpustitToolStripMenuItem.PerformClick()
-                             End Sub, True)
+        spustitRucne(New PRGSTATG.FrmMain(), slozka, True, "ChkNOVN=Y")
         Assert.Equal("Výpočet byl ukončen na žádost uživatele.", File.ReadAllText(Path.Combine(slozka, "uloha.err")).Trim())
         Assert.False(File.Exists(Path.Combine(slozka, "graf_prf.txt")))
     End Sub

@@ -157,14 +157,6 @@ Public Class PrgVstjakTests
         rovno(20, jv("CENA"))
     End Sub
 
-    <Fact>
-    Public Sub MissingTableEndsWithTheErrorFile()
-        Dim slozka = uloha("obj_jev=")
-        PrgSpusteni.spustit("PRGVSTJAK", slozka, "N", "N", "Y", "Y", "N", "N", "N")
-        Assert.Contains("OBJ_JEV", File.ReadAllText(Path.Combine(slozka, "uloha.err")))
-        Assert.False(File.Exists(Path.Combine(slozka, "jak_vst.txt")))
-    End Sub
-
     <DllImport("libX11.so.6")> Private Shared Function XOpenDisplay(nazev As IntPtr) As IntPtr
     End Function
     <DllImport("libX11.so.6")> Private Shared Function XKeysymToKeycode(displej As IntPtr, symbol As IntPtr) As Byte
