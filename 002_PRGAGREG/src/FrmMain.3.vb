@@ -164,8 +164,8 @@ Partial Public Class FrmMain
     End Function
 
     Private Function souradniceProfilu(ByVal p As Integer) As Double()
-        If cislo(prfjev(11, p)) And cislo(prfjev(12, p)) Then Return {prfjev(11, p), prfjev(12, p)}
-        If cislo(prfjev(20, p)) And cislo(prfjev(21, p)) Then Return {prfjev(20, p), prfjev(21, p)}
+        If ClassPrg.jeCislo(prfjev(11, p)) And ClassPrg.jeCislo(prfjev(12, p)) Then Return {prfjev(11, p), prfjev(12, p)}
+        If ClassPrg.jeCislo(prfjev(20, p)) And ClassPrg.jeCislo(prfjev(21, p)) Then Return {prfjev(20, p), prfjev(21, p)}
         Return Nothing
     End Function
 
@@ -182,14 +182,14 @@ Partial Public Class FrmMain
         ' km soutoků přítoků na každém toku
         Dim soutoky As New Dictionary(Of String, List(Of Double))
         For t = 0 To UBound(tok, 2)
-            If tok(2, t) & "" = "" Or Not cislo(tok(3, t)) Then Continue For
+            If tok(2, t) & "" = "" Or Not ClassPrg.jeCislo(tok(3, t)) Then Continue For
             If Not soutoky.ContainsKey(tok(2, t)) Then soutoky.Add(tok(2, t), New List(Of Double))
             soutoky(tok(2, t)).Add(tok(3, t))
         Next
         If paramutoktok = "U" Then
             ' úseky mezi ústím, soutoky přítoků a pramenem (DLK_TOK)
             For t = 0 To UBound(tok, 2)
-                If Not cislo(tok(4, t)) Then
+                If Not ClassPrg.jeCislo(tok(4, t)) Then
                     upozorneni("tok " & tok(0, t) & " nemá délku, úseky se pro něj nevytvoří!")
                     Continue For
                 End If
@@ -211,7 +211,7 @@ Partial Public Class FrmMain
             nacist(utokjh, souborutokjh, "UTOK_JH")
             Dim platne(UBound(utokjh, 2)) As Boolean
             For r = 0 To UBound(utokjh, 2)
-                platne(r) = cislo(utokjh(4, r)) And cislo(utokjh(5, r))
+                platne(r) = ClassPrg.jeCislo(utokjh(4, r)) And ClassPrg.jeCislo(utokjh(5, r))
             Next
             For Each jemne In skupiny(utokjh, 0, platne)
                 seradit(jemne, utokjh, 5)
@@ -260,9 +260,9 @@ Partial Public Class FrmMain
             Dim tokid = toky(t)
             Dim useky As New List(Of Integer), delka As Double = Double.MinValue
             For r = 0 To UBound(utok, 2)
-                If utok(0, r) & "" <> tokid OrElse Not cislo(utok(5, r)) Then Continue For
+                If utok(0, r) & "" <> tokid OrElse Not ClassPrg.jeCislo(utok(5, r)) Then Continue For
                 useky.Add(r)
-                delka = Math.Max(delka, If(cislo(utok(4, r)), CDbl(utok(4, r)), 0))
+                delka = Math.Max(delka, If(ClassPrg.jeCislo(utok(4, r)), CDbl(utok(4, r)), 0))
             Next
             seradit(useky, utok, 5)
             pole(0, t) = tokid
@@ -340,7 +340,7 @@ Partial Public Class FrmMain
                 upozorneni("tok " & tokid & " nemá jeden dolní úsek s geometrií, km styčníků se pro něj nepočítají!")
                 Continue For
             End If
-            Dim km As Double = If(paramstkm = "F" AndAlso cislo(utok(5, dolni(0))), utok(5, dolni(0)), 0)
+            Dim km As Double = If(paramstkm = "F" AndAlso ClassPrg.jeCislo(utok(5, dolni(0))), utok(5, dolni(0)), 0)
             Dim r0 = dolni(0), hotove = 0
             Do
                 utok(5, r0) = Math.Round(km, 3)
@@ -382,7 +382,7 @@ Partial Public Class FrmMain
         nacistSit()
         For r = 0 To UBound(utok, 2)
             Dim t = radekTabulky(tok, utok(0, r))
-            Dim uPramene = t = -1 OrElse Not cislo(tok(4, t)) OrElse (cislo(utok(4, r)) AndAlso utok(4, r) >= tok(4, t) - 0.0005)
+            Dim uPramene = t = -1 OrElse Not ClassPrg.jeCislo(tok(4, t)) OrElse (ClassPrg.jeCislo(utok(4, r)) AndAlso utok(4, r) >= tok(4, t) - 0.0005)
             utok(3, r) = If(utokpritoky(r).Count = 0 And uPramene, anoneAno, anoneNe)
         Next
         zmenit("UTOK")
