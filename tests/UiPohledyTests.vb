@@ -66,7 +66,7 @@ Public Class UiPohledyTests
 
     <Fact>
     Public Sub DataViewOpensTheTablePickedInItsListPagesAndFilters()
-        ulohaSData("data", "prf_jev.txt", profily(2500), "utok.txt", "UTOK_ID;NAZ_TOK" & vbCrLf & "U1;Labe" & vbCrLf)
+        ulohaSData("data", "prf_jev.txt", profily(4001), "utok.txt", "UTOK_ID;NAZ_TOK" & vbCrLf & "U1;Labe" & vbCrLf)
         bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis dat úlohy")))
         Assert.Equal("Výpis dat úlohy", pohled.Text)
         Assert.False(pohled.SplitContainerMain.Panel1Collapsed)
@@ -74,20 +74,24 @@ Public Class UiPohledyTests
 
         pohled.ListViewData.Items(Array.IndexOf(seznam(), "PRF_JEV")).Selected = True
         bezZprav(Sub() udalost(pohled.ListViewData, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
-        Assert.Equal("2500 záznamů", pohled.WBMenuDInfo.Text)
-        Assert.Equal("1/3", pohled.WBMenuDNum.Text)
+        Assert.Equal("4001 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal("1/5", pohled.WBMenuDNum.Text)
         bezZprav(Sub() pohled.WBMenuDNext.PerformClick())
-        Assert.Equal("2/3", pohled.WBMenuDNum.Text)
+        Assert.Equal("2/5", pohled.WBMenuDNum.Text)
         bezZprav(Sub() pohled.WBMenuDLast.PerformClick())
-        Assert.Equal("3/3", pohled.WBMenuDNum.Text)
+        Assert.Equal("5/5", pohled.WBMenuDNum.Text)
         bezZprav(Sub() pohled.WBMenuDPrev.PerformClick())
-        Assert.Equal("2/3", pohled.WBMenuDNum.Text)
+        Assert.Equal("4/5", pohled.WBMenuDNum.Text)
 
-        ' field 1 (PRFVS_ID) holds S on every other row
+        ' field 1 (PRFVS_ID) holds S on every other row: 2000 rows are 2 whole pages, the other
+        ' 2001 rows 3
         pohled.WBMenuDFiltr.Text = "1:S"
         bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
-        Assert.Equal("1250 záznamů", pohled.WBMenuDInfo.Text)
+        Assert.Equal("2000 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/2", pohled.WBMenuDNum.Text)
+        pohled.WBMenuDFiltr.Text = "1:L"
+        bezZprav(Sub() pohled.WBMenuDDo.PerformClick())
+        Assert.Equal("1/3", pohled.WBMenuDNum.Text)
 
         ' the filter typed into the dialog of the record count: Profil 7, 70-79, 700-799
         provest(Sub() pohled.WBMenuDInfo.PerformClick(), vstup("Profil 7"))
@@ -128,7 +132,7 @@ Public Class UiPohledyTests
 
     <Fact>
     Public Sub EditorRowsOpenTheDataViewOfTheirTableRunTheEditorAndShowItsCheck()
-        Dim slozka = ulohaSData("editor", "prf_jev.txt", profily(3))
+        ulohaSData("editor", "prf_jev.txt", profily(3))
         bezZprav(Sub() klik(polozka(okno.MenuEdit, "Výpis profilů jevů")))
         Assert.Equal("3 záznamů", pohled.WBMenuDInfo.Text)
         Assert.Equal("1/1", pohled.WBMenuDNum.Text)
@@ -143,7 +147,6 @@ Public Class UiPohledyTests
         ' vhbeditor got the check mode and the task's folder
         Assert.StartsWith("Kontrola dat úlohy: mode=check " & adresarvar & vbCrLf, protokol)
         Assert.Contains("prf_jev.txt: 4 řádků", protokol)
-        poSpusteni(slozka)
 
         ' the editor itself, with the row's closing message; its button does the same
         Dim editor = polozka(okno.MenuEdit, "Editor dat")

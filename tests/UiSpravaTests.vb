@@ -30,7 +30,6 @@ Public MustInherit Class UiSpravaTest
         For Each soubor In {"prg.cfg", "ui.cfg"}
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, soubor), Path.Combine(exe, soubor), True)
         Next
-        params = {"UI.exe"}
         MyBase.Dispose()
     End Sub
 
@@ -46,19 +45,6 @@ Public MustInherit Class UiSpravaTest
         vybrat(okno, nazev)
         Return slozka
     End Function
-
-    ' Mono loads the main window again when a started program has hidden it from the taskbar
-    ' (spustitAplikaci), and that load takes the test host's arguments for the list of builds; the
-    ' window is then built again as hlavniOkno builds it, with the task selected again.
-    Protected Sub poSpusteni(uloha As String)
-        params = {"UI.exe"}
-        konfiguraceNacist(True, False, "")
-        Dim uloziste = Path.GetDirectoryName(uloha)
-        Dim slozka = okno.LstUloziste.Items.Cast(Of ListViewItem).FirstOrDefault(Function(p) p.Text = uloziste)
-        If slozka Is Nothing Then slozka = okno.LstUloziste.Items.Add(uloziste)
-        slozka.Selected = True
-        vybrat(okno, Path.GetFileName(uloha))
-    End Sub
 
     Protected Shared Function polozka(menu As ToolStripMenuItem, text As String) As ToolStripMenuItem
         Return menu.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(p) p.Text = text)

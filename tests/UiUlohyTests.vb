@@ -213,6 +213,7 @@ Public MustInherit Class UiUlohyTest
     Friend ReadOnly okno As FrmMain = hlavniOkno()
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        adresarexe = pripravit()
         uiadmin = "N"
         uimode = ""
         File.Delete(souborset)
@@ -414,6 +415,25 @@ Public Class UlohaTests
         Assert.Equal(File.ReadAllText(Path.Combine(slozka, "A", "uloha.log")), File.ReadAllText(kopie))
     End Sub
 
+    <Fact>
+    Public Sub FailedRunEndsInTheLogOfItsOwnTask()
+        adresarexe = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        konfiguraceNacist(False, False, "JAK")
+        Dim slozka As String = slozkaUloh(okno)
+        uloha(slozka, "J1", "JAK")
+        uloha(slozka, "J2", "JAK")
+        provest(AddressOf okno.BtnUlohaRefresh.PerformClick)
+        ' J2 is remembered as the selected task, J1 (without its sources) is run
+        vybrat(okno, "J2")
+        setUlozit()
+        vybrat(okno, "J1")
+        File.Delete(Path.Combine(slozka, "J1", "jak_zdr.txt"))
+        provest(Sub() klik(okno.MenuRun.DropDownItems(0)), Dialogy.ano)
+        Assert.EndsWith("Zpracování skončilo chybou." & vbCrLf, File.ReadAllText(Path.Combine(slozka, "J1", "uloha.log")))
+        Assert.False(File.Exists(Path.Combine(slozka, "J1", "uloha.err")))
+        Assert.Equal("Nová úloha" & vbCrLf, File.ReadAllText(Path.Combine(slozka, "J2", "uloha.log")))
+    End Sub
+
 End Class
 
 Public Class UlohaZamekTests
@@ -517,6 +537,9 @@ Public Class ExportImportTests
         Assert.Equal(File.ReadAllText(Path.Combine(sada, "prf_jev.txt")), File.ReadAllText(Path.Combine(slozka, "B", "prf_jev.txt")))
         Assert.Contains("TEXT1#B + A", File.ReadAllLines(Path.Combine(slozka, "B", "uloha.inf")))
         Assert.Contains("Aktualizace/doplnění dat úlohy úspěšně dokončeno", File.ReadAllText(Path.Combine(slozka, "B", "uloha.log")))
+        ' the task keeps its own log and takes no update info file
+        Assert.StartsWith("Nová úloha" & vbCrLf, File.ReadAllText(Path.Combine(slozka, "B", "uloha.log")))
+        Assert.False(File.Exists(Path.Combine(slozka, "B", "aktualizace.inf")))
     End Sub
 
     <Fact>

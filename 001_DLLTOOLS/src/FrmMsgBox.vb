@@ -291,6 +291,13 @@ Konec:
             frmsg.LblMsg.Padding = New Padding(0, 14, 0, 24)
         End If
         frmsg.LblMsg.Text = textzpravy
+        ' Mono sizes the label without its wrapped lines and then lays the auto-sized form out no
+        ' more: the form keeps its size as a fixed one, the label fills it, and the form grows by the
+        ' height that the wrapped text lacks.
+        Dim oknosize As Size = frmsg.Size
+        frmsg.LblMsg.AutoSize = False
+        frmsg.AutoSize = False
+        frmsg.Size = oknosize + New Size(0, Math.Max(0, TextRenderer.MeasureText(textzpravy, frmsg.LblMsg.Font, lblsize, TextFormatFlags.WordBreak).Height + frmsg.LblMsg.Padding.Vertical - frmsg.LblMsg.Height))
         frmsg.BtnNo.Visible = btnno
         frmsg.BtnCancel.Visible = btncancel
         If btnno Then

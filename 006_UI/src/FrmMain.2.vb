@@ -108,6 +108,10 @@ Partial Public Class FrmMain 'formulář je rozdělen do dvou částí jedna obs
     ''' </summary>
     Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'při načtení
+        ' Mono raises Load again whenever ShowInTaskbar changes (runs, editors); the window is set
+        ' up once, as on .NET Framework.
+        Static nacteno As Boolean
+        If nacteno Then Exit Sub Else nacteno = True
         On Error Resume Next                                                                             'při chybě pokračuj dál....
         ' Resets ulohamenudefault to indexes 0..5 by 0..0 before the menus and panels are scanned.
         ReDim ulohamenudefault(5, 0)

@@ -492,11 +492,12 @@ Partial Module ModulePublic
                 FrmMain.LblUkN.Text = ClassProgress.formatovatVelikost(velikostsouboru)
 
                 ' IMPUPD never overwrites the log, info or update info file at the top level of
-                ' the target; those are kept and updated below.
+                ' the target; those are kept and updated below. Both paths are compared with "\"
+                ' separators, as GetFiles gives "/" under Mono.
                 If typ = "IMPUPD" And _
-                (LCase(filescmp) = LCase(adrfiletarget & "\" & fsouborlog) Or _
-                LCase(filescmp) = LCase(adrfiletarget & "\" & fsouborinfoupd) Or _
-                LCase(filescmp) = LCase(adrfiletarget & "\" & fsouborinfo)) Then
+                (LCase(Replace(filescmp, "/", "\")) = LCase(Replace(adrfiletarget & "\" & fsouborlog, "/", "\")) Or _
+                LCase(Replace(filescmp, "/", "\")) = LCase(Replace(adrfiletarget & "\" & fsouborinfoupd, "/", "\")) Or _
+                LCase(Replace(filescmp, "/", "\")) = LCase(Replace(adrfiletarget & "\" & fsouborinfo, "/", "\"))) Then
                 Else
                     If typ = "EXPUPD" Or typ = "MAIL" Then
                         Dim ok As Object = False

@@ -676,11 +676,11 @@ Partial Module ModulePublic
                                                     End If
                                                 End While
                                                 If Not IsNumeric(FrmViewHtml.WBMenuDInfo.Tag) Then
-                                                    ' Page count = Floor(matches / 999) + 1. For
-                                                    ' example, 2500 matches give Floor(2.50) + 1 = 3,
-                                                    ' and 0 matches give 1. It is computed only once,
+                                                    ' Page count = whole pages of pagesize matches, at
+                                                    ' least 1. For example, 2000 matches give 2 pages,
+                                                    ' 2001 give 3, and 0 give 1. It is computed only once,
                                                     ' while the tag is still non-numeric.
-                                                    FrmViewHtml.WBMenuDInfo.Tag = Math.Floor((lineindex / (pagesize - 1))) + 1
+                                                    FrmViewHtml.WBMenuDInfo.Tag = Math.Max(Math.Ceiling(lineindex / pagesize), 1)
                                                     FrmViewHtml.WBMenuDInfo.Text = lineindex & " záznamů"
                                                 End If
                                                 FrmViewHtml.WBMenuDNum.Text = pageload & "/" & FrmViewHtml.WBMenuDInfo.Tag
