@@ -8,10 +8,6 @@ Imports Xunit
 ''' </summary>
 Public Class PrgSijakTests
 
-    Private Shared Sub tabulka(ByVal slozka As String, ByVal soubor As String, ByVal ParamArray radky() As String)
-        File.WriteAllText(Path.Combine(slozka, soubor), String.Join(vbLf, radky) & vbLf)
-    End Sub
-
     ''' <summary>The value of a column in the row of a profile that holds the other values (indicator, month).</summary>
     Private Shared Function hodnota(ByVal slozka As String, ByVal soubor As String, ByVal sloupec As String, ByVal profil As String, ByVal ParamArray dalsi() As String) As Double
         Dim radky() As String = File.ReadAllLines(Path.Combine(slozka, soubor))
@@ -30,14 +26,10 @@ Public Class PrgSijakTests
     ''' May (an input's path is taken in the first month as far as the furthest profile it reaches).
     ''' </summary>
     Private Shared Function sitBezOdbourani() As String
-        Dim slozka As String = novaUloha()
-        tabulka(slozka, "prf_jev.txt", "PRFJEV_ID;UTOK_ID;TYP_PVS;PRFQM_ID;KF_ANLG;PRFJEVN_ID;DIST_PRFJEVN",
-                "A3;U1;S;Q;3;;", "A1;U1;S;Q;1;A2;5", "A2;U1;S;Q;4;A3;5")
-        tabulka(slozka, "uk_jak.txt", "UKJAK_ID;JEDN", "X;mg/l")
-        tabulka(slozka, "rada_qm.txt", "PRFQM_ID;ROK;MESIC;Q", "Q;2021;4;1", "Q;2021;5;1")
-        tabulka(slozka, "jak_vst.txt", "JAKVST_ID;PRFJEV_ID", "V1;A1", "V2;A2")
-        tabulka(slozka, "jakvst_dat.txt", "JAKVST_ID;M04;M05;UKJAK_ID", "V1;2,592;2,6784;X", "V2;2,592;2,6784;X")
-        Return slozka
+        Return PrgStatgTests.uloha("prf_jev.txt|PRFJEV_ID;UTOK_ID;TYP_PVS;PRFQM_ID;KF_ANLG;PRFJEVN_ID;DIST_PRFJEVN|A3;U1;S;Q;3;;|A1;U1;S;Q;1;A2;5|A2;U1;S;Q;4;A3;5",
+                                   "uk_jak.txt|UKJAK_ID;JEDN|X;mg/l", "rada_qm.txt|PRFQM_ID;ROK;MESIC;Q|Q;2021;4;1|Q;2021;5;1",
+                                   "jak_vst.txt|JAKVST_ID;PRFJEV_ID|V1;A1|V2;A2",
+                                   "jakvst_dat.txt|JAKVST_ID;M04;M05;UKJAK_ID|V1;2,592;2,6784;X|V2;2,592;2,6784;X")
     End Function
 
     <Fact>
@@ -75,23 +67,15 @@ Public Class PrgSijakTests
     ''' </summary>
     <Fact>
     Public Sub DecayInReachesReservoirsAndOfReducedInputs()
-        Dim slozka As String = novaUloha()
-        tabulka(slozka, "prf_jev.txt", "PRFJEV_ID;PRFVS_ID;UTOK_ID;TYP_PVS;PRFQM_ID;PRFJEVN_ID;DIST_PRFJEVN",
-                "B1;;U1;S;Q;B2;8,64", "B2;N2;U1;S;Q;B3;0", "B3;;U2;S;Q;;")
-        tabulka(slozka, "utok.txt", "UTOK_ID;V_UTOK", "U1;0,1", "U2;0,1")
-        tabulka(slozka, "uk_jak.txt", "UKJAK_ID;JEDN", "A;mg/l", "B;mg/l")
-        tabulka(slozka, "rada_qm.txt", "PRFQM_ID;ROK;MESIC;Q", "Q;2021;4;1")
-        tabulka(slozka, "jak_vst.txt", "JAKVST_ID;PRFJEV_ID", "V1;B1", "V3;B3")
-        tabulka(slozka, "jakvst_dat.txt", "JAKVST_ID;M04;UKJAK_ID;KRED", "V1;2;A;", "V1;2;B;", "V3;1;A;0,1")
-        tabulka(slozka, "sut_mtdj.txt", "UKJAK_ID;MTD", "A;R1", "B;ZL")
-        tabulka(slozka, "sutmtdj_kf.txt", "KF;HODNOTA", "R1K1;0,5", "R1K2;0", "R1K3;1", "ZLMN;0,1")
-        tabulka(slozka, "sna_mtdj.txt", "UKJAK_ID;MTD", "A;VL", "B;ZL")
-        tabulka(slozka, "snamtdj_kf.txt", "KF;HODNOTA", "VLK1;1", "ZLMN;0,5")
-        tabulka(slozka, "ut_mtdj.txt", "UTOK_ID;UKJAK_ID;MTD;KF;HODNOTA")
-        tabulka(slozka, "na_mtdj.txt", "PRFJEV_ID;UKJAK_ID;MTD;KF;HODNOTA", "B2;B;OE;OEK1;1", "B2;B;OE;OEK2;1")
-        tabulka(slozka, "nadrz.txt", "PRFVS_ID;PRFJEV_ID", "N2;B2", "N9;B3")
-        tabulka(slozka, "na_zdrz.txt", "PRFJEV_ID;M04", "B2;365", "B3;365")
-        tabulka(slozka, "s_redp.txt", "UTOK_ID;UKJAK_ID;REDP", "U2;A;10")
+        Dim slozka As String = PrgStatgTests.uloha("prf_jev.txt|PRFJEV_ID;PRFVS_ID;UTOK_ID;TYP_PVS;PRFQM_ID;PRFJEVN_ID;DIST_PRFJEVN|B1;;U1;S;Q;B2;8,64|B2;N2;U1;S;Q;B3;0|B3;;U2;S;Q;;",
+                                                   "utok.txt|UTOK_ID;V_UTOK|U1;0,1|U2;0,1", "uk_jak.txt|UKJAK_ID;JEDN|A;mg/l|B;mg/l",
+                                                   "rada_qm.txt|PRFQM_ID;ROK;MESIC;Q|Q;2021;4;1", "jak_vst.txt|JAKVST_ID;PRFJEV_ID|V1;B1|V3;B3",
+                                                   "jakvst_dat.txt|JAKVST_ID;M04;UKJAK_ID;KRED|V1;2;A;|V1;2;B;|V3;1;A;0,1", "sut_mtdj.txt|UKJAK_ID;MTD|A;R1|B;ZL",
+                                                   "sutmtdj_kf.txt|KF;HODNOTA|R1K1;0,5|R1K2;0|R1K3;1|ZLMN;0,1", "sna_mtdj.txt|UKJAK_ID;MTD|A;VL|B;ZL",
+                                                   "snamtdj_kf.txt|KF;HODNOTA|VLK1;1|ZLMN;0,5", "ut_mtdj.txt|UTOK_ID;UKJAK_ID;MTD;KF;HODNOTA",
+                                                   "na_mtdj.txt|PRFJEV_ID;UKJAK_ID;MTD;KF;HODNOTA|B2;B;OE;OEK1;1|B2;B;OE;OEK2;1",
+                                                   "nadrz.txt|PRFVS_ID;PRFJEV_ID|N2;B2|N9;B3", "na_zdrz.txt|PRFJEV_ID;M04|B2;365|B3;365",
+                                                   "s_redp.txt|UTOK_ID;UKJAK_ID;REDP|U2;A;10")
         spustit("PRGSIJAK", slozka, "N", "N", "Y", "S", "N", "N", "N", "N")
         Assert.False(File.Exists(Path.Combine(slozka, "uloha.err")))
         Dim a As Double = 2 * Math.Exp(-0.5) / 2

@@ -7,7 +7,6 @@ Imports System.Reflection
 ''' </summary>
 Public Module PrgSpusteni
 
-    ''' <summary>A new empty task folder.</summary>
     Public Function novaUloha() As String
         Dim slozka As String = Path.Combine(Path.GetTempPath(), "testy-uloha-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(slozka)

@@ -25,7 +25,6 @@ Public Class UiPohledyTests
         Return hodnoty(pohled.ListViewData.Items, "Tag").ToArray()
     End Function
 
-    ''' <summary>The file view opened last.</summary>
     Private Shared Function prohlizec() As DLLTOOLS.FrmFileView
         Dim posledni As DLLTOOLS.FrmFileView = Nothing
         For Each f As Form In Application.OpenForms

@@ -190,7 +190,6 @@ Friend Module UlohyPriprava
         Return vysledek
     End Function
 
-    ''' <summary>The names of the files of a folder, sorted.</summary>
     Public Function nazvySouboru(slozka As String) As String()
         Dim nazvy() As String = Directory.GetFiles(slozka)
         For i = 0 To UBound(nazvy)

@@ -43,10 +43,10 @@ Partial Public Class FrmMain
             paramodbourvst = ClassPrg.hodnotaVolby(FrmParams.ChkOdbourVst)
             paramopa = ClassPrg.hodnotaVolby(FrmParams.ChkOpa)
 
-            zpracProgress(startproc, 0, "Načtení vstupních tabulek", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+            postup(0, "Načtení vstupních tabulek")
             nacistTabulky()
             If ukoncit Then Exit Try
-            zpracProgress(startproc, 5, "Příprava profilů a časových kroků", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+            postup(5, "Příprava profilů a časových kroků")
             pripravitProfily()
             pripravitCasoveKroky()
             paramlock = "Y"
@@ -54,7 +54,7 @@ Partial Public Class FrmMain
             paramlock = "N"
 
             For jaku As Integer = 0 To UBound(ukjak, 2)
-                zpracProgress(startproc, 10 + 85 * jaku / (UBound(ukjak, 2) + 1), "Simulace ukazatele " & ukjak(0, jaku), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+                postup(10 + 85 * jaku / (UBound(ukjak, 2) + 1), "Simulace ukazatele " & ukjak(0, jaku))
                 pripravitUkazatel(jaku)
                 For j As Integer = 0 To UBound(pomcas, 2)
                     If ukoncit Then Exit Try
@@ -69,7 +69,7 @@ Partial Public Class FrmMain
             Next
 
             If paramodbourvst = "Y" Then
-                zpracProgress(startproc, 95, "Sloučení vlivu jednotlivých vstupů", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+                postup(95, "Sloučení vlivu jednotlivých vstupů")
                 paramlock = "Y"
                 sloucitVstupy()
             End If
@@ -78,38 +78,50 @@ Partial Public Class FrmMain
         ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
 
+    Private Sub postup(ByVal procenta As Double, ByVal text As String)
+        zpracProgress(startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+    End Sub
+
+    Private Sub zalozit(ByVal soubor() As Object)
+        ClassPrg.zapsatTabulku(Nothing, soubor, odd, LblUkN)
+    End Sub
+
+    Private Function nacist(ByVal soubor() As Object, Optional ByVal povinna As Boolean = True) As Object
+        Return ClassPrg.nacistTabulku(soubor, odd, LblUkN, povinna:=povinna)
+    End Function
+
     Private Sub nacistTabulky()
         prfjev = ClassPrg.nacistTabulku(souborprfjev, odd, LblUkN, , 89)
-        ukjak = ClassPrg.nacistTabulku(souborukjak, odd, LblUkN)
-        jakvst = ClassPrg.nacistTabulku(souborjakvst, odd, LblUkN)
-        jakvstdat = ClassPrg.nacistTabulku(souborjakvstdat, odd, LblUkN)
-        utok = ClassPrg.nacistTabulku(souborutok, odd, LblUkN, povinna:=False)
-        nadrz = ClassPrg.nacistTabulku(soubornadrz, odd, LblUkN, povinna:=False)
-        nazdrz = ClassPrg.nacistTabulku(soubornazdrz, odd, LblUkN, povinna:=False)
-        nazdro = ClassPrg.nacistTabulku(soubornazdro, odd, LblUkN, povinna:=False)
-        vymezuz = ClassPrg.nacistTabulku(souborvymezuz, odd, LblUkN, povinna:=False)
-        sredp = ClassPrg.nacistTabulku(souborsredp, odd, LblUkN, povinna:=False)
-        radaqovl = ClassPrg.nacistTabulku(souborradaqovl, odd, LblUkN, povinna:=False)
-        sutmtdj = ClassPrg.nacistTabulku(souborsutmtdj, odd, LblUkN, povinna:=False)
-        sutmtdjkf = ClassPrg.nacistTabulku(souborsutmtdjkf, odd, LblUkN, povinna:=False)
-        snamtdj = ClassPrg.nacistTabulku(souborsnamtdj, odd, LblUkN, povinna:=False)
-        snamtdjkf = ClassPrg.nacistTabulku(souborsnamtdjkf, odd, LblUkN, povinna:=False)
+        ukjak = nacist(souborukjak)
+        jakvst = nacist(souborjakvst)
+        jakvstdat = nacist(souborjakvstdat)
+        utok = nacist(souborutok, False)
+        nadrz = nacist(soubornadrz, False)
+        nazdrz = nacist(soubornazdrz, False)
+        nazdro = nacist(soubornazdro, False)
+        vymezuz = nacist(souborvymezuz, False)
+        sredp = nacist(souborsredp, False)
+        radaqovl = nacist(souborradaqovl, False)
+        sutmtdj = nacist(souborsutmtdj, False)
+        sutmtdjkf = nacist(souborsutmtdjkf, False)
+        snamtdj = nacist(souborsnamtdj, False)
+        snamtdjkf = nacist(souborsnamtdjkf, False)
         'průtokové řady: z výstupů simulace množství (PRFVS_ID) nebo z řad RADA_QM (PRFQM_ID)
-        If paramqvscas = "Y" Then nacistPrutoky(ClassPrg.nacistTabulku(souborprfvscas, odd, LblUkN), "VS", 8)
+        If paramqvscas = "Y" Then nacistPrutoky(nacist(souborprfvscas), "VS", 8)
         radaqm = ClassPrg.nacistTabulku(souborradaqm, odd, LblUkN, , , paramqvscas <> "Y")
         nacistPrutoky(radaqm, "QM", 3)
         'řádky jednoho úseku za sebou se vzestupným průtokem (rychlostVQ)
-        If paramqv = "Y" Then utokqv = raditPole2d(ClassPrg.nacistTabulku(souborutokqv, odd, LblUkN), "0;1", "C;N", "A;A")
+        If paramqv = "Y" Then utokqv = raditPole2d(nacist(souborutokqv), "0;1", "C;N", "A;A")
         If parammtdjx = "Y" Then
-            utmtdj = ClassPrg.nacistTabulku(souborutmtdj, odd, LblUkN)
-            namtdj = ClassPrg.nacistTabulku(soubornamtdj, odd, LblUkN)
+            utmtdj = nacist(souborutmtdj)
+            namtdj = nacist(soubornamtdj)
         End If
-        If paramradajakt = "Y" Then radajakt = ClassPrg.nacistTabulku(souborradajakt, odd, LblUkN)
+        If paramradajakt = "Y" Then radajakt = nacist(souborradajakt)
         If paramopa = "Y" Then
-            opautok = ClassPrg.nacistTabulku(souboropautok, odd, LblUkN)
-            opanad = ClassPrg.nacistTabulku(souboropanad, odd, LblUkN)
-            opanadz = ClassPrg.nacistTabulku(souboropanadz, odd, LblUkN)
-            opanado = ClassPrg.nacistTabulku(souboropanado, odd, LblUkN)
+            opautok = nacist(souboropautok)
+            opanad = nacist(souboropanad)
+            opanadz = nacist(souboropanadz)
+            opanado = nacist(souboropanado)
         End If
     End Sub
 
@@ -239,7 +251,6 @@ Partial Public Class FrmMain
             zdrzeniprofilu(k) = mesice(nazdrz, ClassPrg.radky(zdrzeni, prfjev(0, k)), 1)
             objemprofilu(k) = mesice(nazdro, ClassPrg.radky(objemy, prfjev(0, k)), 1)
 
-            'průtoková řada profilu
             radaprofilu(k) = ""
             koefprofilu(k) = 1
             If paramqvscas = "Y" AndAlso prutoky.ContainsKey(ClassPrg.klic("VS", prfjev(1, k))) Then
@@ -251,7 +262,7 @@ Partial Public Class FrmMain
             prfjev(80, k) = If(radaprofilu(k) <> "" OrElse prfjev(79, k) = "H", "Y", "N")
             If prfjev(80, k) <> "Y" Then ClassPrg.upozorneni(varovani, "profil " & prfjev(0, k) & " nemá průtokovou řadu, simulace jím neprochází", souborlog, prgname)
         Next
-        If exvymezuzh Then vymezuzcasj = ClassPrg.nacistTabulku(souborvymezuzcasj, odd, LblUkN)
+        If exvymezuzh Then vymezuzcasj = nacist(souborvymezuzcasj)
         qovlprofilu = ClassPrg.rejstrik(radaqovl, 0, 2, 3)
     End Sub
 
@@ -275,12 +286,12 @@ Partial Public Class FrmMain
     ''' previous run removed and the buffer of the per-input results emptied.
     ''' </summary>
     Private Sub zalozitVystupy()
-        ClassPrg.zapsatTabulku(Nothing, souborprfcasj, odd, LblUkN)
-        If paramaktcasjprf = "X" Then ClassPrg.zapsatTabulku(Nothing, souborprfjp, odd, LblUkN)
-        If paramaktcasjutok = "V" OrElse paramaktcasjutok = "A" Then ClassPrg.zapsatTabulku(Nothing, souborvymezuzcasj, odd, LblUkN)
+        zalozit(souborprfcasj)
+        If paramaktcasjprf = "X" Then zalozit(souborprfjp)
+        If paramaktcasjutok = "V" OrElse paramaktcasjutok = "A" Then zalozit(souborvymezuzcasj)
         If paramodbourvst = "Y" Then
-            ClassPrg.zapsatTabulku(Nothing, souborprfcasjv, odd, LblUkN)
-            ClassPrg.zapsatTabulku(Nothing, souborprfjv, odd, LblUkN)
+            zalozit(souborprfcasjv)
+            zalozit(souborprfjv)
         End If
         For Each soubor In docasneSoubory()
             File.Delete(soubor)

@@ -75,48 +75,48 @@ Partial Public Class FrmMain
 
             ' výstupní tabulky počítaných voleb se zapisují znovu (rutiny do nich připisují)
             paramlock = "Y"
-            If nadrze Or cpq Or cram Or mvel Or ov Or gfudat Then ClassPrg.zapsatTabulku(Nothing, souborgrafprf, odd, LblUkN)
-            If statistikyprf Then ClassPrg.zapsatTabulku(Nothing, souborstatprf, odd, LblUkN)
-            If gfudat Then ClassPrg.zapsatTabulku(Nothing, souborpozcas, odd, LblUkN)
-            If ppoov Then ClassPrg.zapsatTabulku(Nothing, souborgraftok, odd, LblUkN)
-            If jakcrj Then ClassPrg.zapsatTabulku(Nothing, souborgrafjprf, odd, LblUkN)
-            If jakppj Then ClassPrg.zapsatTabulku(Nothing, souborgrafjtok, odd, LblUkN)
+            If nadrze Or cpq Or cram Or mvel Or ov Or gfudat Then zalozit(souborgrafprf)
+            If statistikyprf Then zalozit(souborstatprf)
+            If gfudat Then zalozit(souborpozcas)
+            If ppoov Then zalozit(souborgraftok)
+            If jakcrj Then zalozit(souborgrafjprf)
+            If jakppj Then zalozit(souborgrafjtok)
             If jakvsj Then
-                ClassPrg.zapsatTabulku(Nothing, souborstatjprf, odd, LblUkN)
-                ClassPrg.zapsatTabulku(Nothing, souborstatjradaj, odd, LblUkN)
+                zalozit(souborstatjprf)
+                zalozit(souborstatjradaj)
             End If
             paramlock = "N"
 
             If Not pokracovat(5, "Načtení tabulek") Then Exit Try
             Dim zdrpoz As Object = Nothing
             If (cpq And UBound(grafPQQarr) > -1) Or ov Or ppoov Or jakppj Or gfudat Then
-                prfjev = ClassPrg.nacistTabulku(souborprfjev, odd, LblUkN)
+                prfjev = nacist(souborprfjev)
                 ' profily podle PRFJEV_ID: rutiny grafů podélných profilů je procházejí s ukazatelem
                 prfjev = ClassArrays.raditPole2d(prfjev, "0", "C", "A", LblUkN)
                 ' úseky toků nejsou povinné, bez nich se tok bere z profilu
-                utok = ClassPrg.nacistTabulku(souborutok, odd, LblUkN, povinna:=False)
+                utok = nacist(souborutok, False)
             End If
             If mnozstvi Then
                 prfvscas = ClassPrg.nacistTabulku(souborprfvscas, odd, LblUkN, "", 43)
                 ' řada hladin se v grafech označí názvem sloupce kót
                 grukCHNarr(0) = Split(souborprfvscas(1), ";")(25)
-                If cpq And UBound(grafPQQarr) > -1 Then prfjevhlg = ClassPrg.nacistTabulku(souborprfjevhlg, odd, LblUkN)
-                If nadrze Or zbs Then nadrz = ClassPrg.nacistTabulku(soubornadrz, odd, LblUkN)
-                If nadrze Then nachar = ClassPrg.nacistTabulku(soubornachar, odd, LblUkN)
+                If cpq And UBound(grafPQQarr) > -1 Then prfjevhlg = nacist(souborprfjevhlg)
+                If nadrze Or zbs Then nadrz = nacist(soubornadrz)
+                If nadrze Then nachar = nacist(soubornachar)
                 If gfudat Then
-                    grafprfudat = ClassPrg.nacistTabulku(souborgrafprfudat, odd, LblUkN)
-                    pozdat = ClassPrg.nacistTabulku(souborpozdat, odd, LblUkN)
-                    jevpoz = ClassPrg.nacistTabulku(souborjevpoz, odd, LblUkN)
-                    zdrpoz = ClassPrg.nacistTabulku(souborzdrpoz, odd, LblUkN)
+                    grafprfudat = nacist(souborgrafprfudat)
+                    pozdat = nacist(souborpozdat)
+                    jevpoz = nacist(souborjevpoz)
+                    zdrpoz = nacist(souborzdrpoz)
                 End If
                 If pph And parampph = "YM" Then
-                    nastna = ClassPrg.nacistTabulku(soubornastna, odd, LblUkN)
-                    nazana = ClassPrg.nacistTabulku(soubornazana, odd, LblUkN)
+                    nastna = nacist(soubornastna)
+                    nazana = nacist(soubornazana)
                 End If
                 If Not pokracovat(10, "Doplnění údajů časových řad v profilech") Then Exit Try
                 DoplneniPrfvscas()
             End If
-            If ov Or ppoov Then prfjevag = ClassPrg.nacistTabulku(souborprfjevag, odd, LblUkN)
+            If ov Or ppoov Then prfjevag = nacist(souborprfjevag)
 
             If cpq Then
                 Dim ovlivneni, obdobi As Object
@@ -132,71 +132,31 @@ Partial Public Class FrmMain
                 CaryPrekroceni("N", "R", paramcpq)
                 CaryPrekroceni("O", "R", paramcpq)
             End If
-            If hzp Then
-                If Not pokracovat(25, "Histogramy změn průtoků v nádržích") Then Exit Try
-                Histogramprfvscas(grafHQDELTANA, typobdR, 24, 32, "Y")
-            End If
-            If hkh Then
-                If Not pokracovat(30, "Histogramy kót hladin v nádržích") Then Exit Try
-                Histogramprfvscas(grafHKOTANA, typobdR, 10, 25, "Y")
-            End If
-            If pph Then
-                If Not pokracovat(35, "Pravděpodobnostní pole překročení hladin v nádržích") Then Exit Try
-                PravdepodobnostniPoleHladin(parampph)
-            End If
-            If cram Then
-                If Not pokracovat(40, "Grafy časových řad aktivit množství") Then Exit Try
-                CasoveRadyMnozstvi("VS", paramcrdt, paramcram)
-            End If
-            If crhn Then
-                If Not pokracovat(45, "Grafy časových řad hladin v nádržích") Then Exit Try
-                CasoveRadyMnozstvi("HN", paramcrdt, "")
-            End If
-            If novn Then
-                If Not pokracovat(50, "Grafy nevyužitých objemů vody v nádržích") Then Exit Try
-                NevyuziteObjemyNadrzi()
-            End If
-            If mvel Then
-                If Not pokracovat(55, "Grafy měsíční výroby elektrické energie") Then Exit Try
-                MesicniVyrobaEnergie()
-            End If
-            If ov Then
-                If Not pokracovat(60, "Grafy ovlivnění průtoků odběry a vypouštěním") Then Exit Try
-                GrafyOvlivneni()
-            End If
-            If ppoov Then
-                If Not pokracovat(65, "Podélné profily ovlivnění odběry a vypouštěním") Then Exit Try
-                PodelneProfilyOvlivneni(65)
-            End If
-            If gfudat Then
-                If Not pokracovat(66, "Uživatelsky zadaná data v grafech") Then Exit Try
-                UzivatelskaData(paramcrdt, zdrpoz)
-            End If
+            If hzp AndAlso pokracovat(25, "Histogramy změn průtoků v nádržích") Then Histogramprfvscas(grafHQDELTANA, typobdR, 24, 32, "Y")
+            If hkh AndAlso pokracovat(30, "Histogramy kót hladin v nádržích") Then Histogramprfvscas(grafHKOTANA, typobdR, 10, 25, "Y")
+            If pph AndAlso pokracovat(35, "Pravděpodobnostní pole překročení hladin v nádržích") Then PravdepodobnostniPoleHladin(parampph)
+            If cram AndAlso pokracovat(40, "Grafy časových řad aktivit množství") Then CasoveRadyMnozstvi("VS", paramcrdt, paramcram)
+            If crhn AndAlso pokracovat(45, "Grafy časových řad hladin v nádržích") Then CasoveRadyMnozstvi("HN", paramcrdt, "")
+            If novn AndAlso pokracovat(50, "Grafy nevyužitých objemů vody v nádržích") Then NevyuziteObjemyNadrzi()
+            If mvel AndAlso pokracovat(55, "Grafy měsíční výroby elektrické energie") Then MesicniVyrobaEnergie()
+            If ov AndAlso pokracovat(60, "Grafy ovlivnění průtoků odběry a vypouštěním") Then GrafyOvlivneni()
+            If ppoov AndAlso pokracovat(65, "Podélné profily ovlivnění odběry a vypouštěním") Then PodelneProfilyOvlivneni(65)
+            If gfudat AndAlso pokracovat(66, "Uživatelsky zadaná data v grafech") Then UzivatelskaData(paramcrdt, zdrpoz)
+            If ukoncit Then Exit Try
             If statistikyprf Then
                 ReDim stats(7, -1)
-                If zbs Then
-                    If Not pokracovat(67, "Plnění požadavků, zabezpečenosti a bilanční stavy") Then Exit Try
-                    PlneniPozadavku(paramzbsp)
-                End If
-                If statz Then
-                    If Not pokracovat(68, "Základní statistika časových aktivit") Then Exit Try
-                    ZakladniStatistika()
-                End If
-                If staty Then
-                    If Not pokracovat(69, "Rozšířená statistika") Then Exit Try
-                    RozsirenaStatistika()
-                End If
-                If rqp Then
-                    If Not pokracovat(69, "Rezervy průtoků v profilech") Then Exit Try
-                    RezervyPrutoku()
-                End If
+                If zbs AndAlso pokracovat(67, "Plnění požadavků, zabezpečenosti a bilanční stavy") Then PlneniPozadavku(paramzbsp)
+                If statz AndAlso pokracovat(68, "Základní statistika časových aktivit") Then ZakladniStatistika()
+                If staty AndAlso pokracovat(69, "Rozšířená statistika") Then RozsirenaStatistika()
+                If rqp AndAlso pokracovat(69, "Rezervy průtoků v profilech") Then RezervyPrutoku()
+                If ukoncit Then Exit Try
                 ClassPrg.zapsatTabulku(stats, souborstatprf, odd, Nothing, True)
             End If
 
             If jakvsj Or jakcrj Or jakppj Then
                 If Not pokracovat(70, "Načtení ukazatelů jakosti vody") Then Exit Try
-                ukjak = ClassPrg.nacistTabulku(souborukjak, odd, LblUkN)
-                If jakvsj Then jaklimit = ClassPrg.nacistTabulku(souborjaklimit, odd, LblUkN)
+                ukjak = nacist(souborukjak)
+                If jakvsj Then jaklimit = nacist(souborjaklimit)
                 Dim u As Integer
                 For u = 0 To UBound(ukjak, 2)
                     Dim ukazatel As Object = ukjak(0, u)
@@ -220,16 +180,23 @@ Partial Public Class FrmMain
                 Next
                 If jakvsj Then
                     If Not pokracovat(95, "Statistiky řad jakosti vody") Then Exit Try
-                    radajak = ClassPrg.nacistTabulku(souborradajak, odd, LblUkN)
+                    radajak = nacist(souborradajak)
                     statistikaJakosti(radajak, 0, 1, 5, souborstatjradaj, 2)
-                    ' pozorované stavy jakosti proti limitům
-                    jakpoz = ClassPrg.nacistTabulku(souborjakpoz, odd, LblUkN)
+                    jakpoz = nacist(souborjakpoz)
                     StavyJakosti(jakpoz, 0, 1, 5, souborstatjradaj)
                 End If
             End If
         Catch chyba
         End Try
         ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
+    End Sub
+
+    Private Function nacist(ByVal soubor() As Object, Optional ByVal povinna As Boolean = True) As Object
+        Return ClassPrg.nacistTabulku(soubor, odd, LblUkN, povinna:=povinna)
+    End Function
+
+    Private Sub zalozit(ByVal soubor() As Object)
+        ClassPrg.zapsatTabulku(Nothing, soubor, odd, LblUkN)
     End Sub
 
     Private Function zvoleno(ByVal volba As Control) As Boolean

@@ -26,8 +26,7 @@ Partial Public Class FrmMain
         Dim statsdlk() As Object = {statMZASSTAVBSDLK, statMZASSTAVPSDLK, statMZASSTAVRSDLK}
         Dim u() As Integer
         Dim rejnadrz = ClassPrg.rejstrik(nadrz, 0)
-        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
-        For Each skupina In skupiny(prfvscas, 0)
+        For Each skupina In skupinyProfilu()
             Dim id As Object = prfvscas(0, skupina(0))
             Dim poruchy As New List(Of Boolean)
             For i = skupina(0) To skupina(1)
@@ -70,8 +69,7 @@ Partial Public Class FrmMain
     Sub ZakladniStatistika()
         Dim typy() As Object = {typhodnMED, typhodnP80, typhodnP85, typhodnP90, typhodnP95}
         Dim procenta() As Integer = {50, 80, 85, 90, 95}
-        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
-        For Each skupina In skupiny(prfvscas, 0)
+        For Each skupina In skupinyProfilu()
             For j = 0 To 17
                 Dim rada As List(Of Double) = hodnotyRady(skupina, j + 5)
                 If rada.Count = 0 Then Continue For
@@ -96,8 +94,7 @@ Partial Public Class FrmMain
         Dim nazvy() As String = Split(souborprfvscas(1), ";")
         Dim prumery() As Object = {statQNPRUM, statQPPRUM, statQOPRUM, statVPRPRUM}
         Dim sloupce() As Integer = {5, 7, 8, 12}
-        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
-        For Each skupina In skupiny(prfvscas, 0)
+        For Each skupina In skupinyProfilu()
             Dim id As Object = prfvscas(0, skupina(0))
             For k = 0 To 3
                 Dim rada As List(Of Double) = hodnotyRady(skupina, sloupce(k))
@@ -134,8 +131,7 @@ Partial Public Class FrmMain
         Dim nazvy() As String = Split(souborprfvscas(1), ";")
         Dim rezervy() As Object = {statQREZZARUC, statQREZPOTENC}
         Dim cary() As Object = {grukMQO, grukMQP}
-        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
-        For Each skupina In skupiny(prfvscas, 0)
+        For Each skupina In skupinyProfilu()
             Dim id As Object = prfvscas(0, skupina(0))
             Dim pozadavek As List(Of Double) = hodnotyRady(skupina, 6)
             For k = 0 To 1
@@ -159,8 +155,7 @@ Partial Public Class FrmMain
         If ClassIO.zapsatSoubor(grafprfudat, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2)) = -1 Then Err.Raise(75)
         ' pořadí kroku v řadě profilu, jak je číslují grafy časových řad
         Dim poradi As New Dictionary(Of String, Integer)
-        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
-        For Each skupina In skupiny(prfvscas, 0)
+        For Each skupina In skupinyProfilu()
             For i = skupina(0) To skupina(1)
                 Dim klic As String = prfvscas(0, i) & "|" & prfvscas(1, i) & "|" & prfvscas(2, i)
                 If Not poradi.ContainsKey(klic) Then poradi.Add(klic, i - skupina(0) + 1)
@@ -168,7 +163,6 @@ Partial Public Class FrmMain
         Next
         Dim grafy(7, -1) As Object
         ReDim pozcas(6, -1)
-        Dim n As Integer = -1
         Dim rejjev = ClassPrg.rejstrik(prfjev, 0), rejzdr = ClassPrg.rejstrik(zdrpoz, 0)
         For r = 0 To UBound(jevpoz, 2)
             Dim rjev As Integer = ClassPrg.radek(rejjev, jevpoz(0, r))
@@ -181,22 +175,9 @@ Partial Public Class FrmMain
                 For m = 1 To 12
                     Dim klic As String = id & "|" & pozdat(2, d) & "|" & m
                     If CStr(pozdat(m + 2, d)) = "" OrElse Not poradi.ContainsKey(klic) Then Continue For
-                    n += 1
-                    ReDim Preserve grafy(7, n)
-                    ReDim Preserve pozcas(6, n)
-                    grafy(0, n) = If(jevpoz(3, r) = uzvKTA, grafCHN, grafCVS)
-                    grafy(1, n) = id
-                    grafy(2, n) = typobdR
-                    grafy(3, n) = jevpoz(3, r)
-                    grafy(4, n) = poradi(klic)
-                    grafy(5, n) = If(paramcrdt = "Y", Format(m, "00") & "." & pozdat(2, d), poradi(klic))
-                    grafy(6, n) = pozdat(m + 2, d)
-                    grafy(7, n) = popis
-                    pozcas(0, n) = id
-                    pozcas(1, n) = pozdat(2, d)
-                    pozcas(2, n) = m
-                    pozcas(5, n) = pozdat(0, d)
-                    pozcas(6, n) = pozdat(m + 2, d)
+                    pridatRadek(grafy, If(jevpoz(3, r) = uzvKTA, grafCHN, grafCVS), id, typobdR, jevpoz(3, r), poradi(klic),
+                                If(paramcrdt = "Y", Format(m, "00") & "." & pozdat(2, d), poradi(klic)), pozdat(m + 2, d), popis)
+                    pridatRadek(pozcas, id, pozdat(2, d), m, Nothing, Nothing, pozdat(0, d), pozdat(m + 2, d))
                 Next
             Next
         Next
@@ -210,7 +191,6 @@ Partial Public Class FrmMain
     ''' </summary>
     Sub StavyJakosti(ByVal rada As Object, ByVal sloupecid As Integer, ByVal sloupecuk As Integer, ByVal sloupechodnota As Integer, ByVal vystupnisoubor() As Object)
         Dim vystup(6, -1) As Object
-        Dim n As Integer = -1
         rada = ClassArrays.raditPole2d(rada, sloupecuk & ";" & sloupecid, "C;C", "A;A", LblUkN)
         For Each skupina In skupiny(rada, sloupecuk, sloupecid)
             Dim hodnoty As New List(Of Double)
@@ -221,15 +201,8 @@ Partial Public Class FrmMain
             Dim p90 As Double = kvantil(hodnoty, 90)
             For l = 0 To UBound(jaklimit, 2)
                 If jaklimit(0, l) <> rada(sloupecuk, skupina(0)) Then Continue For
-                n += 1
-                ReDim Preserve vystup(6, n)
-                vystup(0, n) = statKONCP90
-                vystup(1, n) = rada(sloupecid, skupina(0))
-                vystup(2, n) = rada(sloupecuk, skupina(0))
-                vystup(3, n) = "Celá řada"
-                vystup(4, n) = typobdR
-                vystup(5, n) = p90
-                vystup(6, n) = jaklimit(1, l) & " " & jaklimit(2, l) & ": " & If(p90 <= jaklimit(2, l), "vyhovuje", "nevyhovuje")
+                pridatRadek(vystup, statKONCP90, rada(sloupecid, skupina(0)), rada(sloupecuk, skupina(0)), "Celá řada", typobdR, p90,
+                            jaklimit(1, l) & " " & jaklimit(2, l) & ": " & If(p90 <= jaklimit(2, l), "vyhovuje", "nevyhovuje"))
             Next
         Next
         If ClassIO.zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2)) = -1 Then Err.Raise(75)
@@ -238,16 +211,18 @@ Partial Public Class FrmMain
     ' pomocné funkce statistik
 
     Private Sub pridatStat(ByVal stat As Object, ByVal id As Object, ByVal tema As Object, ByVal gruk As Object, ByVal hodnota As Object)
-        Dim n As Integer = UBound(stats, 2) + 1
-        ReDim Preserve stats(7, n)
-        stats(0, n) = stat
-        stats(1, n) = id
-        stats(2, n) = tema
-        stats(3, n) = gruk
-        stats(4, n) = "Celá řada"
-        stats(5, n) = typobdR
-        stats(6, n) = hodnota
-        stats(7, n) = ""
+        pridatRadek(stats, stat, id, tema, gruk, "Celá řada", typobdR, hodnota, "")
+    End Sub
+
+    ''' <summary>
+    ''' Připojí k poli (sloupec, řádek) řádek s hodnotami sloupců.
+    ''' </summary>
+    Private Sub pridatRadek(ByRef pole(,) As Object, ByVal ParamArray hodnoty() As Object)
+        Dim n As Integer = UBound(pole, 2) + 1
+        ReDim Preserve pole(UBound(pole, 1), n)
+        For i = 0 To UBound(hodnoty)
+            pole(i, n) = hodnoty(i)
+        Next
     End Sub
 
     ''' <summary>
@@ -266,6 +241,14 @@ Partial Public Class FrmMain
             zac = kon + 1
         Next
         Return vysledek
+    End Function
+
+    ''' <summary>
+    ''' Skupiny řádků profilů v poli prfvscas seřazeném podle profilu a kroku.
+    ''' </summary>
+    Private Function skupinyProfilu() As List(Of Integer())
+        prfvscas = ClassArrays.raditPole2d(prfvscas, "0;1;2;3;4", "C;N;N;N;N", "A;A;A;A;A", LblUkN)
+        Return skupiny(prfvscas, 0)
     End Function
 
     ''' <summary>

@@ -41,28 +41,28 @@ Partial Public Class FrmMain
             paramprm = If(FrmParams.ChkPrm.Enabled, ClassPrg.hodnotaVolby(FrmParams.ChkPrm), anoneNe)
             paramopakc = If(FrmParams.ChkOpaKc.Enabled, ClassPrg.hodnotaVolby(FrmParams.ChkOpaKc), anoneNe)
             paramopaxanal = ClassPrg.hodnotaVolby(FrmParams.ChkOpaXAnal)
-            krok(True, ukoncit, startproc, 0, "Volby výpočtu: vzdálenosti " & paramdist & ", opatření " & paramopa & ", přirozené vstupy " & paramnat & ", ostatní vstupy " & paramost &
-                 ", parametry zdrojů " & paramprm & ", statistika opatření " & paramopakc & ", analýza variant " & paramopaxanal, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-            krok(True, ukoncit, startproc, 5, "Načtení tabulek.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
-            prfjev = ClassPrg.nacistTabulku(souborprfjev, odd, LblUkN)
-            objjev = ClassPrg.nacistTabulku(souborobjjev, odd, LblUkN)
-            objjevdat = ClassPrg.nacistTabulku(souborobjjevdat, odd, LblUkN)
-            jakzdr = ClassPrg.nacistTabulku(souborjakzdr, odd, LblUkN)
-            jakzdrdat = ClassPrg.nacistTabulku(souborjakzdrdat, odd, LblUkN)
-            sjakzdr = ClassPrg.nacistTabulku(souborsjakzdr, odd, LblUkN)
-            sjakzdrkvz = ClassPrg.nacistTabulku(souborsjakzdrkvz, odd, LblUkN)
-            sjakzdrkzz = ClassPrg.nacistTabulku(souborsjakzdrkzz, odd, LblUkN)
-            sobyvznec = ClassPrg.nacistTabulku(souborsobyvznec, odd, LblUkN)
+            krok(True, 0, "Volby výpočtu: vzdálenosti " & paramdist & ", opatření " & paramopa & ", přirozené vstupy " & paramnat & ", ostatní vstupy " & paramost &
+                 ", parametry zdrojů " & paramprm & ", statistika opatření " & paramopakc & ", analýza variant " & paramopaxanal)
+            krok(True, 5, "Načtení tabulek.")
+            prfjev = nacist(souborprfjev)
+            objjev = nacist(souborobjjev)
+            objjevdat = nacist(souborobjjevdat)
+            jakzdr = nacist(souborjakzdr)
+            jakzdrdat = nacist(souborjakzdrdat)
+            sjakzdr = nacist(souborsjakzdr)
+            sjakzdrkvz = nacist(souborsjakzdrkvz)
+            sjakzdrkzz = nacist(souborsjakzdrkzz)
+            sobyvznec = nacist(souborsobyvznec)
             If paramopa <> anoneNe Or paramprm = anoneAno Or paramopakc = anoneAno Or paramopaxanal = anoneAno Then
-                opaobj = ClassPrg.nacistTabulku(souboropaobj, odd, LblUkN)
-                opaobjdat = ClassPrg.nacistTabulku(souboropaobjdat, odd, LblUkN)
-                opazdr = ClassPrg.nacistTabulku(souboropazdr, odd, LblUkN)
-                opazdrdat = ClassPrg.nacistTabulku(souboropazdrdat, odd, LblUkN)
+                opaobj = nacist(souboropaobj)
+                opaobjdat = nacist(souboropaobjdat)
+                opazdr = nacist(souboropazdr)
+                opazdrdat = nacist(souboropazdrdat)
             End If
             If paramopakc = anoneAno Then
-                opautok = ClassPrg.nacistTabulku(souboropautok, odd, LblUkN)
-                opanad = ClassPrg.nacistTabulku(souboropanad, odd, LblUkN)
-                sdropa = ClassPrg.nacistTabulku(souborsdropa, odd, LblUkN)
+                opautok = nacist(souboropautok)
+                opanad = nacist(souboropanad)
+                sdropa = nacist(souborsdropa)
             End If
             rejprfjev = rejstrik(prfjev, 0)
             rejobjjev = rejstrik(objjev, 0)
@@ -72,16 +72,24 @@ Partial Public Class FrmMain
             rejopaobj = rejstrik(opaobj, 0)
             rejopaobjdat = rejstrik(opaobjdat, 0, 1)
             rejopazdrdat = rejstrik(opazdrdat, 0, 1, 2)
-            If krok(paramdist <> anoneNe, ukoncit, startproc, 15, "Výpočet vzdáleností objektů k profilům.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vzdalenostiObjektu()
-            If krok(paramopa = "X", ukoncit, startproc, 20, "Výpočet vstupů znečištění alternativních variant opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vstupyVariant()
-            If krok(paramopa <> "X", ukoncit, startproc, 20, "Výpočet vstupů znečištění" & If(paramopa = anoneAno, " s opatřeními plánu.", "."), ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then vstupyZnecisteni(paramopa = anoneAno)
-            If krok(paramprm = anoneAno, ukoncit, startproc, 70, "Uložení dopočtených parametrů zdrojů.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then parametryZdroju()
-            If krok(paramopakc = anoneAno, ukoncit, startproc, 80, "Statistika aplikovaných opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then statistikaOpatreni()
-            If krok(paramopaxanal = anoneAno, ukoncit, startproc, 90, "Analýza alternativních variant opatření.", ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname) Then analyzaVariant()
+            If krok(paramdist <> anoneNe, 15, "Výpočet vzdáleností objektů k profilům.") Then vzdalenostiObjektu()
+            If krok(paramopa = "X", 20, "Výpočet vstupů znečištění alternativních variant opatření.") Then vstupyVariant()
+            If krok(paramopa <> "X", 20, "Výpočet vstupů znečištění" & If(paramopa = anoneAno, " s opatřeními plánu.", ".")) Then vstupyZnecisteni(paramopa = anoneAno)
+            If krok(paramprm = anoneAno, 70, "Uložení dopočtených parametrů zdrojů.") Then parametryZdroju()
+            If krok(paramopakc = anoneAno, 80, "Statistika aplikovaných opatření.") Then statistikaOpatreni()
+            If krok(paramopaxanal = anoneAno, 90, "Analýza alternativních variant opatření.") Then analyzaVariant()
         Catch chyba
         End Try
         ClassPrg.ukoncitVypocet(chyba, ukoncit, varovani, paramlock, souborerr, soubormsg, souborlog, startproc, starttime, prgname, ProgressUk, LblUk, LblUkT)
     End Sub
+
+    Private Function nacist(ByVal soubor() As Object) As Object
+        Return ClassPrg.nacistTabulku(soubor, odd, LblUkN)
+    End Function
+
+    Private Function krok(ByVal zvoleno As Boolean, ByVal procenta As Double, ByVal text As String) As Boolean
+        Return ClassPrg.krok(zvoleno, ukoncit, startproc, procenta, text, ProgressUk, LblUk, LblUkT, souborlog, starttime, prgname)
+    End Function
 
     ''' <summary>
     ''' OBJ_JEV.DIST_PRFJEV: vzdálenost objektu k jeho profilu (km) ze souřadnic SOURX, SOURY
@@ -363,9 +371,9 @@ Partial Public Class FrmMain
     ''' (CENA) opatření varianty z OPA_OBJ.
     ''' </summary>
     Private Sub analyzaVariant()
-        prfcasjv = ClassPrg.nacistTabulku(souborprfcasjv, odd, LblUkN)
-        jakvstdat = ClassPrg.nacistTabulku(souborjakvstdat, odd, LblUkN)
-        Dim opavstdat = ClassPrg.nacistTabulku(souboropavstdat, odd, LblUkN)
+        prfcasjv = nacist(souborprfcasjv)
+        jakvstdat = nacist(souborjakvstdat)
+        Dim opavstdat = nacist(souboropavstdat)
         Dim rejvst = rejstrik(jakvstdat, 0)
         Dim rejopavst = rejstrik(opavstdat, 0, 1)
         Dim varianty As New List(Of String)
