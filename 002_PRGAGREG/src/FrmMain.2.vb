@@ -442,7 +442,17 @@ Partial Public Class FrmMain
             For p = 0 To np
                 ids.Add(prfjev(0, p))
             Next
-            zapsatAgregace(souborprfjevag, "PRFJEV_AG", "I", ids, celkem, kody, uplny, 9)
+            uzvagdat2cel = poleAgregace(ids, celkem, 0, kody, uplny)
+            uzvagdat2ovl = poleAgregace(ids, celkem, 1, kody, uplny)
+            uzvagdat2odz = poleAgregace(ids, celkem, 2, kody, uplny)
+            uzvagdat2odp = poleAgregace(ids, celkem, 3, kody, uplny)
+            uzvagdat2vyp = poleAgregace(ids, celkem, 4, kody, uplny)
+            uzvagdat2vyz = poleAgregace(ids, celkem, 5, kody, uplny)
+            uzvagdat2vpa = poleAgregace(ids, celkem, 6, kody, uplny)
+            uzvagdat2naz = poleAgregace(ids, celkem, 7, kody, uplny)
+            uzvagdat2nar = poleAgregace(ids, celkem, 8, kody, uplny)
+            uzvagdat2nac = poleAgregace(ids, celkem, 9, kody, uplny)
+            zapsatAgregace(souborprfjevag, "PRFJEV_AG", "I", uzvagdat2cel, uzvagdat2ovl, uzvagdat2odz, uzvagdat2odp, uzvagdat2vyp, uzvagdat2vyz, uzvagdat2vpa, uzvagdat2naz, uzvagdat2nar, uzvagdat2nac)
         End If
         If typA Then
             ' mezipovodí profilu soustavy: užívání na profilech od něj proti toku po další profily soustavy
@@ -465,7 +475,14 @@ Partial Public Class FrmMain
                     Next
                 Next
             Next
-            zapsatAgregace(souborprfvsag, "PRFVS_AG", "A", ids, mezipovodi, kody, uplny, 6)
+            uzvagdat1cel = poleAgregace(ids, mezipovodi, 0, kody, uplny)
+            uzvagdat1ovl = poleAgregace(ids, mezipovodi, 1, kody, uplny)
+            uzvagdat1odz = poleAgregace(ids, mezipovodi, 2, kody, uplny)
+            uzvagdat1odp = poleAgregace(ids, mezipovodi, 3, kody, uplny)
+            uzvagdat1vyp = poleAgregace(ids, mezipovodi, 4, kody, uplny)
+            uzvagdat1vyz = poleAgregace(ids, mezipovodi, 5, kody, uplny)
+            uzvagdat1vpa = poleAgregace(ids, mezipovodi, 6, kody, uplny)
+            zapsatAgregace(souborprfvsag, "PRFVS_AG", "A", uzvagdat1cel, uzvagdat1ovl, uzvagdat1odz, uzvagdat1odp, uzvagdat1vyp, uzvagdat1vyz, uzvagdat1vpa)
         End If
         paramlock = "N"
     End Sub
@@ -513,6 +530,31 @@ Partial Public Class FrmMain
     End Function
 
     ''' <summary>
+    ''' Pole řádků jedné kategorie k pro zapisagdat: 0 id, 1 kód, 2-13 měsíce, 14 počet objektů
+    ''' (u nádrží počet nádrží). Bez volby vsechny jen řádky s nenulovou hodnotou.
+    ''' </summary>
+    Private Function poleAgregace(ByVal ids As List(Of String), ByVal hodnoty(,,) As Double, ByVal k As Integer, ByVal kody() As Object, ByVal vsechny As Boolean) As Object(,)
+        Dim radky As New List(Of Integer)
+        For i = 0 To ids.Count - 1
+            Dim nenulovy = False
+            For m = 1 To 12
+                If hodnoty(k, i, m) <> 0 Then nenulovy = True
+            Next
+            If vsechny Or nenulovy Then radky.Add(i)
+        Next
+        Dim pole(14, radky.Count - 1) As Object
+        For r = 0 To radky.Count - 1
+            pole(0, r) = ids(radky(r))
+            pole(1, r) = kody(k)
+            For m = 1 To 12
+                pole(m + 1, r) = hodnoty(k, radky(r), m)
+            Next
+            pole(14, r) = hodnoty(If(k >= 7, 11, 10), radky(r), 1)
+        Next
+        Return pole
+    End Function
+
+    ''' <summary>
     ''' Pole (sloupec, řádek) z řádků seznamu.
     ''' </summary>
     Private Function poleRadku(ByVal radky As List(Of Object()), ByVal posledni As Integer) As Object(,)
@@ -526,33 +568,14 @@ Partial Public Class FrmMain
     End Function
 
     ''' <summary>
-    ''' Zapíše hlavičku tabulky a za ni řádky kategorií 0 až posledni (zapisagdat zapisuje jen řádky do souboru 1):
-    ''' 0 id, 1 kód, 2-13 měsíce, 14 počet objektů (u nádrží počet nádrží). Bez volby vsechny jen
-    ''' řádky s nenulovou hodnotou.
+    ''' Zapíše hlavičku tabulky a za ni řádky polí (zapisagdat zapisuje jen řádky do souboru 1).
     ''' </summary>
-    Private Sub zapsatAgregace(ByVal soubor() As Object, ByVal kod As String, ByVal typ As String, ByVal ids As List(Of String), ByVal hodnoty(,,) As Double, ByVal kody() As Object, ByVal vsechny As Boolean, ByVal posledni As Integer)
+    Private Sub zapsatAgregace(ByVal soubor() As Object, ByVal kod As String, ByVal typ As String, ByVal ParamArray pole() As Object)
         ClassPrg.zapsatTabulku(Nothing, soubor, odd, LblUkN)
         FileOpen(1, soubor(0), OpenMode.Append)
         Try
-            For k = 0 To posledni
-                Dim radky As New List(Of Integer)
-                For i = 0 To ids.Count - 1
-                    Dim nenulovy = False
-                    For m = 1 To 12
-                        If hodnoty(k, i, m) <> 0 Then nenulovy = True
-                    Next
-                    If vsechny Or nenulovy Then radky.Add(i)
-                Next
-                Dim pole(14, radky.Count - 1) As Object
-                For r = 0 To radky.Count - 1
-                    pole(0, r) = ids(radky(r))
-                    pole(1, r) = kody(k)
-                    For m = 1 To 12
-                        pole(m + 1, r) = hodnoty(k, radky(r), m)
-                    Next
-                    pole(14, r) = hodnoty(If(k >= 7, 11, 10), radky(r), 1)
-                Next
-                If zapisagdat(pole, typ) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
+            For Each kategorie In pole
+                If zapisagdat(kategorie, typ) = -1 Then Throw New Exception("Chyba při zápisu tabulky " & kod & " (soubor " & soubor(0) & ")!")
             Next
         Finally
             FileClose(1)

@@ -23,15 +23,6 @@ Namespace My.Resources
             End Get
         End Property
 
-        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
-            Get
-                Return resourceCulture
-            End Get
-            Set(ByVal value As Global.System.Globalization.CultureInfo)
-                resourceCulture = value
-            End Set
-        End Property
 
         Friend ReadOnly Property icoalert() As System.Drawing.Bitmap
             Get
