@@ -60,6 +60,8 @@ Public Class ClassArrays
 
                         If typyy(z) = "N" AndAlso Not IsNumeric(co) Then co = Double.MinValue
                         If typyy(z) = "N" AndAlso Not IsNumeric(s_co) Then s_co = Double.MinValue
+                        If typyy(z) = "D" AndAlso Not IsDate(co) Then co = Date.MinValue
+                        If typyy(z) = "D" AndAlso Not IsDate(s_co) Then s_co = Date.MinValue
 
                         If typyy(z) = "N" AndAlso CDbl(co) <> CDbl(s_co) Then
                             GoTo serad
