@@ -3,7 +3,7 @@ Imports System.IO
 Public Class ClassIO
 
     Public Shared Function nazevSouboruOcistit(soubor As String) As String
-        Dim zakazanezname() = {":", "/", "\", "?", "*"}
+        Dim zakazanezname() = {":", "/", "\", "?", "*", "|", "<", ">", """"}
         For Each retezec As String In zakazanezname
             soubor = Replace(soubor, retezec, " ")
         Next
@@ -146,7 +146,7 @@ konec:
                 poleusl(i) = -1
                 If i <= UBound(puvhlavicka) Then
                     For j = 0 To UBound(odssplit)
-                        If odssplit(j) = puvhlavicka(i) Then
+                        If Replace(odssplit(j), """", "") = Replace(puvhlavicka(i), """", "") Then
                             poleusl(i) = j
                             Exit For
                         End If
@@ -305,7 +305,7 @@ nactikv:
                     For i = 0 To UBound(poleVF)
                         nasledorazen = False
                         For j = 1 To UBound(poleVF(i))
-                            If poleRadek(poleVF(i)(0)) = poleVF(i)(j) Then
+                            If (TypeOf poleRadek(poleVF(i)(0)) IsNot String OrElse TypeOf poleVF(i)(j) Is String) AndAlso poleRadek(poleVF(i)(0)) = poleVF(i)(j) Then
                                 nasledorazen = True
                                 Exit For
                             End If
@@ -361,6 +361,7 @@ konec:
 
         Dim poleusl(-1), vyslojdef, radeknove, zapis
         Dim collection As New List(Of String)
+        Dim zapsaneSoubory As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
         Dim despol(-1)
         Dim rozpodsl As Integer = -1 'cislo sloupce pro rozdeleni souboru
@@ -436,9 +437,9 @@ konec:
                 End If
             Next
 
-            ' A line is kept only if it is longer than the column count. With three columns and
-            ' ";", both ";;" and "a;;" are dropped.
-            If Len(vyslojdef) > pocsl Then
+            ' A line is kept only if some value is non-empty. With three columns and
+            ' ";", ";;" is dropped but "a;;" is kept.
+            If Len(Replace(vyslojdef, odd, "")) > 0 Then
                 collection.Add(vyslojdef)
             End If
 
@@ -451,7 +452,7 @@ konec:
 
                     ' Header is written once per file, except when appending to a file that
                     ' already exists.
-                    If append = False OrElse System.IO.File.Exists(ctostoubor) = False Then
+                    If (append = False AndAlso zapsaneSoubory.Add(ctostoubor)) OrElse System.IO.File.Exists(ctostoubor) = False Then
                         System.IO.File.WriteAllBytes(ctostoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
                     End If
                 End If
