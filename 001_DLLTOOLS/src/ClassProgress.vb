@@ -22,7 +22,7 @@ Public Class ClassProgress
                 pozicex0 = CInt(Mid(pozicex, 2)) - sirkaoknaukazatele
             Else
                 'pouze vpravo
-                pozicex0 = obrazovka.WorkingArea.Width - obrazovka.WorkingArea.Left - sirkaoknaukazatele
+                pozicex0 = obrazovka.WorkingArea.Width + obrazovka.WorkingArea.Left - sirkaoknaukazatele
             End If
         ElseIf Mid(pozicex, 1, 1) = "C" Then
             'stred
@@ -31,7 +31,7 @@ Public Class ClassProgress
                 pozicex0 = (CInt(Mid(pozicex, 2)) / 2) + sirkaoknaukazatele / 2
             Else
                 'pouze stred
-                pozicex0 = ((obrazovka.WorkingArea.Width - obrazovka.WorkingArea.Left) / 2) - sirkaoknaukazatele / 2
+                pozicex0 = ((obrazovka.WorkingArea.Width + 2 * obrazovka.WorkingArea.Left) / 2) - sirkaoknaukazatele / 2
             End If
         ElseIf IsNumeric(pozicex) Then
             'cisclo - pozice v pixelech
@@ -58,7 +58,7 @@ Public Class ClassProgress
                 pozicey0 = CInt(Mid(pozicey, 2)) - vyskaoknaukazatele
             Else
                 'pouze zespodu
-                pozicey0 = obrazovka.WorkingArea.Height - obrazovka.WorkingArea.Top - vyskaoknaukazatele
+                pozicey0 = obrazovka.WorkingArea.Height + obrazovka.WorkingArea.Top - vyskaoknaukazatele
             End If
         ElseIf Mid(pozicey, 1, 1) = "C" Then
             'stred
@@ -67,7 +67,7 @@ Public Class ClassProgress
                 pozicey0 = (CInt(Mid(pozicey, 2)) / 2) + vyskaoknaukazatele / 2
             Else
                 'pouze stred
-                pozicey0 = ((obrazovka.WorkingArea.Height - obrazovka.WorkingArea.Top) / 2) - vyskaoknaukazatele / 2
+                pozicey0 = ((obrazovka.WorkingArea.Height + 2 * obrazovka.WorkingArea.Top) / 2) - vyskaoknaukazatele / 2
             End If
         ElseIf IsNumeric(pozicey) Then
             'cisclo - pozice v pixelech
@@ -107,7 +107,7 @@ Public Class ClassProgress
             ' falls back to one phase.
             fazevypoctu = "1/1"
             fazevypoctu1 = Split(fazevypoctu, "/")
-        ElseIf fazevypoctu1(0) > fazevypoctu1(1) Then
+        ElseIf CDbl(fazevypoctu1(0)) > CDbl(fazevypoctu1(1)) Then
             ' A phase past the count is clamped to the last phase, e.g. "5/3" becomes "3/3", which
             ' keeps the total at or below 100 %.
             fazevypoctu = fazevypoctu1(1) & "/" & fazevypoctu1(1)
@@ -196,7 +196,7 @@ Public Class ClassProgress
         Else
             'cas ve formatu 00:00 hod
             texttime = Int(timesec / hodina) & ":" &
-                        Format((((timesec / hodina) - Int(timesec / hodina)) * 60), "00") & " hod"
+                        Format(Int((timesec Mod hodina) / minuta), "00") & " hod"
         End If
         Return texttime
     End Function
