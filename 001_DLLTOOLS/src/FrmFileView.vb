@@ -97,8 +97,8 @@ Public Class FrmFileView
                 frm.LblHead.ImageAlign = fileviewstripeimagealign
             End If
             frm.Text = nadpis
-            ' Matches ".pdf" anywhere in the path, ignoring case.
-            If InStr(soubor, ".pdf", CompareMethod.Text) > 0 Then
+            ' Matches a path ending in ".pdf", ignoring case.
+            If soubor.EndsWith(".pdf", StringComparison.OrdinalIgnoreCase) Then
                 frm.TextView.Visible = False
                 frm.PdfView.Visible = True
                 frm.LblOpen.Visible = True
@@ -108,7 +108,7 @@ Public Class FrmFileView
                 ' example, a viewer 990 high with 18 of margin gives 700 + 18 = 718.
                 frm.Width = CInt(frm.PdfView.Height * 210 / 297 + (frm.Width - frm.PdfView.Width))
                 frm.Left = Screen.FromControl(parentform).WorkingArea.Left + Screen.FromControl(parentform).WorkingArea.Width - frm.Width
-                frm.Top = 1
+                frm.Top = Screen.FromControl(parentform).WorkingArea.Top + 1
                 frm.StartPosition = FormStartPosition.Manual
                 frm.PdfView.src = soubor
             Else
@@ -120,13 +120,14 @@ Public Class FrmFileView
                 frm.Height = CInt(Screen.FromControl(parentform).WorkingArea.Height * 0.5)
                 frm.StartPosition = FormStartPosition.CenterScreen
                 ' The TextBox breaks lines only on CRLF.
-                frm.TextView.Text = Replace(My.Computer.FileSystem.ReadAllText(soubor, System.Text.Encoding.Default), vbLf, vbCrLf)
+                frm.TextView.Text = Replace(Replace(My.Computer.FileSystem.ReadAllText(soubor, System.Text.Encoding.Default), vbCrLf, vbLf), vbLf, vbCrLf)
                 frm.TextView.SelectionStart = frm.TextView.Text.Length
                 frm.TextView.SelectionLength = 0
             End If
             If cekat Then
                 frm.ShowInTaskbar = False
                 frm.ShowDialog()
+                frm.Dispose()
             Else
                 frm.ShowInTaskbar = True
                 frm.Show()
