@@ -82,7 +82,7 @@ Public Class FrmMsgBox
         If TxtMsg.Visible Then
             Me.Tag = "NO" & TxtMsg.Text
         ElseIf CmbMsg.Visible Then
-            Me.Tag = "NO" & Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)) & CmbMsg.Text
+            Me.Tag = "NO" & If(CmbMsg.Tag = 0, "", Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)).Substring(0, CmbMsg.Tag)) & CmbMsg.Text
         Else
             Me.Tag = "NO"
         End If
@@ -93,7 +93,7 @@ Public Class FrmMsgBox
         If TxtMsg.Visible Then
             Me.Tag = "CANCEL" & TxtMsg.Text
         ElseIf CmbMsg.Visible Then
-            Me.Tag = "CANCEL" & Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)) & CmbMsg.Text
+            Me.Tag = "CANCEL" & If(CmbMsg.Tag = 0, "", Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)).Substring(0, CmbMsg.Tag)) & CmbMsg.Text
         Else
             Me.Tag = "CANCEL"
         End If
@@ -336,7 +336,9 @@ Konec:
         End If
         frmsg.StartPosition = FormStartPosition.CenterScreen
         frmsg.ShowDialog()
-        Return frmsg.Tag
+        Dim vysledek As Object = frmsg.Tag
+        frmsg.Dispose()
+        Return vysledek
     End Function
 
 End Class
