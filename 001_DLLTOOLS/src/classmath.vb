@@ -2,8 +2,8 @@ Public Class ClassMath
     ' max / min
     Public Shared Function maxHodnota(ByVal hodnota1, ByVal hodnota2)
         If IsNumeric(hodnota1) And IsNumeric(hodnota2) Then
-            hodnota1 = Val(hodnota1)
-            hodnota2 = Val(hodnota2)
+            hodnota1 = CDbl(hodnota1)
+            hodnota2 = CDbl(hodnota2)
             If hodnota1 > hodnota2 Then
                 Return hodnota1
             Else
@@ -27,8 +27,8 @@ Public Class ClassMath
     End Function
     Public Shared Function minHodnota(ByVal hodnota1, ByVal hodnota2)
         If IsNumeric(hodnota1) And IsNumeric(hodnota2) Then
-            hodnota1 = Val(hodnota1)
-            hodnota2 = Val(hodnota2)
+            hodnota1 = CDbl(hodnota1)
+            hodnota2 = CDbl(hodnota2)
             If hodnota1 < hodnota2 Then
                 Return hodnota1
             Else
