@@ -38,7 +38,7 @@ Public Class FrmParams
     End Sub
 
     Private Sub MenuLULog_Click(sender As Object, e As EventArgs) Handles MenuLULog.Click
-        On Error Resume Next
+        On Error GoTo Chyba
         Dim radek As Object
         Dim arrtext As Object
         Dim souborlog As Object
@@ -65,10 +65,14 @@ Public Class FrmParams
             End If
         Loop
 
-        ' With On Error Resume Next a failing read still falls through to here, so file number 1
-        ' is released.
+        ' A failing read jumps to the handler below, which also releases file number 1.
         FileClose(1)
         DLLTOOLS.FrmFileView.fileView(MenuLULog.Text, souborlog, True, Me)
+        Exit Sub
+Chyba:
+        FileClose(1)
+        DLLTOOLS.FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze načíst !", False, False,
+                                  "CRITICAL", "", "", "")
     End Sub
 
 
