@@ -181,7 +181,7 @@ Partial Public Class FrmMain
                 If sumalatky > 0 AndAlso dtm > 0 Then
                     vstkksum = odbouravaniTok(ii, u, sumalatky, dtm)
                     If vstkksum = Double.MinValue Then
-                        logtext = "Chybná metoda nebo parametry metody výpočtu ztráty látky v toku !" & vbLf & "Úsek toku: " & prfjev(6, i) & ", ukazatel: " & ukjak(0, u) & ", metoda: " & Join(prfjev(75, i), " ")
+                        logtext = "Chybná metoda nebo parametry metody výpočtu ztráty látky v toku !" & vbLf & "Úsek toku: " & prfjev(6, ii) & ", ukazatel: " & ukjak(0, u) & ", metoda: " & Join(prfjev(75, ii), " ")
                         Return False
                     End If
                     sumalatky -= vstkksum
@@ -209,7 +209,8 @@ Partial Public Class FrmMain
             Loop
 
         Catch ex As Exception
-            ' Any exception yields only False, and logtext is not updated here.
+            ' Any exception yields False, with its message added to the step that logtext names.
+            logtext = logtext & vbLf & ex.Message
             Return False
         End Try
     End Function
