@@ -29,7 +29,7 @@ Public Class FrmParams
         End If
     End Sub
     Private Sub MenuLULog_Click(sender As Object, e As EventArgs) Handles MenuLULog.Click
-        On Error Resume Next
+        On Error GoTo ChybaCfg
         ' The form's Tag is read as the path of the cfg file.
         souborcfg = Tag
         Dim pom As Object
@@ -53,6 +53,10 @@ Public Class FrmParams
             ' If no line matched, radka1 is still Nothing here.
             DLLTOOLS.FrmFileView.fileView(MenuLULog.Text, radka1, True, Me)
         End If
+        Exit Sub
+ChybaCfg:
+        FileClose(1)
+        DLLTOOLS.FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze načíst !", False, False, "CRITICAL", "", "", "")
     End Sub
 
 #End Region
