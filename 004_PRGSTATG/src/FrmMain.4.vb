@@ -171,11 +171,11 @@ Partial Public Class FrmMain
                     ' One row can cross several thresholds. For example, a first row at 25 percent
                     ' yields both the 10 and 20 levels.
                     If prvep >= Pt Then GoTo 1
-                    ' pome is where the next interpolation interval starts.
-                    pome = prvep
 
                 End If
 
+                ' pome is where the next interpolation interval starts.
+                pome = prvep
                 trv = trv + 1
                 curDate = prfvscas(0, i)
                 curTime = prfvscas(2, i)
