@@ -112,7 +112,7 @@ Partial Public Class FrmMain
                         ' With blank counting on, a non-blank group that has no blank group right
                         ' after it still gets a blank count of 0.
                         If prazdnehodnoty = True Then
-                            If i = UBound(rada, 2) OrElse rada(sloupechodnota, i + 1) <> nullhodnota Then
+                            If i = UBound(rada, 2) OrElse rada(sloupechodnota, i + 1) <> nullhodnota OrElse rada(sloupecuk, i + 1) <> rada(sloupecuk, i) OrElse rada(sloupecid, i + 1) <> rada(sloupecid, i) OrElse jednotliveroky = True AndAlso rada(sloupecrok, i + 1) <> rada(sloupecrok, i) Then
                                 j = j + 1
                                 vystup(0, j) = statKONCNULL
                                 vystup(1, j) = rada(sloupecid, i)
