@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;2", "C;N", "A;A", LblUkN)
 
         Dim mez As Object = Double.MaxValue
-        Dim pocstav As Object, vysledek As Object
+        Dim pocstav As Object = -1, vysledek As Object
         Dim i As Object
         Dim zapisvys(7, -1) As Object
         Dim jeN As Boolean
