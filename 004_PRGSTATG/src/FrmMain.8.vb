@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                 ' With no river table, the id is taken from the profile itself. Otherwise the
                 ' first row whose column 2 equals profile column 6 wins, and no match leaves the
                 ' id empty.
-                If UBound(utok) <> -1 Then
+                If UBound(utok, 2) <> -1 Then
                     For k = 0 To UBound(utok, 2)
                         If utok(2, k) = prfjev(6, i) Then
                             idtoku = utok(0, k)
