@@ -28,7 +28,7 @@ Partial Public Class FrmMain
                     ' With an empty stream table, the name comes from the profile row itself. With
                     ' a table, an id that is not found leaves the name empty and triggers the
                     ' warning below.
-                    If UBound(utok, 1) <> -1 Then
+                    If UBound(utok, 2) <> -1 Then
                         For ii = 0 To UBound(utok, 2) Step 1
                             If utok(2, ii) = prfjev(6, j) Then
                                 utokprm = utok(0, ii)
@@ -174,12 +174,12 @@ Partial Public Class FrmMain
             If nachar(0, i) = nadrzid Then
                 ' This is set on every row of the reservoir, so a target above the whole curve
                 ' returns the level of its last row. A reservoir with no rows returns 0.
-                kotacelk = CDbl(Replace(nachar(1, i), ".", ","))
+                kotacelk = CDbl(Replace(nachar(1, i), ".", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
                 If CDbl(nachar(2, i)) >= prutok Then
                     objemp = CDbl(nachar(2, i))
-                    ' The comma replacement lets CDbl read a dot-decimal level under a culture
-                    ' that uses a decimal comma.
-                    koty = CDbl(Replace(nachar(1, i), ".", ","))
+                    ' Replacing the dot with the current decimal separator lets CDbl read a
+                    ' dot-decimal level under any culture.
+                    koty = CDbl(Replace(nachar(1, i), ".", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
                     ' Interpolates between the last point below the target and the first point at
                     ' or above it. If the very first point already suffices, the lower point is
                     ' volume 0 at level 0. If either the levels or the volumes are equal, the
@@ -192,7 +192,7 @@ Partial Public Class FrmMain
                     Exit For
                 Else
                     objemn = CDbl(nachar(2, i))
-                    kotan = CDbl(Replace(nachar(1, i), ".", ","))
+                    kotan = CDbl(Replace(nachar(1, i), ".", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator))
                     objemp = objemn
                     koty = kotan
                 End If
