@@ -74,6 +74,7 @@ Public Class FrmParams
                                                         False, False, "CRITICAL", "", "", "")
         Else
             FileOpen(1, souborcfg, OpenMode.Input)
+            If Err.Number <> 0 Then Exit Sub
             Do While Not EOF(1)
                 wrS = LineInput(1)
                 wrL = Split(wrS, "#")
