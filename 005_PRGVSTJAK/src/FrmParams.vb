@@ -36,7 +36,7 @@ Public Class FrmParams
     End Sub
     Private Sub MenuLULog_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MenuLULog.Click
         Dim strTexts As Object, parts As Object, souborlog As Object
-        On Error Resume Next
+        On Error GoTo Chyba
         ' The form's Tag must hold the path of the cfg file before this menu is used.
         souborcfg = Me.Tag
         If Not System.IO.File.Exists(souborcfg) Then
@@ -56,6 +56,10 @@ Public Class FrmParams
         Loop
         FileClose(1)
         FrmFileView.fileView(Me.MenuLULog.Text, souborlog, True, Me)
+        Exit Sub
+Chyba:
+        FileClose(1)
+        FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nelze načíst !", False, False, "CRITICAL", "", "", "")
     End Sub
     Private Sub LblHead_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles LblHead.MouseDown
         drag = True
