@@ -10,7 +10,7 @@ Partial Public Class FrmConfig
         Me.Width = Screen.FromControl(FrmMain).WorkingArea.Width - 80
         Me.Left = Screen.FromControl(FrmMain).WorkingArea.Left + 40
         Me.Height = Screen.FromControl(FrmMain).WorkingArea.Height * 0.7
-        Me.Top = Screen.FromControl(FrmMain).WorkingArea.Height * 0.15
+        Me.Top = Screen.FromControl(FrmMain).WorkingArea.Top + Screen.FromControl(FrmMain).WorkingArea.Height * 0.15
         ' Only direct children of each tab page are wired; controls nested deeper are not.
         For Each tabpage As TabPage In TabsConfig.TabPages
             For Each ctrl As Control In tabpage.Controls
@@ -49,7 +49,7 @@ Partial Public Class FrmConfig
         Next
         Dim uimode = ""
         CmbUIMode.Items.Clear()
-        TabsConfig.TabIndex = 0
+        TabsConfig.SelectedIndex = 0
         If File.Exists(souboruicfg) Then
             ' File number 1 is reused, so each file is closed before the next open.
             FileOpen(1, souboruicfg, OpenMode.Input)
