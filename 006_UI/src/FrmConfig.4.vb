@@ -43,7 +43,7 @@ Partial Public Class FrmConfig
             ElseIf DGSestaveni.Rows(e.RowIndex).Cells(0).Value <> DGSestaveni.Rows(e.RowIndex).Cells(0).Tag Then
                 ' Codes must be unique across rows. A duplicate restores the previous code.
                 For Each r As DataGridViewRow In DGSestaveni.Rows
-                    If r.Cells(0).Value = DGSestaveni.Rows(e.RowIndex).Cells(0).Value And (r.Cells(0).RowIndex <> e.RowIndex) Then
+                    If UCase(CStr(r.Cells(0).Value)) = UCase(CStr(DGSestaveni.Rows(e.RowIndex).Cells(0).Value)) And (r.Cells(0).RowIndex <> e.RowIndex) Then
                         FrmMsgBox.zprava(FrmMain.Text, "Kód sestavní je již požit !", False, False, "CRITICAL", "", "", "")
                         DGSestaveni.Rows(e.RowIndex).Cells(0).Value = DGSestaveni.Rows(e.RowIndex).Cells(0).Tag
                         Exit Sub
@@ -68,6 +68,8 @@ Partial Public Class FrmConfig
                     ' character, so "YESA" copies from A.
                     If Mid(odp, 1, 3) = "YES" Then
                         dgSestaveniKopirovat(Mid(odp, 4), DGSestaveni.Rows(e.RowIndex).Cells(0).Value)
+                    Else
+                        dgSestaveniKopirovat(Nothing, DGSestaveni.Rows(e.RowIndex).Cells(0).Value)
                     End If
                 Else
                     'zmena nazvu sestaveni
@@ -167,7 +169,7 @@ Partial Public Class FrmConfig
                     Next
                     For Each dgr As DataGridViewRow In radky
                         For Each dgc As DataGridViewCell In dgr.Cells
-                            If dgc.GetType = GetType(DataGridViewComboBoxCell) AndAlso dg.Columns(dgc.ColumnIndex).HeaderText = "Sestavení" AndAlso Not dgc.Value Is Nothing AndAlso dgc.Value.ToString.ToUpper = sest.ToUpper Then
+                            If dgc.GetType = GetType(DataGridViewComboBoxCell) AndAlso dg.Columns(dgc.ColumnIndex).HeaderText = "Sestavení" AndAlso Not dgc.Value Is Nothing AndAlso Not sest Is Nothing AndAlso dgc.Value.ToString.ToUpper = sest.ToUpper Then
                                 ' Each matching row is duplicated with all its cell values, then
                                 ' only its Sestavení cell gets the new code.
                                 Dim ni = dg.Rows.Add
