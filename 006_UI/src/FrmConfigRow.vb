@@ -99,6 +99,7 @@ Public Class FrmConfigRow
 
     Private Sub DGRow_KeyUp(sender As Object, e As KeyEventArgs) Handles DGRow.KeyUp
         On Error Resume Next
+        If DGRow.CurrentCell Is Nothing Then Exit Sub
         If Not DGRow.CurrentCell.ReadOnly And e.KeyCode = Keys.Escape Then
             Dim name = DGRow.CurrentRow.Cells(0).Value
             ' The cell's Tag holds the original value to compare against and restore.
