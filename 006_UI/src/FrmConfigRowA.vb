@@ -80,7 +80,7 @@ Public Class FrmConfigRowA
             Dim pdStVal = DGRowA.RowCount - 1
             Dim pocDef = InputBox("Nový počet hodnot pole:" & vbCrLf & "(stávající počet hodnot je " & pdStVal & ")", "Změna rozměru pole", pdStVal)
             ' A cancelled InputBox returns "", which fails IsNumeric, so nothing changes.
-            If IsNumeric(pocDef) Then
+            If IsNumeric(pocDef) AndAlso Val(pocDef) >= 0 Then
                 Dim defVal = InputBox("Předvyplnit prázdné hodnoty:", "Předvyplnění hodnot pole", "")
                 ' Setting RowCount resizes the grid; one extra row is kept as the empty new-entry
                 ' row that the count in 285 leaves out.
@@ -100,6 +100,7 @@ Public Class FrmConfigRowA
         End If
     End Sub
     Private Sub DGRowA_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGRowA.CellDoubleClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         sender.CurrentCell = sender.Rows(e.RowIndex).Cells(e.ColumnIndex)
         sender.BeginEdit(True)
     End Sub
