@@ -76,8 +76,9 @@ Public Class FrmFiles
         FrmMain_TextChanged(Me, Nothing)
     End Sub
 
-    Private Sub ChkLstBoxFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ChkLstBoxFiles.SelectedIndexChanged
-        souboryInfo()
+    Private Sub ChkLstBoxFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ChkLstBoxFiles.SelectedIndexChanged, ChkLstBoxFiles.ItemCheck
+        ' The count is taken once the check has changed; before the form has a handle, Load counts.
+        If Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf souboryInfo))
     End Sub
 
     Private Sub souboryInfo()
