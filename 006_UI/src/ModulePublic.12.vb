@@ -54,10 +54,9 @@ Partial Module ModulePublic
 
                 Do While Not (EOF(1))
                     linarr = Split(LineInput(1), "#")
-                    ' VB's And does not short-circuit, so linarr(1) is read for every line. Any
-                    ' line without "#", including an empty one, throws, and the Catch marks the
-                    ' whole selection as "X".
-                    If linarr(0) = "SESTAVENI" And linarr(1) <> uimode Then
+                    ' AndAlso short-circuits, so linarr(1) is read only when the line contains "#".
+                    ' Other lines, including empty ones, are skipped.
+                    If UBound(linarr) > 0 AndAlso linarr(0) = "SESTAVENI" AndAlso linarr(1) <> uimode Then
                         typ = "X"
                         ' The GoTo leaves the loop, so the file must be closed here.
                         FileClose(1)
@@ -68,6 +67,7 @@ Partial Module ModulePublic
             Catch ex As Exception
                 ' A missing info file, or no storage selected, also ends as "X", and the remaining
                 ' variants are not checked.
+                FileClose(1)
                 typ = "X"
                 Exit For
             End Try
@@ -114,6 +114,10 @@ kontrolavsichidpred:
                     fslock(i) = System.IO.File.Open(soub, FileMode.Open, FileAccess.Read, FileShare.Read)
                 Catch ex As Exception
                     typ = "L"
+                    For j As Integer = 0 To i - 1
+                        fslock(j).Close()
+                    Next
+                    ReDim fslock(-1)
                     Exit For
                 End Try
             Next
