@@ -25,6 +25,7 @@ Partial Module ModulePublic
             Dim i
             If IO.File.Exists(souborset) Then
                 FileOpen(1, souborset, OpenMode.Input)
+                Try
 
                 Do While Not EOF(1)
                     Dim ln = Split(LineInput(1), "#")
@@ -87,7 +88,9 @@ Partial Module ModulePublic
                         End If
                     End If
                 Loop
-                FileClose(1)
+                Finally
+                    FileClose(1)
+                End Try
             End If
 
             ' When the data folder is not among the saved folders, it is appended, and the
