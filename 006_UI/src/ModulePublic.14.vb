@@ -214,6 +214,15 @@ Partial Module ModulePublic
 
 chyba:
         zprava(FrmMain.Text, "Chyba při pokusu o uložení informací o úloze!", False, False, "CRITICAL", "", "", "")
+        Resume uvolnit
+
+uvolnit:
+        ' After a failed write the info file is closed and every released stream is held again.
+        On Error Resume Next
+        FileClose(1)
+        For j = 0 To UBound(fslock)
+            If Not fslock(j).CanRead Then fslock(j) = File.Open(fslock(j).Name, FileMode.Open, FileAccess.Read, FileShare.Read)
+        Next j
 
 
     End Sub
