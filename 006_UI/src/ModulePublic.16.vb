@@ -25,11 +25,13 @@ Partial Module ModulePublic
                 Exit Sub
             Else
                 FileOpen(1, CStr(souborinfo), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+                Try
                 reckey = 0
                 zmenyrec = True
                 Do While Not EOF(1)
                     'nabindovani infa o ulohe
                     recdata = Split(LineInput(1), "#")
+                    If UBound(recdata) < 1 Then Continue Do
                     ' "~" encodes a line break, e.g. "a~b" shows as two lines.
                     recdata(1) = Replace(recdata(1), "~", vbCrLf)
                     With objMain
@@ -65,7 +67,9 @@ Partial Module ModulePublic
                     End With
                     reckey = reckey + 1
                 Loop
-                FileClose(1)
+                Finally
+                    FileClose(1)
+                End Try
                 ' E.g. prgfullname "P", uimode "M", ID "V1" gives "P (sestavení M) [V1]".
                 objMain.Text = textVerzeSestaveni(False) & " [" & objMain.TxtUlohaID.Text & "]"
                 objMain.LblUk.Text = objMain.Text
