@@ -157,6 +157,7 @@ Partial Module ModulePublic
         If Not IO.Directory.Exists(dirnew) Then
             FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
                              "byla odstraněna ze seznamu složek úloh.", False, False, "OK", "", "", "")
+            setUlozit()
             Exit Sub
         End If
 
@@ -169,7 +170,10 @@ Partial Module ModulePublic
                         "Chcete tuto složku odstranit také z disku?", True, False, "QUESTION", "", "", "")
             If dirres = "YES" Then
                 ' A non-recursive delete removes only an empty folder.
-                IO.Directory.Delete(dirnew, False)
+                Try
+                    IO.Directory.Delete(dirnew, False)
+                Catch
+                End Try
                 If Not IO.Directory.Exists(dirnew) Then
                     FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
                                      "byla z disku odstaněna.", False, False, "OK", "", "", "")
