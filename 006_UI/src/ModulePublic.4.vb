@@ -392,6 +392,7 @@ Partial Module ModulePublic
                     ' This first image is used only to measure the aspect ratio.
                     Dim img As Image = Image.FromFile(fn)
                     FrmSplash.Width = FrmSplash.Height * img.Width / img.Height
+                    img.Dispose()
                     FrmSplash.BackgroundImage = Image.FromFile(fn)
                 Else
                     FrmSplash.LblSplashSestaveni.Text = LCase(sestaveni(2, i))
