@@ -52,7 +52,7 @@ Partial Module ModulePublic
             Do
                 ' A numeric suffix is only incremented when it sits right after the last "_" and
                 ' has the expected width. Otherwise a new "_NN" counter is appended.
-                If IsNumeric(citac) And InStrRev(CStr(varianta), "_") = Len(varianta) - delkacitace Then
+                If IsNumeric(citac) And InStrRev(CStr(varianta), "_") > 0 And InStrRev(CStr(varianta), "_") = Len(varianta) - delkacitace Then
                     varianta = Mid(CStr(varianta), 1, InStrRev(CStr(varianta), "_")) & Format(citac + 1, formatCitace)
                 Else
                     citac = 0
