@@ -204,6 +204,8 @@ Partial Module ModulePublic
         Dim errcopy As Integer
         Dim finished As Integer
         Dim start As String = ""
+        ' The two leading blank lines let the message be appended after other text.
+        If zpravaodsadit Then start = vbNewLine & vbNewLine
         sourcefold = Path.Combine(cestazdroj, fslozkashared)
         If ciljeuloha And Not Directory.Exists(cestacil) Then
             vystup = start & "Složka cílové úlohy pro vložení sdílených dat nebyla nalezena!" & vbNewLine & cestacil
@@ -219,8 +221,6 @@ Partial Module ModulePublic
         sobsahuje = 0
         finished = 0
         errcopy = 0
-        ' The two leading blank lines let the message be appended after other text.
-        If zpravaodsadit Then start = vbNewLine & vbNewLine
         ' The result is "" when source and target are the same folder (ignoring case) or when the
         ' source has no shared folder.
         If LCase(sourcefold) <> LCase(targetfold) And Directory.Exists(sourcefold) Then
@@ -338,6 +338,7 @@ Partial Module ModulePublic
             Dim miny As Double
             Dim maxx As Double
             Dim maxy As Double
+            Dim fminx, fminy, fmaxx, fmaxy As Boolean
             For i = 0 To UBound(lines)
                 If Mid(Trim(lines(i)), 1, 6) = "node {" Then
                     ffound = True
@@ -349,16 +350,20 @@ Partial Module ModulePublic
                     If typmez = "x_min " Or typmez = "y_min " Or typmez = "x_max " Or typmez = "y_max " Then
                         hodnota = Trim(Replace(lines(i), typmez, ""))
                         If IsNumeric(hodnota) Then
-                            ' A bound of 0 counts as not yet found. The first value of each kind
-                            ' is therefore always taken.
-                            If typmez = "x_min " And (minx = 0 OrElse CDbl(hodnota) < minx) Then
+                            ' A bound counts as not yet found until its first value is read. The
+                            ' first value of each kind is therefore always taken.
+                            If typmez = "x_min " And (Not fminx OrElse CDbl(hodnota) < minx) Then
                                 minx = CDbl(hodnota)
-                            ElseIf typmez = "y_min " And (miny = 0 OrElse CDbl(hodnota) < miny) Then
+                                fminx = True
+                            ElseIf typmez = "y_min " And (Not fminy OrElse CDbl(hodnota) < miny) Then
                                 miny = CDbl(hodnota)
-                            ElseIf typmez = "x_max " And (maxx = 0 OrElse CDbl(hodnota) > maxx) Then
+                                fminy = True
+                            ElseIf typmez = "x_max " And (Not fmaxx OrElse CDbl(hodnota) > maxx) Then
                                 maxx = CDbl(hodnota)
-                            ElseIf typmez = "y_max " And (maxy = 0 OrElse CDbl(hodnota) > maxy) Then
+                                fmaxx = True
+                            ElseIf typmez = "y_max " And (Not fmaxy OrElse CDbl(hodnota) > maxy) Then
                                 maxy = CDbl(hodnota)
+                                fmaxy = True
                             End If
                         End If
                     End If
