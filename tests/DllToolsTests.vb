@@ -24,6 +24,12 @@ Public Class ClassIOTests
         Assert.Equal(1.5, nacteno(2, 0))
         Assert.Equal("B", nacteno(1, 1))
         Assert.Equal(2.0, nacteno(2, 1))
+
+        ' one column of one-character values: every row is written
+        soubor = novySoubor()
+        Dim kody(,) As Object = {{"A", "B"}}
+        Assert.Equal(2, ClassIO.zapsatSoubor(kody, soubor, False, ";", "ALL", "KOD", "C"))
+        Assert.Equal({"KOD", "A", "B"}, File.ReadAllLines(soubor))
     End Sub
 
     <Fact>

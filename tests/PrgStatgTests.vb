@@ -117,6 +117,14 @@ Public Class PrgStatgTests
         ' month II: storage volume missing in NA_ZANA, taken from NADRZ: 0.3 + 0.5
         Assert.Contains("PKOTANA;R;R;AS;2;II;103;", graf)
         Assert.Contains("PKOTANA;R;R;AZ;2;II;108;", graf)
+
+        ' seven Januaries, 1/7 each: the fourth (57 %) reaches no level, the fifth (71 %) gives P60
+        ' between the fourth and the fifth (the start percentage is kept as a whole number: 57)
+        slozka = uloha("prfvs_cas.txt|PRFVS_ID;ROK;MESIC;OBJ;KOTA|R;2014;1;0,7;107|R;2015;1;0,6;106|R;2016;1;0,5;105|R;2017;1;0,4;104|R;2018;1;0,3;103|R;2019;1;0,2;102|R;2020;1;0,1;101",
+                       "nadrz.txt|PRFVS_ID;OBJ_SN;OBJ_ZO|R;0,2;0,5", "na_char.txt|PRFVS_ID")
+        Assert.Equal("", statistiky(slozka, "PPH=Y", "PPHN=N"))
+        graf = radky(slozka, "graf_prf.txt")
+        Assert.Contains("PKOTANA;R;R;P60;1;I;103,792;", graf)
     End Sub
 
     <Fact>
@@ -185,6 +193,8 @@ Public Class PrgStatgTests
         Assert.Contains("KONCNULL;J1;U1;Celá řada;R;1;", rada)
         Assert.Contains("KONCMAX;J1;U1;Rok 2020;R;6;", rada)
         Assert.Contains("KONCNULL;J1;U1;Rok 2021;R;1;", rada)
+        ' the year before a blank year has no blanks of its own
+        Assert.Contains("KONCNULL;J1;U1;Rok 2020;R;0;", rada)
     End Sub
 
     <Fact>
