@@ -116,33 +116,33 @@ Public Class ClassProgress
         ' Example: phase "2/4" at 50 % gives (2-1)/4*100 = 25 for finished phases plus 50*(1/4) =
         ' 12.5, so the bar shows 37.5 %.
         Dim procentafazi = ((fazevypoctu1(0) - 1) / fazevypoctu1(1)) * 100
-        Dim procenta1 = procentafazi + (procenta * (1 / fazevypoctu1(1)))
+        Dim procentacelkem = procentafazi + (procenta * (1 / fazevypoctu1(1)))
         If Not IsNothing(ukprogressbar) Then
             If ukprogressbar.ToString <> "" Then
-                ukprogressbar.Value = procenta1
+                ukprogressbar.Value = procentacelkem
             End If
         End If
         'zapis do ukazatele v labelu uklabel
         If Not IsNothing(uklabel) Then
             If uklabel.ToString <> "" Then
-                Dim TT4 = prglognm
-                Dim TT5 = False
+                Dim textukazatele = prglognm
+                Dim zkraceno = False
                 If text <> "" Then
-                    TT4 = TT4 & " - probíhá: " & text
+                    textukazatele = textukazatele & " - probíhá: " & text
                 End If
                 'v labelu nevejde cely text progressu
-                Do While TextRenderer.MeasureText((TT4), uklabel.Font).Width > uklabel.Width - 5
+                Do While TextRenderer.MeasureText(textukazatele, uklabel.Font).Width > uklabel.Width - 5
                     ' Drops one character at a time until the text fits the label width less a 5
                     ' px margin.
-                    TT4 = Mid(TT4, 1, Len(TT4) - 1)
-                    TT5 = True
+                    textukazatele = Mid(textukazatele, 1, Len(textukazatele) - 1)
+                    zkraceno = True
                 Loop
-                If TT5 = True Then
+                If zkraceno = True Then
                     ' The last three kept characters are swapped for "..." to show the text was
                     ' cut.
-                    TT4 = Mid(TT4, 1, Len(TT4) - 3) & "..."
+                    textukazatele = Mid(textukazatele, 1, Len(textukazatele) - 3) & "..."
                 End If
-                uklabel.text = TT4
+                uklabel.text = textukazatele
             End If
         End If
         'logovani
@@ -162,13 +162,13 @@ Public Class ClassProgress
         Dim casprogress = DateDiff(DateInterval.Second, starttime, Now)
         Dim texttime = formatovatCas(casprogress)
         Dim texttime1 = "?"
-        If procenta1 > 0 Then
+        If procentacelkem > 0 Then
             'odhad zpracovaneho casu
-            Dim zbzpracas = (casprogress * (100 - procenta1)) / procenta1
+            Dim zbzpracas = (casprogress * (100 - procentacelkem)) / procentacelkem
             texttime1 = formatovatCas(zbzpracas)
         End If
         'zapis do ukazatele v labelu uklabelt
-        Dim procentaZaokr = Math.Round(procenta1)
+        Dim procentaZaokr = Math.Round(procentacelkem)
         If Not IsNothing(uklabelt) Then
             If uklabelt.ToString <> "" Then
                 If text <> "" Then
