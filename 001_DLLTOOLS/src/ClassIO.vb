@@ -78,19 +78,19 @@ konec:
     Shared Function nacistSouborF(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, filtr As String, vyprazdnitsloupce As String, ByRef ukazatel As Object) As Object
         On Error GoTo konec
 
-        Dim odssplit(), odsplit(), poleTMS(), nasledorazen, tecky, nenacislo
-        Dim typ, soubmif, soubor, radek, hlavtext, pocetsl, prazdnyvse, poole, pocetrad, pocr, i, j
+        Dim odssplit(), odsplit(), poletypu(), shoda, desoddelovac, cizioddelovac
+        Dim typ, soubmif, soubor, radek, hlavtext, pocetsl, prazdnyvse, castipodminky, pocetrad, pocr, i, j
         Dim poleusl(), puvhlavicka(), vyprazsl(), polevysledek(,)
 
         'certost desetinneho oddelovace
         If IsNumeric("1.1") Then
             ' If "1.1" parses, the current culture uses a dot, so commas in number fields are
             ' swapped for dots; otherwise the swap goes the other way.
-            tecky = "."
-            nenacislo = ","
+            desoddelovac = "."
+            cizioddelovac = ","
         Else
-            tecky = ","
-            nenacislo = "."
+            desoddelovac = ","
+            cizioddelovac = "."
         End If
 
         'oeseni pripad midmif
@@ -172,9 +172,9 @@ konec:
 
         FileClose(soubor)
 
-        poleTMS = Split(datovetypy, ";")
+        poletypu = Split(datovetypy, ";")
         ' Columns without a type get Nothing, and are read as text.
-        If pocetsl > UBound(poleTMS) Then ReDim Preserve poleTMS(pocetsl)
+        If pocetsl > UBound(poletypu) Then ReDim Preserve poletypu(pocetsl)
 
         Dim prazdnysl(pocetsl)
         vyprazsl = Split(vyprazdnitsloupce, ";")
@@ -210,17 +210,17 @@ konec:
             vyprazsl = Split(filtr, ";")
             ReDim poleVF(UBound(vyprazsl))
             For i = 0 To UBound(vyprazsl)
-                poole = Split(vyprazsl(i), ":")
-                ReDim poleVF(i)(UBound(poole))
-                poleVF(i)(0) = CInt(poole(0))
-                For j = 1 To UBound(poole)
-                    If poleTMS(poleVF(i)(0)) = "N" Then
-                        poleVF(i)(j) = CDbl(poole(j))
+                castipodminky = Split(vyprazsl(i), ":")
+                ReDim poleVF(i)(UBound(castipodminky))
+                poleVF(i)(0) = CInt(castipodminky(0))
+                For j = 1 To UBound(castipodminky)
+                    If poletypu(poleVF(i)(0)) = "N" Then
+                        poleVF(i)(j) = CDbl(castipodminky(j))
                     Else
-                        If poleTMS(poleVF(i)(0)) = "D" Then
-                            poleVF(i)(j) = CDate(poole(j))
+                        If poletypu(poleVF(i)(0)) = "D" Then
+                            poleVF(i)(j) = CDate(castipodminky(j))
                         Else
-                            poleVF(i)(j) = CStr(poole(j))
+                            poleVF(i)(j) = CStr(castipodminky(j))
                         End If
                     End If
                 Next
@@ -276,16 +276,16 @@ nactikv:
                         If poleusl(i) > -1 Then
                             If poleusl(i) <= UBound(odsplit) Then
                                 poleRadek(i) = odsplit(poleusl(i))
-                                If (poleTMS(i) = "N" OrElse poleTMS(i) = "D") AndAlso poleRadek(i) <> "" Then
+                                If (poletypu(i) = "N" OrElse poletypu(i) = "D") AndAlso poleRadek(i) <> "" Then
 
-                                    If poleTMS(i) = "N" AndAlso IsNumeric(poleRadek(i)) = False Then
-                                        poleRadek(i) = Replace(CStr(poleRadek(i)), nenacislo, tecky)
+                                    If poletypu(i) = "N" AndAlso IsNumeric(poleRadek(i)) = False Then
+                                        poleRadek(i) = Replace(CStr(poleRadek(i)), cizioddelovac, desoddelovac)
                                     End If
 
-                                    If poleTMS(i) = "N" AndAlso IsNumeric(poleRadek(i)) Then
+                                    If poletypu(i) = "N" AndAlso IsNumeric(poleRadek(i)) Then
                                         poleRadek(i) = CDbl(poleRadek(i))
                                     Else
-                                        If poleTMS(i) = "D" AndAlso IsDate(poleRadek(i)) Then
+                                        If poletypu(i) = "D" AndAlso IsDate(poleRadek(i)) Then
                                             poleRadek(i) = CDate(poleRadek(i))
                                         Else
                                             ' One non-empty N or D value that cannot be converted
@@ -303,14 +303,14 @@ nactikv:
                     Next
 
                     For i = 0 To UBound(poleVF)
-                        nasledorazen = False
+                        shoda = False
                         For j = 1 To UBound(poleVF(i))
                             If (TypeOf poleRadek(poleVF(i)(0)) IsNot String OrElse TypeOf poleVF(i)(j) Is String) AndAlso poleRadek(poleVF(i)(0)) = poleVF(i)(j) Then
-                                nasledorazen = True
+                                shoda = True
                                 Exit For
                             End If
                         Next
-                        If nasledorazen = False Then
+                        If shoda = False Then
                             GoTo cistiRadek
                         End If
                     Next
@@ -359,14 +359,14 @@ konec:
 
     Private Shared Function zapsatSouborProvest(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, ByRef uklabeln As Object) As Object
 
-        Dim poleusl(-1), vyslojdef, radeknove, zapis
+        Dim poleusl(-1), radekvystupu, radeknove, zapis
         Dim collection As New List(Of String)
         Dim zapsaneSoubory As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
-        Dim despol(-1)
+        Dim poletypu(-1)
         Dim rozpodsl As Integer = -1 'cislo sloupce pro rozdeleni souboru
 
-        Dim ctostoubor As String
+        Dim cilovysoubor As String
 
         Dim pocsl As Object
 
@@ -404,43 +404,43 @@ konec:
             poleusl = Split(sloupce, ";")
         End If
 
-        despol = Split(datovetypy, ";")
+        poletypu = Split(datovetypy, ";")
         ' Types are indexed by output position, not source column, and padded or cut to the
         ' written column count.
-        ReDim Preserve despol(UBound(poleusl))
+        ReDim Preserve poletypu(UBound(poleusl))
 
-        For cteniSl = 0 To UBound(despol)
-            If despol(cteniSl) <> "N" And despol(cteniSl) <> "D" Then despol(cteniSl) = "C"
+        For cteniSl = 0 To UBound(poletypu)
+            If poletypu(cteniSl) <> "N" And poletypu(cteniSl) <> "D" Then poletypu(cteniSl) = "C"
         Next
 
         pocsl = UBound(poleusl) + 1
 
-        ctostoubor = nazevsouboru
+        cilovysoubor = nazevsouboru
 
         ' The header goes out as plain bytes of the default encoding, with no byte-order mark (Mono's
         ' UTF-8 default would add one), so the first column name still matches when read back.
-        If rozpodsl = -1 And (append = False OrElse System.IO.File.Exists(ctostoubor) = False) Then
-            System.IO.File.WriteAllBytes(ctostoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
+        If rozpodsl = -1 And (append = False OrElse System.IO.File.Exists(cilovysoubor) = False) Then
+            System.IO.File.WriteAllBytes(cilovysoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
         End If
 
         For cisloR = 0 To UBound(pole2d, 2)
-            vyslojdef = ""
+            radekvystupu = ""
 
             For cteniSl = 0 To UBound(poleusl)
                 ' Up to fourteen decimals with no trailing zeros, for example 2.50 becomes "2.5",
                 ' using the current culture's separator.
-                If despol(cteniSl) = "N" AndAlso IsNumeric(pole2d(poleusl(cteniSl), cisloR)) Then pole2d(poleusl(cteniSl), cisloR) = Format(CDbl(pole2d(poleusl(cteniSl), cisloR)), "0.".PadRight(15, "#"c))
+                If poletypu(cteniSl) = "N" AndAlso IsNumeric(pole2d(poleusl(cteniSl), cisloR)) Then pole2d(poleusl(cteniSl), cisloR) = Format(CDbl(pole2d(poleusl(cteniSl), cisloR)), "0.".PadRight(15, "#"c))
                 If cteniSl = 0 Then
-                    vyslojdef = pole2d(poleusl(cteniSl), cisloR)
+                    radekvystupu = pole2d(poleusl(cteniSl), cisloR)
                 Else
-                    vyslojdef = vyslojdef & odd & pole2d(poleusl(cteniSl), cisloR)
+                    radekvystupu = radekvystupu & odd & pole2d(poleusl(cteniSl), cisloR)
                 End If
             Next
 
             ' A line is kept only if some value is non-empty. With three columns and
             ' ";", ";;" is dropped but "a;;" is kept.
-            If Len(Replace(vyslojdef, odd, "")) > 0 Then
-                collection.Add(vyslojdef)
+            If Len(Replace(radekvystupu, odd, "")) > 0 Then
+                collection.Add(radekvystupu)
             End If
 
             ' OrElse keeps cisloR + 1 from being read on the last row.
@@ -448,16 +448,16 @@ konec:
 
                 If rozpodsl > -1 Then
                     ' For example, "out.txt" with value "A/B" gives "out.A B.txt".
-                    ctostoubor = Path.Combine(Path.GetDirectoryName(nazevsouboru), Path.GetFileNameWithoutExtension(nazevsouboru) & "." & ClassIO.nazevSouboruOcistit(pole2d(rozpodsl, cisloR)) & Path.GetExtension(nazevsouboru))
+                    cilovysoubor = Path.Combine(Path.GetDirectoryName(nazevsouboru), Path.GetFileNameWithoutExtension(nazevsouboru) & "." & ClassIO.nazevSouboruOcistit(pole2d(rozpodsl, cisloR)) & Path.GetExtension(nazevsouboru))
 
                     ' Header is written once per file, except when appending to a file that
                     ' already exists.
-                    If (append = False AndAlso zapsaneSoubory.Add(ctostoubor)) OrElse System.IO.File.Exists(ctostoubor) = False Then
-                        System.IO.File.WriteAllBytes(ctostoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
+                    If (append = False AndAlso zapsaneSoubory.Add(cilovysoubor)) OrElse System.IO.File.Exists(cilovysoubor) = False Then
+                        System.IO.File.WriteAllBytes(cilovysoubor, System.Text.Encoding.Default.GetBytes(Replace(hlavicka, ";", odd) & vbCrLf))
                     End If
                 End If
 
-                System.IO.File.AppendAllLines(ctostoubor, collection, System.Text.Encoding.Default)
+                System.IO.File.AppendAllLines(cilovysoubor, collection, System.Text.Encoding.Default)
                 collection.Clear()
             End If
 
