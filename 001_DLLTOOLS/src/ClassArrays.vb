@@ -9,11 +9,11 @@ Public Class ClassArrays
         End If
 
         Dim sloupcey() As String = Split(sloupce, ";")
-        Dim ssm_radky(UBound(sloupcey)) As Integer
+        Dim cislasl(UBound(sloupcey)) As Integer
 
         Dim x, y, z
         For x = 0 To UBound(sloupcey)
-            ssm_radky(x) = sloupcey(x)
+            cislasl(x) = sloupcey(x)
         Next x
 
         ' typy and smer need at least as many entries as sloupce.
@@ -25,25 +25,25 @@ Public Class ClassArrays
             radky(x) = x
         Next
 
-        For x = 0 To UBound(ssm_radky)
+        For x = 0 To UBound(cislasl)
 
 
-            If Not ukazatel Is Nothing Then ukazatel.Text = "[s:" & x & "/" & UBound(ssm_radky) & "]"
+            If Not ukazatel Is Nothing Then ukazatel.Text = "[s:" & x & "/" & UBound(cislasl) & "]"
 
             Dim sloupec(UBound(radky)) As Object
 
             For y = 0 To UBound(pole, 2)
-                If typyy(x) = "N" AndAlso IsNumeric(pole(ssm_radky(x), radky(y))) Then
-                    sloupec(y) = CDbl(pole(ssm_radky(x), radky(y)))
+                If typyy(x) = "N" AndAlso IsNumeric(pole(cislasl(x), radky(y))) Then
+                    sloupec(y) = CDbl(pole(cislasl(x), radky(y)))
                 ElseIf typyy(x) = "N" Then
                     ' Non-numeric values sort lowest, so they come last when descending.
                     sloupec(y) = Double.MinValue
-                ElseIf typyy(x) = "D" AndAlso IsDate(pole(ssm_radky(x), radky(y))) Then
-                    sloupec(y) = CDate(pole(ssm_radky(x), radky(y)))
+                ElseIf typyy(x) = "D" AndAlso IsDate(pole(cislasl(x), radky(y))) Then
+                    sloupec(y) = CDate(pole(cislasl(x), radky(y)))
                 ElseIf typyy(x) = "D" Then
                     sloupec(y) = Date.MinValue
                 Else
-                    sloupec(y) = pole(ssm_radky(x), radky(y))
+                    sloupec(y) = pole(cislasl(x), radky(y))
                 End If
             Next y
 
@@ -55,8 +55,8 @@ Public Class ClassArrays
                 Dim j As Integer = 0
                 For y = i To UBound(radky)
                     For z = 0 To x - 1
-                        Dim co As Object = pole(ssm_radky(z), radky(y))
-                        Dim s_co As Object = pole(ssm_radky(z), radky(i))
+                        Dim co As Object = pole(cislasl(z), radky(y))
+                        Dim s_co As Object = pole(cislasl(z), radky(i))
 
                         If typyy(z) = "N" AndAlso Not IsNumeric(co) Then co = Double.MinValue
                         If typyy(z) = "N" AndAlso Not IsNumeric(s_co) Then s_co = Double.MinValue
@@ -105,8 +105,8 @@ serad:
             Return vystup
         End If
 
-        Dim pilotCol, x, y As Object
-        pilotCol = -1
+        Dim posledniradek, x, y As Object
+        posledniradek = -1
         Dim s_sloupce() As String = Split(sloupce, ";")
         Dim s_hodnoty() As String = Split(hodnoty, ";")
 
@@ -121,10 +121,10 @@ serad:
                 End If
             Next y
 
-            pilotCol += 1
+            posledniradek += 1
 
             For y = 0 To UBound(pole, 1)
-                vystup(y, pilotCol) = pole(y, x)
+                vystup(y, posledniradek) = pole(y, x)
             Next y
 
 dalsi:
@@ -135,7 +135,7 @@ dalsi:
 
         ' ReDim Preserve can resize only the last dimension, which is why rows sit in dimension 2.
         ' Kept rows were packed from index 0.
-        ReDim Preserve vystup(UBound(vystup, 1), CInt(pilotCol))
+        ReDim Preserve vystup(UBound(vystup, 1), CInt(posledniradek))
         Return vystup
     End Function
 
