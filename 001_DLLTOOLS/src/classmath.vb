@@ -60,16 +60,16 @@ Public Class ClassMath
             ' desmista.
             If desmistaplat > 0 Then
                 ' pokud existuje parametr rizeni zaokrouhloavni - dynamicky desetinne mista dle hodnoty, fiktivni desmista_req
-                Dim desmistaload As Integer = CInt(Math.Abs(Int(Math.Log10(Math.Abs(hodnota))))) + desmistaplat - 1
+                Dim desmistadyn As Integer = CInt(Math.Abs(Int(Math.Log10(Math.Abs(hodnota))))) + desmistaplat - 1
                 ' musi splnovat minimum a maximum
-                If desmistaload < 0 Then
-                    desmistaload = 0
-                ElseIf desmistaload > desmistamax Then
-                    desmistaload = desmistamax
+                If desmistadyn < 0 Then
+                    desmistadyn = 0
+                ElseIf desmistadyn > desmistamax Then
+                    desmistadyn = desmistamax
                 End If
                 ' skutecne desmista jsou maximum z vyssiho dynamickeho a uzivatelem definovaneho minima
-                If desmista < desmistaload Then
-                    desmista = desmistaload
+                If desmista < desmistadyn Then
+                    desmista = desmistadyn
                 End If
             End If
             ' AwayFromZero makes 2.5 round to 3, not to the even 2.
