@@ -4,7 +4,7 @@ Option Infer Off
 Public Class FrmFileView
 
     Dim drag As Boolean
-    Dim rs As Boolean = False
+    Dim zmenavelikosti As Boolean = False
     Dim mousex As Int32
     Dim mousey As Int32
     Public Shared fileviewstripeimage As Image
@@ -37,7 +37,7 @@ Public Class FrmFileView
     End Sub
 
     Private Sub LblResize_MouseDown(sender As Object, e As MouseEventArgs) Handles LblResize.MouseDown
-        rs = True
+        zmenavelikosti = True
         ' Stores the cursor's offset from the form size, so the size follows the cursor.
         ' MinimumSize still limits it to 400 by 200.
         mousex = Cursor.Position.X - Me.Width
@@ -45,14 +45,14 @@ Public Class FrmFileView
     End Sub
 
     Private Sub LblResize_MouseMove(sender As Object, e As MouseEventArgs) Handles LblResize.MouseMove
-        If rs Then
+        If zmenavelikosti Then
             Me.Height = Cursor.Position.Y - mousey
             Me.Width = Cursor.Position.X - mousex
         End If
     End Sub
 
     Private Sub LblResize_MouseUp(sender As Object, e As MouseEventArgs) Handles LblResize.MouseUp
-        rs = False
+        zmenavelikosti = False
     End Sub
 
     Private Sub FrmFileView_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
@@ -141,7 +141,7 @@ Public Class FrmFileView
     End Sub
 
     Private Sub LblOpen_Click(sender As Object, e As EventArgs) Handles LblOpen.Click
-        Dim S As String = PdfView.src.Replace("file://", "")
-        If IO.File.Exists(S) Then Process.Start(S, CStr(1))
+        Dim soubor As String = PdfView.src.Replace("file://", "")
+        If IO.File.Exists(soubor) Then Process.Start(soubor, CStr(1))
     End Sub
 End Class
