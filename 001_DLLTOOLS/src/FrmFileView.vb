@@ -134,7 +134,7 @@ Public Class FrmFileView
             End If
         Catch Ex As Exception
             ' Any failure above opens the file in its default application instead.
-            Dim pr As Process = Process.Start(soubor, CStr(1))
+            Dim pr As Process = Process.Start(soubor, "1")
             ' Waits only when asked and a process was returned.
             If cekat AndAlso pr IsNot Nothing Then pr.WaitForExit()
         End Try
@@ -142,6 +142,6 @@ Public Class FrmFileView
 
     Private Sub LblOpen_Click(sender As Object, e As EventArgs) Handles LblOpen.Click
         Dim soubor As String = PdfView.src.Replace("file://", "")
-        If IO.File.Exists(soubor) Then Process.Start(soubor, CStr(1))
+        If IO.File.Exists(soubor) Then Process.Start(soubor, "1")
     End Sub
 End Class
