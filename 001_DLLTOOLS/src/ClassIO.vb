@@ -31,11 +31,11 @@ Public Class ClassIO
         FileOpen(soubor, nazevsouboru, OpenMode.Input)
 
         If typ = "TXT" Then
-            Dim hlavicka = LineInput(soubor)
+            LineInput(soubor)
         End If
 
         While Not EOF(soubor)
-            Dim prectenazar = LineInput(soubor)
+            LineInput(soubor)
             pocetzaz = pocetzaz + 1
         End While
 
@@ -240,7 +240,7 @@ nactikv:
             pocetrad = -1
 
             While Not EOF(soubor)
-                Dim prectenazar = LineInput(soubor)
+                LineInput(soubor)
                 pocetrad = pocetrad + 1
             End While
 
@@ -359,7 +359,7 @@ konec:
 
     Private Shared Function zapsatSouborProvest(ByRef pole As Array, nazevsouboru As String, append As Boolean, odd As String, sloupce As String, hlavicka As String, datovetypy As String, rozdelitpodlesloupce As String, ByRef uklabeln As Object) As Object
 
-        Dim poleusl(-1), radekvystupu, radeknove, zapis
+        Dim poleusl(-1), radekvystupu
         Dim collection As New List(Of String)
         Dim zapsaneSoubory As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
@@ -368,9 +368,7 @@ konec:
 
         Dim cilovysoubor As String
 
-        Dim pocsl As Object
-
-        Dim cteniSl, cteniR, cisloSl, cisloR
+        Dim cteniSl, cisloSl, cisloR
 
         'doplneni hodnot do pole, pokud je vicerozmerne
         Dim pole2d(UBound(pole, 1), UBound(pole, 2))
@@ -412,8 +410,6 @@ konec:
         For cteniSl = 0 To UBound(poletypu)
             If poletypu(cteniSl) <> "N" And poletypu(cteniSl) <> "D" Then poletypu(cteniSl) = "C"
         Next
-
-        pocsl = UBound(poleusl) + 1
 
         cilovysoubor = nazevsouboru
 
