@@ -98,25 +98,25 @@ Public Class ClassProgress
             fazevypoctu = "1/1"
         End If
         ' Only the first two parts of the split are read, so "2/4/9" acts as "2/4".
-        Dim fazevypoctu1 = Split(fazevypoctu, "/")
-        If Not (IsNumeric(fazevypoctu1(0)) And IsNumeric(fazevypoctu1(1))) Then
+        Dim castifaze = Split(fazevypoctu, "/")
+        If Not (IsNumeric(castifaze(0)) And IsNumeric(castifaze(1))) Then
             fazevypoctu = "1/1"
-            fazevypoctu1 = Split(fazevypoctu, "/")
-        ElseIf fazevypoctu1(0) = 0 Or fazevypoctu1(1) = 0 Then
+            castifaze = Split(fazevypoctu, "/")
+        ElseIf castifaze(0) = 0 Or castifaze(1) = 0 Then
             ' A zero phase or phase count would give a negative share or a division by zero, so it
             ' falls back to one phase.
             fazevypoctu = "1/1"
-            fazevypoctu1 = Split(fazevypoctu, "/")
-        ElseIf CDbl(fazevypoctu1(0)) > CDbl(fazevypoctu1(1)) Then
+            castifaze = Split(fazevypoctu, "/")
+        ElseIf CDbl(castifaze(0)) > CDbl(castifaze(1)) Then
             ' A phase past the count is clamped to the last phase, e.g. "5/3" becomes "3/3", which
             ' keeps the total at or below 100 %.
-            fazevypoctu = fazevypoctu1(1) & "/" & fazevypoctu1(1)
-            fazevypoctu1 = Split(fazevypoctu, "/")
+            fazevypoctu = castifaze(1) & "/" & castifaze(1)
+            castifaze = Split(fazevypoctu, "/")
         End If
         ' Example: phase "2/4" at 50 % gives (2-1)/4*100 = 25 for finished phases plus 50*(1/4) =
         ' 12.5, so the bar shows 37.5 %.
-        Dim procentafazi = ((fazevypoctu1(0) - 1) / fazevypoctu1(1)) * 100
-        Dim procentacelkem = procentafazi + (procenta * (1 / fazevypoctu1(1)))
+        Dim procentafazi = ((castifaze(0) - 1) / castifaze(1)) * 100
+        Dim procentacelkem = procentafazi + (procenta * (1 / castifaze(1)))
         If Not IsNothing(ukprogressbar) Then
             If ukprogressbar.ToString <> "" Then
                 ukprogressbar.Value = procentacelkem
@@ -153,19 +153,19 @@ Public Class ClassProgress
             FileOpen(fl, logfile, OpenMode.Append)
             ' CRLF is replaced before LF so each pair gives one space and one status always stays
             ' on one log line.
-            Dim csl = Replace(text, vbCrLf, " ")
-            csl = Replace(csl, vbLf, " ")
-            PrintLine(fl, Format(Now(), "dd.MM.yyyy HH:mm:ss") & " " & prglognm & ": " & csl)
+            Dim textlogu = Replace(text, vbCrLf, " ")
+            textlogu = Replace(textlogu, vbLf, " ")
+            PrintLine(fl, Format(Now(), "dd.MM.yyyy HH:mm:ss") & " " & prglognm & ": " & textlogu)
             FileClose(fl)
         End If
         'formatovat cas
         Dim casprogress = DateDiff(DateInterval.Second, starttime, Now)
         Dim texttime = formatovatCas(casprogress)
-        Dim texttime1 = "?"
+        Dim textzbyva = "?"
         If procentacelkem > 0 Then
             'odhad zpracovaneho casu
             Dim zbzpracas = (casprogress * (100 - procentacelkem)) / procentacelkem
-            texttime1 = formatovatCas(zbzpracas)
+            textzbyva = formatovatCas(zbzpracas)
         End If
         'zapis do ukazatele v labelu uklabelt
         Dim procentaZaokr = Math.Round(procentacelkem)
