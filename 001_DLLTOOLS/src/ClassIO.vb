@@ -78,7 +78,7 @@ konec:
     Shared Function nacistSouborF(nazevsouboru As String, hlavicka As String, datovetypy As String, odd As String, sirkapole As Integer, filtr As String, vyprazdnitsloupce As String, ByRef ukazatel As Object) As Object
         On Error GoTo konec
 
-        Dim odssplit(), odsplit(), poletypu(), shoda, desoddelovac, cizioddelovac
+        Dim sloupcesouboru(), odsplit(), poletypu(), shoda, desoddelovac, cizioddelovac
         Dim typ, soubmif, soubor, radek, hlavtext, pocetsl, prazdnyvse, castipodminky, pocetrad, pocr, i, j
         Dim poleusl(), puvhlavicka(), vyprazsl(), polevysledek(,)
 
@@ -132,7 +132,7 @@ konec:
         If typ = "TXT" Then
             hlavtext = LineInput(soubor)
 
-            odssplit = Split(hlavtext, odd)
+            sloupcesouboru = Split(hlavtext, odd)
 
             puvhlavicka = Split(hlavicka, ";")
             pocetsl = UBound(puvhlavicka)
@@ -145,8 +145,8 @@ konec:
             For i = 0 To pocetsl
                 poleusl(i) = -1
                 If i <= UBound(puvhlavicka) Then
-                    For j = 0 To UBound(odssplit)
-                        If Replace(odssplit(j), """", "") = Replace(puvhlavicka(i), """", "") Then
+                    For j = 0 To UBound(sloupcesouboru)
+                        If Replace(sloupcesouboru(j), """", "") = Replace(puvhlavicka(i), """", "") Then
                             poleusl(i) = j
                             Exit For
                         End If
