@@ -20,15 +20,15 @@ Partial Public Class FrmMain
         Dim j As Object
         Dim vzddny As Double
         Dim ttokztraty As Double
-        Dim pztratyzd As Double
+        Dim zbytek As Double
         Dim koefred As Object
-        Dim faktorDegradace As Double
-        Dim ldjak As Double
+        Dim rychlost As Double
+        Dim vzdsekundy As Double
         Dim KoefRC As Double
         Dim koefkf1 As Double
         Dim koefkf2 As Double
         Dim koefkf3 As Double
-        Dim mnzz As Object()
+        Dim mtd As Object()
 
         If vzdalenost = 0 OrElse pritoklatky = 0 Then
             Return 0
@@ -38,17 +38,17 @@ Partial Public Class FrmMain
         If prfjev(67, idx) = anoneAno Then Return 0
 
         'zjisteni velicin pro vypocet
-        faktorDegradace = CDbl(prfcasj(18, idx))
+        rychlost = CDbl(prfcasj(18, idx))
 
-        If faktorDegradace > 0 Then
-            ldjak = vzdalenost * 1000 / faktorDegradace
-            vzddny = ldjak / 86400 'vzdalenost vyjadrena jako doba doteceni ve dnech
+        If rychlost > 0 Then
+            vzdsekundy = vzdalenost * 1000 / rychlost
+            vzddny = vzdsekundy / 86400 'vzdalenost vyjadrena jako doba doteceni ve dnech
             koefred = prfjev(69, idx)   'koeficient oduhreni
             ttokztraty = pritoklatky
-            mnzz = prfjev(75, idx)
+            mtd = prfjev(75, idx)
 
             'zjisteni modelu odbourani
-            If mnzz(0) = metutR1 Then   'model je R1
+            If mtd(0) = metutR1 Then   'model je R1
                 ' -999999 marks a coefficient as missing, so a real value of -999999 is rejected
                 ' as missing.
                 koefkf1 = -999999
@@ -56,13 +56,13 @@ Partial Public Class FrmMain
                 koefkf3 = -999999
 
                 'zjisteni hodnot koeficientu v konf radku
-                For j = 1 To UBound(mnzz) Step 2
-                    If mnzz(j) = metutkfR1K1 Then
-                        koefkf1 = mnzz(j + 1)
-                    ElseIf mnzz(j) = metutkfR1K2 Then
-                        koefkf2 = mnzz(j + 1)
-                    ElseIf mnzz(j) = metutkfR1K3 Then
-                        koefkf3 = mnzz(j + 1)
+                For j = 1 To UBound(mtd) Step 2
+                    If mtd(j) = metutkfR1K1 Then
+                        koefkf1 = mtd(j + 1)
+                    ElseIf mtd(j) = metutkfR1K2 Then
+                        koefkf2 = mtd(j + 1)
+                    ElseIf mtd(j) = metutkfR1K3 Then
+                        koefkf3 = mtd(j + 1)
                     Else
                         GoTo Err_
                     End If
@@ -73,15 +73,15 @@ Partial Public Class FrmMain
                 End If
                 'vypocet odbourani
                 KoefRC = koefkf1 * Math.Exp(koefkf2 * koefred)
-                pztratyzd = koefkf3 * ttokztraty * Math.Exp(-1 * KoefRC * vzddny)
+                zbytek = koefkf3 * ttokztraty * Math.Exp(-1 * KoefRC * vzddny)
 
-            ElseIf mnzz(0) = metutZL Then   'model je ZL
+            ElseIf mtd(0) = metutZL Then   'model je ZL
                 koefkf1 = -999999
 
                 'zjisteni hodnot koeficientu v konf radku
-                For j = 1 To UBound(mnzz) Step 2
-                    If mnzz(j) = metutkfZLMN Then
-                        koefkf1 = mnzz(j + 1)
+                For j = 1 To UBound(mtd) Step 2
+                    If mtd(j) = metutkfZLMN Then
+                        koefkf1 = mtd(j + 1)
                     Else
                         GoTo Err_
                     End If
@@ -91,19 +91,19 @@ Partial Public Class FrmMain
                     GoTo Err_
                 End If
                 'vypocet odbourani
-                pztratyzd = ttokztraty - (koefkf1 * vzdalenost)
-                If pztratyzd < 0 Then pztratyzd = 0
+                zbytek = ttokztraty - (koefkf1 * vzdalenost)
+                If zbytek < 0 Then zbytek = 0
             Else    'neznamy model
                 GoTo Err_
             End If
 
-        Else 'neuvedena velicina "faktor degradace"
-            ' With no positive degradation factor nothing is lost, so the full inflow is returned.
-            pztratyzd = 0
+        Else 'neuvedena rychlost proudeni
+            ' With no positive velocity nothing remains, so the full inflow is returned as lost.
+            zbytek = 0
         End If
 
         'vypocet vystupu z toku bez ohledu na vlivy jinych zdroju znecisteni
-        odbouravaniTok = pritoklatky - pztratyzd
+        odbouravaniTok = pritoklatky - zbytek
 
         Exit Function
         'osetreni chyb
