@@ -116,20 +116,20 @@ Err_:
         'vypocet odredovani
         On Error GoTo Err_
 
-        Dim poddcasrimvz As Integer
-        Dim velkomet As Double
-        Dim hlamzopot As Double
+        Dim mesic As Integer
+        Dim prutok As Double
+        Dim koefmn As Double
         Dim odredovani As Double
         Dim Tretence As Double
         Dim j As Object
-        Dim matKfNadrz As Double
+        Dim mnozstvi As Double
         Dim koefred As Double
-        Dim mnzz As Object()
-        Dim koefrp As Double
-        Dim koeforingl As Double
+        Dim mtd As Object()
+        Dim koefk1 As Double
+        Dim koefk2 As Double
 
         'zjisteni osidleni nadrze
-        mnzz = prfjev(76, idx)
+        mtd = prfjev(76, idx)
 
         ' Zero inflow, or a reservoir excluded by the flags in columns 81 and 70, passes nothing
         ' through.
@@ -140,21 +140,21 @@ Err_:
             If prfjev(76, idx)(0) = metnaOE Then Return 0
         End If
 
-        matKfNadrz = pritoklatky
+        mnozstvi = pritoklatky
 
         'zjisteni velicin pro vypocet
-        poddcasrimvz = CInt(prfcasj(2, idx))
-        velkomet = CDbl(prfcasj(4, idx))
+        mesic = CInt(prfcasj(2, idx))
+        prutok = CDbl(prfcasj(4, idx))
 
 
         'ziskani doby retence [roky]
-        If IsNumeric(prfjev(71, idx)(poddcasrimvz - 1)) And (prfjev(88, idx) = "N" Or Not IsNumeric(prfjev(86, idx)(poddcasrimvz - 1))) Then
-            Tretence = prfjev(71, idx)(poddcasrimvz - 1) / 365
-        ElseIf IsNumeric(prfjev(86, idx)(poddcasrimvz - 1)) And velkomet > 0 Then
+        If IsNumeric(prfjev(71, idx)(mesic - 1)) And (prfjev(88, idx) = "N" Or Not IsNumeric(prfjev(86, idx)(mesic - 1))) Then
+            Tretence = prfjev(71, idx)(mesic - 1) / 365
+        ElseIf IsNumeric(prfjev(86, idx)(mesic - 1)) And prutok > 0 Then
             ' Value times 1e6, divided by the flow, gives seconds, then years. Example: 31.536
             ' with flow 1 gives 31,536,000 s, which is 1 year.
-            Tretence = prfjev(86, idx)(poddcasrimvz - 1) * 1000000 / velkomet / 365 / 24 / 3600
-        ElseIf IsNumeric(prfjev(86, idx)(poddcasrimvz - 1)) And velkomet = 0 Then
+            Tretence = prfjev(86, idx)(mesic - 1) * 1000000 / prutok / 365 / 24 / 3600
+        ElseIf IsNumeric(prfjev(86, idx)(mesic - 1)) And prutok = 0 Then
             ' Zero flow means the water never leaves, so retention is treated as unbounded.
             Tretence = Double.MaxValue
         Else
@@ -162,54 +162,54 @@ Err_:
         End If
 
 
-        Dim nmcil As String = ukjak(4, ukidx)
-        Dim dny As Integer
+        Dim jednotka As String = ukjak(4, ukidx)
+        Dim sekundy As Integer
 
         'vypocet odredovani
-        If mnzz(0) = metnaOE Then       'model OE
-            ' Holds seconds in the period, not days. 31 * 86400 still fits in an Integer.
-            dny = dnyvmesici(poddcasrimvz - 1) * 86400
-            Dim cfnmeb As Integer
+        If mtd(0) = metnaOE Then       'model OE
+            ' Seconds in the month. 31 * 86400 still fits in an Integer.
+            sekundy = dnyvmesici(mesic - 1) * 86400
+            Dim prevod As Integer
             'kontrola jednotky jakostniho cile
-            If nmcil = "mg/l" Then
-                cfnmeb = 1000
-            ElseIf nmcil = "µg/l" Then
-                cfnmeb = 1
+            If jednotka = "mg/l" Then
+                prevod = 1000
+            ElseIf jednotka = "µg/l" Then
+                prevod = 1
             Else
                 GoTo Err_
 
             End If
 
-            If Not IsNumeric(velkomet) Then GoTo Err_
+            If Not IsNumeric(prutok) Then GoTo Err_
 
             'vypocet odbourani
             'urceni koeficientu pro model
-            koefrp = -999999
-            koeforingl = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfOEK1 Then
-                    koefrp = mnzz(j + 1)
-                ElseIf mnzz(j) = metnakfOEK2 Then
-                    koeforingl = mnzz(j + 1)
+            koefk1 = -999999
+            koefk2 = -999999
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfOEK1 Then
+                    koefk1 = mtd(j + 1)
+                ElseIf mtd(j) = metnakfOEK2 Then
+                    koefk2 = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
             Next j
-            If koefrp = -999999 Or koeforingl = -999999 Then
+            If koefk1 = -999999 Or koefk2 = -999999 Then
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = koefrp * (matKfNadrz / (1 + Math.Sqrt(Tretence))) ^ koeforingl _
-                    * (velkomet * dny * (10 ^ -6) / cfnmeb) ^ (1 - koeforingl)
+            odredovani = koefk1 * (mnozstvi / (1 + Math.Sqrt(Tretence))) ^ koefk2 _
+                    * (prutok * sekundy * (10 ^ -6) / prevod) ^ (1 - koefk2)
 
             'omezeni na hodnotu pritoku
-            If odredovani > matKfNadrz Then odredovani = matKfNadrz
+            If odredovani > mnozstvi Then odredovani = mnozstvi
 
-        ElseIf mnzz(0) = metnaVL Then   'model VL
+        ElseIf mtd(0) = metnaVL Then   'model VL
             koefred = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfVLK1 Then
-                    koefred = mnzz(j + 1)
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfVLK1 Then
+                    koefred = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
@@ -218,24 +218,24 @@ Err_:
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = matKfNadrz * (1 - koefred * Tretence ^ 0.5 / (1 + koefred * Tretence ^ 0.5))
+            odredovani = mnozstvi * (1 - koefred * Tretence ^ 0.5 / (1 + koefred * Tretence ^ 0.5))
             'omezeni na hodnotu pritoku
-            If odredovani > matKfNadrz Then odredovani = matKfNadrz
+            If odredovani > mnozstvi Then odredovani = mnozstvi
 
-        ElseIf mnzz(0) = metnaZL Then   'model ZL
-            hlamzopot = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfZLMN Then
-                    hlamzopot = mnzz(j + 1)
+        ElseIf mtd(0) = metnaZL Then   'model ZL
+            koefmn = -999999
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfZLMN Then
+                    koefmn = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
             Next j
-            If hlamzopot = -999999 Then
+            If koefmn = -999999 Then
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = matKfNadrz - hlamzopot
+            odredovani = mnozstvi - koefmn
             If odredovani < 0 Then odredovani = 0
         Else
             GoTo Err_
