@@ -5,7 +5,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Worker routine; each thread handles every jakup-th profile column, starting at its own
+    ''' Worker routine; each thread handles every pocetvlaken-th profile column, starting at its own
     ''' index. vlaknovls states are 1 running, 0 paused and -1 finished.
     ''' </summary>
     Sub vlivvstupuvl()
@@ -19,11 +19,11 @@ Partial Public Class FrmMain
         Dim redp As Double
         Dim redm As Double
         Dim hledani As Double
-        Dim lam As Boolean
+        Dim bezi As Boolean
         ' The thread number is also the first profile column this thread handles.
         Dim vl As Integer = vlaknovlp(0)
         Dim vj As Integer = vlaknovlp(0)
-        Dim jakup As Integer = vlaknovlp(1)
+        Dim pocetvlaken As Integer = vlaknovlp(1)
         Dim jaku As Integer = vlaknovlp(2)
         Dim casovykrok As Integer = vlaknovlp(3)
         Dim i As Integer
@@ -38,7 +38,7 @@ Partial Public Class FrmMain
 
         vlaknovls(vl) = 1 ' vlákno právě probíhá , služba nerušit
 
-        For k = vj To UBound(prfjev, 2) Step jakup
+        For k = vj To UBound(prfjev, 2) Step pocetvlaken
 
             ' kontrola zda vlákno nemá přestat pracovat
             If vlaknovlzapis = True Then
@@ -187,14 +187,14 @@ Partial Public Class FrmMain
                 vlaknovlzapis = True
                 vlaknovls(vl) = 0
                 Do
-                    lam = False
+                    bezi = False
                     For i = 0 To UBound(vlaknovls)
                         If vlaknovls(i) = 1 Then
-                            lam = True
+                            bezi = True
                             Exit For
                         End If
                     Next
-                    If lam = False Then Exit Do
+                    If bezi = False Then Exit Do
                 Loop
 
                 ' The previous writer must finish before prfcasjvtmp is replaced.
