@@ -18,7 +18,7 @@ Partial Public Class FrmMain
             Dim i1 As Integer
             Dim iii As Object
             Dim sumalatkyovlx As Double = 0
-            Dim vstkksum As Double = 0
+            Dim ztratatoku As Double = 0
             Dim sumalatkyovodu As Double = 0
 
             'sleduje se vliv jevu na stav nadrze
@@ -179,12 +179,12 @@ Partial Public Class FrmMain
                 Loop
                 ' Decay is skipped when no mass remains or the merged length is zero.
                 If sumalatky > 0 AndAlso dtm > 0 Then
-                    vstkksum = odbouravaniTok(ii, u, sumalatky, dtm)
-                    If vstkksum = Double.MinValue Then
+                    ztratatoku = odbouravaniTok(ii, u, sumalatky, dtm)
+                    If ztratatoku = Double.MinValue Then
                         logtext = "Chybná metoda nebo parametry metody výpočtu ztráty látky v toku !" & vbLf & "Úsek toku: " & prfjev(6, ii) & ", ukazatel: " & ukjak(0, u) & ", metoda: " & Join(prfjev(75, ii), " ")
                         Return False
                     End If
-                    sumalatky -= vstkksum
+                    sumalatky -= ztratatoku
 
                     '13.6.2014
                     'ošetření kumulace zaokrouhlovacích chyb
@@ -196,9 +196,9 @@ Partial Public Class FrmMain
                     ' For a split reservoir, prfjev(85) percent of both mass and qprocx is traced
                     ' recursively down the branch prfjev(84). The main path keeps the rest, for
                     ' example 70% for a 30% split.
-                    Dim vlivnlhmota As String = vlivvstupu(i, prfjev(84, ii), j, u, vst, vstid, sumalatky * prfjev(85, ii) / 100, vstkm, vstovlx, qprocx * prfjev(85, ii) / 100, zapisvstupu, zapiscelkem)
+                    Dim vysledekvetve As String = vlivvstupu(i, prfjev(84, ii), j, u, vst, vstid, sumalatky * prfjev(85, ii) / 100, vstkm, vstovlx, qprocx * prfjev(85, ii) / 100, zapisvstupu, zapiscelkem)
                     ' A failure in the branch aborts the whole trace.
-                    If vlivnlhmota = False Then Return vlivnlhmota
+                    If vysledekvetve = False Then Return vysledekvetve
                     iii = 100 - prfjev(85, ii)
                     sumalatky = sumalatky * iii / 100
                     qprocx = qprocx * (100 - prfjev(85, ii)) / 100
