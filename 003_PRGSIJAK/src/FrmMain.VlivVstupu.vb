@@ -16,7 +16,6 @@ Partial Public Class FrmMain
     Public Function vlivvstupu(ByVal i As Integer, ByVal ii As Integer, ByVal j As Integer, ByVal u As Integer, ByVal vst As Double, ByVal vstid As String, ByVal sumalatky As Double, ByVal vstkm As Double, ByVal vstovlx As Double, ByVal qprocx As Double, ByVal zapisvstupu As Boolean, ByVal zapiscelkem As Boolean) As Boolean
         Try
             Dim i1 As Integer
-            Dim iii As Object
             Dim sumalatkyovlx As Double = 0
             Dim ztratatoku As Double = 0
             Dim sumalatkyovodu As Double = 0
@@ -196,11 +195,10 @@ Partial Public Class FrmMain
                     ' For a split reservoir, prfjev(85) percent of both mass and qprocx is traced
                     ' recursively down the branch prfjev(84). The main path keeps the rest, for
                     ' example 70% for a 30% split.
-                    Dim vysledekvetve As String = vlivvstupu(i, prfjev(84, ii), j, u, vst, vstid, sumalatky * prfjev(85, ii) / 100, vstkm, vstovlx, qprocx * prfjev(85, ii) / 100, zapisvstupu, zapiscelkem)
+                    Dim vysledekvetve As Boolean = vlivvstupu(i, prfjev(84, ii), j, u, vst, vstid, sumalatky * prfjev(85, ii) / 100, vstkm, vstovlx, qprocx * prfjev(85, ii) / 100, zapisvstupu, zapiscelkem)
                     ' A failure in the branch aborts the whole trace.
                     If vysledekvetve = False Then Return vysledekvetve
-                    iii = 100 - prfjev(85, ii)
-                    sumalatky = sumalatky * iii / 100
+                    sumalatky = sumalatky * (100 - prfjev(85, ii)) / 100
                     qprocx = qprocx * (100 - prfjev(85, ii)) / 100
                 End If
 
