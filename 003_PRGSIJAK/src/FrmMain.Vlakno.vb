@@ -110,7 +110,7 @@ Partial Public Class FrmMain
                                 ' Load is concentration × flow × days × 86400 s / 10^6. For
                                 ' example, 2 × 5 × 30 days gives 25.92. The month is 1-based, so
                                 ' it is shifted to index dnyvmesici.
-                                hledani = radajakt(4, i) * (radajakt(5, i) * dnyvmesici(prfcasj(2, k) - 1) * 86400) / CDbl(10) ^ 6
+                                hledani = radajakt(4, i) * (radajakt(5, i) * dnyvmesici(prfcasj(2, k) - 1) * 86400) / 10 ^ 6
                                 prfcasj(4, k) = radajakt(5, i)
                                 prfcasj(11, k) = hledani
                                 prfcasj(12, k) = radajakt(4, i)

@@ -25,6 +25,6 @@ Public Class FrmSplash
     End Sub
 
     Private Sub FrmSplash_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        LblSplashApp.Text = CStr(FrmMain.prgfullname & " " & FrmMain.prgverze)
+        LblSplashApp.Text = FrmMain.prgfullname & " " & FrmMain.prgverze
     End Sub
 End Class
