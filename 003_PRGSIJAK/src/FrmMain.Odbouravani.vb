@@ -19,7 +19,6 @@ Partial Public Class FrmMain
 
         Dim j As Object
         Dim vzddny As Double
-        Dim ttokztraty As Double
         Dim zbytek As Double
         Dim koefred As Object
         Dim rychlost As Double
@@ -44,7 +43,6 @@ Partial Public Class FrmMain
             vzdsekundy = vzdalenost * 1000 / rychlost
             vzddny = vzdsekundy / 86400 'vzdalenost vyjadrena jako doba doteceni ve dnech
             koefred = prfjev(69, idx)   'koeficient oduhreni
-            ttokztraty = pritoklatky
             mtd = prfjev(75, idx)
 
             'zjisteni modelu odbourani
@@ -73,7 +71,7 @@ Partial Public Class FrmMain
                 End If
                 'vypocet odbourani
                 KoefRC = koefkf1 * Math.Exp(koefkf2 * koefred)
-                zbytek = koefkf3 * ttokztraty * Math.Exp(-1 * KoefRC * vzddny)
+                zbytek = koefkf3 * pritoklatky * Math.Exp(-1 * KoefRC * vzddny)
 
             ElseIf mtd(0) = metutZL Then   'model je ZL
                 koefkf1 = -999999
@@ -91,7 +89,7 @@ Partial Public Class FrmMain
                     GoTo Err_
                 End If
                 'vypocet odbourani
-                zbytek = ttokztraty - (koefkf1 * vzdalenost)
+                zbytek = pritoklatky - (koefkf1 * vzdalenost)
                 If zbytek < 0 Then zbytek = 0
             Else    'neznamy model
                 GoTo Err_
