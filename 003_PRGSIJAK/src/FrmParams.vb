@@ -33,7 +33,7 @@ Public Class FrmParams
         ' The form's Tag is read as the path of the cfg file.
         souborcfg = Tag
         Dim pom As Object
-        Dim radka As Object, radka1 As Object
+        Dim radka As Object, souborlog As Object
         If Not IO.File.Exists(souborcfg) Then
             DLLTOOLS.FrmMsgBox.zprava(Me.Text, "Konfigurační soubor aplikace cfg nebyl nalezen !", False, False, "CRITICAL", "", "", "")
         Else
@@ -45,13 +45,13 @@ Public Class FrmParams
                 ' match overrides an earlier one. Its third #-field is the log file name, joined
                 ' to the data folder: "FILE#@LOG#prot.txt" gives TxtData.Text + "\prot.txt".
                 If InStr(radka, "FILE#@LOG#", CompareMethod.Text) = 1 Then
-                    radka1 = TxtData.Text + "\" & pom(2)
+                    souborlog = TxtData.Text + "\" & pom(2)
                 End If
             Loop
             FileClose(1)
 
-            ' If no line matched, radka1 is still Nothing here.
-            DLLTOOLS.FrmFileView.fileView(MenuLULog.Text, radka1, True, Me)
+            ' If no line matched, souborlog is still Nothing here.
+            DLLTOOLS.FrmFileView.fileView(MenuLULog.Text, souborlog, True, Me)
         End If
         Exit Sub
 ChybaCfg:
