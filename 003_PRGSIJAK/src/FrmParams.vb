@@ -63,7 +63,7 @@ ChybaCfg:
 
     Private souborcfg As String
 
-#Region "Prepousteni"
+#Region "Presouvani okna"
 
     Private drag As Boolean
     Private mousex As Integer
@@ -71,7 +71,7 @@ ChybaCfg:
 
 #End Region
 
-#Region "Prepousteni"
+#Region "Presouvani okna"
 
     Private Sub LblHead_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles LblHead.MouseDown
         drag = True
