@@ -15,7 +15,7 @@ Partial Public Class FrmMain
         Dim m As Integer
         Dim vstup As Integer
         Dim kons As Double
-        Dim retezec As String
+        Dim vstid As String
         Dim redp As Double
         Dim redm As Double
         Dim hledani As Double
@@ -143,7 +143,7 @@ Partial Public Class FrmMain
                     kons = jakvstdatu(pomcas(2, casovykrok), prfcasj(22, k)(j))
 
 
-                    retezec = jakvstdatu(0, prfcasj(22, k)(j))
+                    vstid = jakvstdatu(0, prfcasj(22, k)(j))
 
                     redp = kons
 
@@ -170,7 +170,7 @@ Partial Public Class FrmMain
                         redm = 0
                     End If
 
-                    l = vlivvstupu(k, k, casovykrok, jaku, kons, retezec, redp, redm, 0, 100, paramodbourvst = "Y", True)
+                    l = vlivvstupu(k, k, casovykrok, jaku, kons, vstid, redp, redm, 0, 100, paramodbourvst = "Y", True)
 
                     If l = False Then
                         chybavlakno = True
