@@ -19,16 +19,15 @@ Partial Public Class FrmMain
 
         Dim j As Object
         Dim vzddny As Double
-        Dim ttokztraty As Double
-        Dim pztratyzd As Double
+        Dim zbytek As Double
         Dim koefred As Object
-        Dim faktorDegradace As Double
-        Dim ldjak As Double
+        Dim rychlost As Double
+        Dim vzdsekundy As Double
         Dim KoefRC As Double
         Dim koefkf1 As Double
         Dim koefkf2 As Double
         Dim koefkf3 As Double
-        Dim mnzz As Object()
+        Dim mtd As Object()
 
         If vzdalenost = 0 OrElse pritoklatky = 0 Then
             Return 0
@@ -38,17 +37,16 @@ Partial Public Class FrmMain
         If prfjev(67, idx) = anoneAno Then Return 0
 
         'zjisteni velicin pro vypocet
-        faktorDegradace = CDbl(prfcasj(18, idx))
+        rychlost = CDbl(prfcasj(18, idx))
 
-        If faktorDegradace > 0 Then
-            ldjak = vzdalenost * 1000 / faktorDegradace
-            vzddny = ldjak / 86400 'vzdalenost vyjadrena jako doba doteceni ve dnech
+        If rychlost > 0 Then
+            vzdsekundy = vzdalenost * 1000 / rychlost
+            vzddny = vzdsekundy / 86400 'vzdalenost vyjadrena jako doba doteceni ve dnech
             koefred = prfjev(69, idx)   'koeficient oduhreni
-            ttokztraty = pritoklatky
-            mnzz = prfjev(75, idx)
+            mtd = prfjev(75, idx)
 
             'zjisteni modelu odbourani
-            If mnzz(0) = metutR1 Then   'model je R1
+            If mtd(0) = metutR1 Then   'model je R1
                 ' -999999 marks a coefficient as missing, so a real value of -999999 is rejected
                 ' as missing.
                 koefkf1 = -999999
@@ -56,13 +54,13 @@ Partial Public Class FrmMain
                 koefkf3 = -999999
 
                 'zjisteni hodnot koeficientu v konf radku
-                For j = 1 To UBound(mnzz) Step 2
-                    If mnzz(j) = metutkfR1K1 Then
-                        koefkf1 = mnzz(j + 1)
-                    ElseIf mnzz(j) = metutkfR1K2 Then
-                        koefkf2 = mnzz(j + 1)
-                    ElseIf mnzz(j) = metutkfR1K3 Then
-                        koefkf3 = mnzz(j + 1)
+                For j = 1 To UBound(mtd) Step 2
+                    If mtd(j) = metutkfR1K1 Then
+                        koefkf1 = mtd(j + 1)
+                    ElseIf mtd(j) = metutkfR1K2 Then
+                        koefkf2 = mtd(j + 1)
+                    ElseIf mtd(j) = metutkfR1K3 Then
+                        koefkf3 = mtd(j + 1)
                     Else
                         GoTo Err_
                     End If
@@ -73,15 +71,15 @@ Partial Public Class FrmMain
                 End If
                 'vypocet odbourani
                 KoefRC = koefkf1 * Math.Exp(koefkf2 * koefred)
-                pztratyzd = koefkf3 * ttokztraty * Math.Exp(-1 * KoefRC * vzddny)
+                zbytek = koefkf3 * pritoklatky * Math.Exp(-1 * KoefRC * vzddny)
 
-            ElseIf mnzz(0) = metutZL Then   'model je ZL
+            ElseIf mtd(0) = metutZL Then   'model je ZL
                 koefkf1 = -999999
 
                 'zjisteni hodnot koeficientu v konf radku
-                For j = 1 To UBound(mnzz) Step 2
-                    If mnzz(j) = metutkfZLMN Then
-                        koefkf1 = mnzz(j + 1)
+                For j = 1 To UBound(mtd) Step 2
+                    If mtd(j) = metutkfZLMN Then
+                        koefkf1 = mtd(j + 1)
                     Else
                         GoTo Err_
                     End If
@@ -91,19 +89,19 @@ Partial Public Class FrmMain
                     GoTo Err_
                 End If
                 'vypocet odbourani
-                pztratyzd = ttokztraty - (koefkf1 * vzdalenost)
-                If pztratyzd < 0 Then pztratyzd = 0
+                zbytek = pritoklatky - (koefkf1 * vzdalenost)
+                If zbytek < 0 Then zbytek = 0
             Else    'neznamy model
                 GoTo Err_
             End If
 
-        Else 'neuvedena velicina "faktor degradace"
-            ' With no positive degradation factor nothing is lost, so the full inflow is returned.
-            pztratyzd = 0
+        Else 'neuvedena rychlost proudeni
+            ' With no positive velocity nothing remains, so the full inflow is returned as lost.
+            zbytek = 0
         End If
 
         'vypocet vystupu z toku bez ohledu na vlivy jinych zdroju znecisteni
-        odbouravaniTok = pritoklatky - pztratyzd
+        odbouravaniTok = pritoklatky - zbytek
 
         Exit Function
         'osetreni chyb
@@ -116,20 +114,20 @@ Err_:
         'vypocet odredovani
         On Error GoTo Err_
 
-        Dim poddcasrimvz As Integer
-        Dim velkomet As Double
-        Dim hlamzopot As Double
+        Dim mesic As Integer
+        Dim prutok As Double
+        Dim koefmn As Double
         Dim odredovani As Double
         Dim Tretence As Double
         Dim j As Object
-        Dim matKfNadrz As Double
+        Dim mnozstvi As Double
         Dim koefred As Double
-        Dim mnzz As Object()
-        Dim koefrp As Double
-        Dim koeforingl As Double
+        Dim mtd As Object()
+        Dim koefk1 As Double
+        Dim koefk2 As Double
 
         'zjisteni osidleni nadrze
-        mnzz = prfjev(76, idx)
+        mtd = prfjev(76, idx)
 
         ' Zero inflow, or a reservoir excluded by the flags in columns 81 and 70, passes nothing
         ' through.
@@ -140,21 +138,21 @@ Err_:
             If prfjev(76, idx)(0) = metnaOE Then Return 0
         End If
 
-        matKfNadrz = pritoklatky
+        mnozstvi = pritoklatky
 
         'zjisteni velicin pro vypocet
-        poddcasrimvz = CInt(prfcasj(2, idx))
-        velkomet = CDbl(prfcasj(4, idx))
+        mesic = CInt(prfcasj(2, idx))
+        prutok = CDbl(prfcasj(4, idx))
 
 
         'ziskani doby retence [roky]
-        If IsNumeric(prfjev(71, idx)(poddcasrimvz - 1)) And (prfjev(88, idx) = "N" Or Not IsNumeric(prfjev(86, idx)(poddcasrimvz - 1))) Then
-            Tretence = prfjev(71, idx)(poddcasrimvz - 1) / 365
-        ElseIf IsNumeric(prfjev(86, idx)(poddcasrimvz - 1)) And velkomet > 0 Then
+        If IsNumeric(prfjev(71, idx)(mesic - 1)) And (prfjev(88, idx) = "N" Or Not IsNumeric(prfjev(86, idx)(mesic - 1))) Then
+            Tretence = prfjev(71, idx)(mesic - 1) / 365
+        ElseIf IsNumeric(prfjev(86, idx)(mesic - 1)) And prutok > 0 Then
             ' Value times 1e6, divided by the flow, gives seconds, then years. Example: 31.536
             ' with flow 1 gives 31,536,000 s, which is 1 year.
-            Tretence = prfjev(86, idx)(poddcasrimvz - 1) * 1000000 / velkomet / 365 / 24 / 3600
-        ElseIf IsNumeric(prfjev(86, idx)(poddcasrimvz - 1)) And velkomet = 0 Then
+            Tretence = prfjev(86, idx)(mesic - 1) * 1000000 / prutok / 365 / 24 / 3600
+        ElseIf IsNumeric(prfjev(86, idx)(mesic - 1)) And prutok = 0 Then
             ' Zero flow means the water never leaves, so retention is treated as unbounded.
             Tretence = Double.MaxValue
         Else
@@ -162,54 +160,54 @@ Err_:
         End If
 
 
-        Dim nmcil As String = ukjak(4, ukidx)
-        Dim dny As Integer
+        Dim jednotka As String = ukjak(4, ukidx)
+        Dim sekundy As Integer
 
         'vypocet odredovani
-        If mnzz(0) = metnaOE Then       'model OE
-            ' Holds seconds in the period, not days. 31 * 86400 still fits in an Integer.
-            dny = dnyvmesici(poddcasrimvz - 1) * 86400
-            Dim cfnmeb As Integer
+        If mtd(0) = metnaOE Then       'model OE
+            ' Seconds in the month. 31 * 86400 still fits in an Integer.
+            sekundy = dnyvmesici(mesic - 1) * 86400
+            Dim prevod As Integer
             'kontrola jednotky jakostniho cile
-            If nmcil = "mg/l" Then
-                cfnmeb = 1000
-            ElseIf nmcil = "µg/l" Then
-                cfnmeb = 1
+            If jednotka = "mg/l" Then
+                prevod = 1000
+            ElseIf jednotka = "µg/l" Then
+                prevod = 1
             Else
                 GoTo Err_
 
             End If
 
-            If Not IsNumeric(velkomet) Then GoTo Err_
+            If Not IsNumeric(prutok) Then GoTo Err_
 
             'vypocet odbourani
             'urceni koeficientu pro model
-            koefrp = -999999
-            koeforingl = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfOEK1 Then
-                    koefrp = mnzz(j + 1)
-                ElseIf mnzz(j) = metnakfOEK2 Then
-                    koeforingl = mnzz(j + 1)
+            koefk1 = -999999
+            koefk2 = -999999
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfOEK1 Then
+                    koefk1 = mtd(j + 1)
+                ElseIf mtd(j) = metnakfOEK2 Then
+                    koefk2 = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
             Next j
-            If koefrp = -999999 Or koeforingl = -999999 Then
+            If koefk1 = -999999 Or koefk2 = -999999 Then
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = koefrp * (matKfNadrz / (1 + Math.Sqrt(Tretence))) ^ koeforingl _
-                    * (velkomet * dny * (10 ^ -6) / cfnmeb) ^ (1 - koeforingl)
+            odredovani = koefk1 * (mnozstvi / (1 + Math.Sqrt(Tretence))) ^ koefk2 _
+                    * (prutok * sekundy * (10 ^ -6) / prevod) ^ (1 - koefk2)
 
             'omezeni na hodnotu pritoku
-            If odredovani > matKfNadrz Then odredovani = matKfNadrz
+            If odredovani > mnozstvi Then odredovani = mnozstvi
 
-        ElseIf mnzz(0) = metnaVL Then   'model VL
+        ElseIf mtd(0) = metnaVL Then   'model VL
             koefred = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfVLK1 Then
-                    koefred = mnzz(j + 1)
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfVLK1 Then
+                    koefred = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
@@ -218,24 +216,24 @@ Err_:
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = matKfNadrz * (1 - koefred * Tretence ^ 0.5 / (1 + koefred * Tretence ^ 0.5))
+            odredovani = mnozstvi * (1 - koefred * Tretence ^ 0.5 / (1 + koefred * Tretence ^ 0.5))
             'omezeni na hodnotu pritoku
-            If odredovani > matKfNadrz Then odredovani = matKfNadrz
+            If odredovani > mnozstvi Then odredovani = mnozstvi
 
-        ElseIf mnzz(0) = metnaZL Then   'model ZL
-            hlamzopot = -999999
-            For j = 1 To UBound(mnzz) Step 2
-                If mnzz(j) = metnakfZLMN Then
-                    hlamzopot = mnzz(j + 1)
+        ElseIf mtd(0) = metnaZL Then   'model ZL
+            koefmn = -999999
+            For j = 1 To UBound(mtd) Step 2
+                If mtd(j) = metnakfZLMN Then
+                    koefmn = mtd(j + 1)
                 Else
                     GoTo Err_
                 End If
             Next j
-            If hlamzopot = -999999 Then
+            If koefmn = -999999 Then
                 GoTo Err_
             End If
             'vypocet odbourani
-            odredovani = matKfNadrz - hlamzopot
+            odredovani = mnozstvi - koefmn
             If odredovani < 0 Then odredovani = 0
         Else
             GoTo Err_

@@ -5,7 +5,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Worker routine; each thread handles every jakup-th profile column, starting at its own
+    ''' Worker routine; each thread handles every pocetvlaken-th profile column, starting at its own
     ''' index. vlaknovls states are 1 running, 0 paused and -1 finished.
     ''' </summary>
     Sub vlivvstupuvl()
@@ -15,15 +15,15 @@ Partial Public Class FrmMain
         Dim m As Integer
         Dim vstup As Integer
         Dim kons As Double
-        Dim retezec As String
+        Dim vstid As String
         Dim redp As Double
         Dim redm As Double
         Dim hledani As Double
-        Dim lam As Boolean
+        Dim bezi As Boolean
         ' The thread number is also the first profile column this thread handles.
         Dim vl As Integer = vlaknovlp(0)
         Dim vj As Integer = vlaknovlp(0)
-        Dim jakup As Integer = vlaknovlp(1)
+        Dim pocetvlaken As Integer = vlaknovlp(1)
         Dim jaku As Integer = vlaknovlp(2)
         Dim casovykrok As Integer = vlaknovlp(3)
         Dim i As Integer
@@ -38,7 +38,7 @@ Partial Public Class FrmMain
 
         vlaknovls(vl) = 1 ' vlákno právě probíhá , služba nerušit
 
-        For k = vj To UBound(prfjev, 2) Step jakup
+        For k = vj To UBound(prfjev, 2) Step pocetvlaken
 
             ' kontrola zda vlákno nemá přestat pracovat
             If vlaknovlzapis = True Then
@@ -110,7 +110,7 @@ Partial Public Class FrmMain
                                 ' Load is concentration × flow × days × 86400 s / 10^6. For
                                 ' example, 2 × 5 × 30 days gives 25.92. The month is 1-based, so
                                 ' it is shifted to index dnyvmesici.
-                                hledani = radajakt(4, i) * (radajakt(5, i) * dnyvmesici(prfcasj(2, k) - 1) * 86400) / CDbl(10) ^ 6
+                                hledani = radajakt(4, i) * (radajakt(5, i) * dnyvmesici(prfcasj(2, k) - 1) * 86400) / 10 ^ 6
                                 prfcasj(4, k) = radajakt(5, i)
                                 prfcasj(11, k) = hledani
                                 prfcasj(12, k) = radajakt(4, i)
@@ -143,7 +143,7 @@ Partial Public Class FrmMain
                     kons = jakvstdatu(pomcas(2, casovykrok), prfcasj(22, k)(j))
 
 
-                    retezec = jakvstdatu(0, prfcasj(22, k)(j))
+                    vstid = jakvstdatu(0, prfcasj(22, k)(j))
 
                     redp = kons
 
@@ -170,7 +170,7 @@ Partial Public Class FrmMain
                         redm = 0
                     End If
 
-                    l = vlivvstupu(k, k, casovykrok, jaku, kons, retezec, redp, redm, 0, 100, paramodbourvst = "Y", True)
+                    l = vlivvstupu(k, k, casovykrok, jaku, kons, vstid, redp, redm, 0, 100, paramodbourvst = "Y", True)
 
                     If l = False Then
                         chybavlakno = True
@@ -187,14 +187,14 @@ Partial Public Class FrmMain
                 vlaknovlzapis = True
                 vlaknovls(vl) = 0
                 Do
-                    lam = False
+                    bezi = False
                     For i = 0 To UBound(vlaknovls)
                         If vlaknovls(i) = 1 Then
-                            lam = True
+                            bezi = True
                             Exit For
                         End If
                     Next
-                    If lam = False Then Exit Do
+                    If bezi = False Then Exit Do
                 Loop
 
                 ' The previous writer must finish before prfcasjvtmp is replaced.
