@@ -73,7 +73,7 @@ Partial Public Class FrmMain
                     vysl(3, pocetmezivysl) = "MEDIAN"
                     vysl(4, pocetmezivysl) = ""
                     vysl(5, pocetmezivysl) = ""
-                    vysl(6, pocetmezivysl) = Format(CDbl(median), "0.000")
+                    vysl(6, pocetmezivysl) = Format(median, "0.000")
                     vysl(7, pocetmezivysl) = "madián"
                 End If
 

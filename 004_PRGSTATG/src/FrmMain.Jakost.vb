@@ -130,8 +130,7 @@ Partial Public Class FrmMain
             Next
             ReDim Preserve vystup(UBound(vystup, 1), j)
 
-            Dim vv As Object = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
-            raditRadu = vv
+            raditRadu = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
             ReDim vystup(6, -1)
             Return raditRadu
         Catch ex As Exception

@@ -17,13 +17,10 @@ Partial Public Class FrmMain
         Dim pocstav As Object = -1, vysledek As Object
         Dim i As Object
         Dim zapisvys(7, -1) As Object
-        Dim jeN As Boolean
         Dim checkalltime As Boolean
-        Dim dumpthis As Boolean
         For i = 0 To UBound(prfvscas, 2)
             ' Only rows marked "N" in column 33 feed the minimum or can close a group.
-            jeN = (prfvscas(33, i) = "N")
-            If jeN Then
+            If prfvscas(33, i) = "N" Then
                 If prfvscas(24, i) < mez Then mez = prfvscas(24, i)
 
 
@@ -34,8 +31,7 @@ Partial Public Class FrmMain
                     checkalltime = True
                 End If
 
-                dumpthis = checkalltime
-                If dumpthis Then
+                If checkalltime Then
                     If pocstav + 1 > UBound(zapisvys, 2) Then
                         ReDim Preserve zapisvys(7, pocstav + 1000)
                     End If
