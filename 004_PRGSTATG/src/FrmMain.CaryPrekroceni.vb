@@ -6,7 +6,7 @@ Partial Public Class FrmMain
     Sub CaryPrekroceni(ovlivneni, obdobi, paramcpq)
         ' An array with no columns means there are no rows, so nothing is sorted or appended.
         If UBound(prfvscas, 2) = -1 Then Exit Sub
-        Dim grukcelk, typobdcelk, poc, j, grafe, pom, typobd
+        Dim grukcelk, sloupechodnot, poc, j, grafe, pom, typobd
         Dim dataok, dataok2, meze, grafpqzac, grafpqok, grafPQX, I, l
         If ovlivneni = "O" And obdobi = "R" Then
             ' The sort puts each location, and for monthly periods each month, in one contiguous
@@ -15,39 +15,39 @@ Partial Public Class FrmMain
             grukcelk = grukMQO
             ' The value column and its key are chosen by ovlivneni, and the sort orders rows by
             ' that same column.
-            typobdcelk = 8
+            sloupechodnot = 8
         ElseIf ovlivneni = "O" And obdobi = "M" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;2;8", "C;N;N", "A;A;D", LblUkN)
             grukcelk = grukMQO
-            typobdcelk = 8
+            sloupechodnot = 8
         ElseIf ovlivneni = "O" And obdobi = "L" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;29;8", "C;C;N", "A;A;D", LblUkN)
             grukcelk = grukMQO
-            typobdcelk = 8
+            sloupechodnot = 8
         ElseIf ovlivneni = "P" And obdobi = "R" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;7", "C;N", "A;D", LblUkN)
             grukcelk = grukMQOP
-            typobdcelk = 7
+            sloupechodnot = 7
         ElseIf ovlivneni = "P" And obdobi = "M" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;2;7", "C;N;N", "A;A;D", LblUkN)
             grukcelk = grukMQOP
-            typobdcelk = 7
+            sloupechodnot = 7
         ElseIf ovlivneni = "P" And obdobi = "L" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;29;7", "C;C;N", "A;A;D", LblUkN)
             grukcelk = grukMQOP
-            typobdcelk = 7
+            sloupechodnot = 7
         ElseIf ovlivneni = "N" And obdobi = "R" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;5", "C;N", "A;D", LblUkN)
             grukcelk = grukMQP
-            typobdcelk = 5
+            sloupechodnot = 5
         ElseIf ovlivneni = "N" And obdobi = "M" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;2;5", "C;N;N", "A;A;D", LblUkN)
             grukcelk = grukMQP
-            typobdcelk = 5
+            sloupechodnot = 5
         ElseIf ovlivneni = "N" And obdobi = "L" Then
             prfvscas = DLLTOOLS.ClassArrays.raditPole2d(prfvscas, "0;29;5", "C;C;N", "A;A;D", LblUkN)
             grukcelk = grukMQP
-            typobdcelk = 5
+            sloupechodnot = 5
         End If
         Dim grafypqX(7, -1)
         Dim cpqblkl2, cpqblok, zapocet
@@ -91,8 +91,8 @@ Partial Public Class FrmMain
                         If Not (pom >= meze And pom < meze + 1 And pom > 1) Then Exit Do
                         dataok = (((pom - 1) - 0.3) / (grafe + 0.4)) * 100
                         dataok2 = ((pom - 0.3) / (grafe + 0.4)) * 100
-                        grafpqzac = prfvscas(typobdcelk, (j + I) - 1)
-                        grafpqok = prfvscas(typobdcelk, j + I)
+                        grafpqzac = prfvscas(sloupechodnot, (j + I) - 1)
+                        grafpqok = prfvscas(sloupechodnot, j + I)
                         ' This interpolates linearly between the two neighbouring sorted values.
                         ' Several levels can fall between the same pair, so the loop repeats until
                         ' meze passes pom.

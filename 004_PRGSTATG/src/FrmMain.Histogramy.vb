@@ -10,7 +10,7 @@ Partial Public Class FrmMain
         Dim median As Object = 0
         Dim pocetmezivysl As Object = -1
         Dim vysl(,) As Object = New Object(7, -1) {}
-        Dim zac, kon, sum, volarrey, i, sou, navratoveh, rozdil, pocetval, ci, cr, vyrazsestaspred, sestavalod, sestaval, poc, normdistr As Object
+        Dim zac, kon, sirka, volarrey, i, sou, navratoveh, rozdil, pocetval, ci, cr, vyrazsestaspred, sestavalod, sestaval, vysledek, normdistr As Object
 
         ' Rows must come out grouped by profile in column 0, because the counting and median below
         ' read each profile as one unbroken run starting at i.
@@ -48,7 +48,7 @@ Partial Public Class FrmMain
                 End If
 
                 If ci > cr Then volarrey = ci Else volarrey = cr
-                sum = Math.Abs((zac - kon) / pocetintervalu)
+                sirka = Math.Abs((zac - kon) / pocetintervalu)
 
                 ' For an even count of 6, offsets 2 and 3 are averaged. For an odd count of 5,
                 ' offset 2 is used.
@@ -80,8 +80,8 @@ Partial Public Class FrmMain
                 For rozdil = 1 To pocetintervalu
 
                     vyrazsestaspred = 0
-                    sestavalod = zac + (rozdil - 1) * sum 'sestupny vyraz od: 
-                    sestaval = sestavalod + sum 'sestupny vyraz do 
+                    sestavalod = zac + (rozdil - 1) * sirka 'sestupny vyraz od: 
+                    sestaval = sestavalod + sirka 'sestupny vyraz do 
 
                     For sou = i To (i + pocetval) - 1
                         ' The first interval also takes everything below its upper bound and the
@@ -125,9 +125,9 @@ Partial Public Class FrmMain
         LblUkN.Text = i
 
         ReDim Preserve vysl(7, pocetmezivysl)
-        poc = zapsatSoubor(vysl, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2), Nothing) 'nejedna se tedy o datovy typ string, takže budu predpokladat jako column delimited file
+        vysledek = zapsatSoubor(vysl, souborgrafprf(0), True, odd, "ALL", souborgrafprf(1), souborgrafprf(2), Nothing) 'nejedna se tedy o datovy typ string, takže budu predpokladat jako column delimited file
         ' A -1 return raises error 75, the file access error.
-        If poc = -1 Then Err.Raise(75)
+        If vysledek = -1 Then Err.Raise(75)
         ReDim vysl(7, -1)
     End Sub
 

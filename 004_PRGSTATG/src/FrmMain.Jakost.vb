@@ -5,7 +5,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     Function StatistikaJakost(ByRef rada(,) As Object, sloupecid As Object, sloupecuk As Object, sloupechodnota As Object, vystupnisoubor() As Object, sloupecrok As Object, jednotliveroky As Object, prazdnehodnoty As Object) As Integer
-        Dim vystup(6, -1), raditRadu As Object, i, pocetRocni As Integer, koncsouborRocni As String
+        Dim vystup(6, -1), vysledek As Object, i, pocetRocni As Integer, textObdobi As String
         Dim sumaRocni As Double, textRok, textCR As String, j As Integer, nullhodnota As Double = Double.MaxValue
         textRok = "Rok "
         textCR = "Celá řada"
@@ -40,9 +40,9 @@ Partial Public Class FrmMain
                     If UBound(vystup, 2) < j + 10 Then ReDim Preserve vystup(UBound(vystup, 1), UBound(vystup, 2) + 1000)
 
                     If jednotliveroky = True Then
-                        koncsouborRocni = textRok & rada(sloupecrok, i)
+                        textObdobi = textRok & rada(sloupecrok, i)
                     Else
-                        koncsouborRocni = textCR
+                        textObdobi = textCR
                     End If
 
                     If rada(sloupechodnota, i) = nullhodnota Then
@@ -50,7 +50,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCNULL
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = pocetRocni
                         vystup(6, j) = ""
@@ -59,7 +59,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCPOC
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = pocetRocni
                         vystup(6, j) = ""
@@ -68,7 +68,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCMIN
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = rada(sloupechodnota, i - pocetRocni + 1)
                         vystup(6, j) = ""
@@ -77,7 +77,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCMAX
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = rada(sloupechodnota, i)
                         vystup(6, j) = ""
@@ -86,7 +86,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCPRU
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = Math.Round(sumaRocni / pocetRocni, 3, MidpointRounding.AwayFromZero)
                         vystup(6, j) = ""
@@ -95,7 +95,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCMED
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = percentil(50, pocetRocni, rada, sloupechodnota, i)
                         vystup(6, j) = ""
@@ -104,7 +104,7 @@ Partial Public Class FrmMain
                         vystup(0, j) = statKONCP90
                         vystup(1, j) = rada(sloupecid, i)
                         vystup(2, j) = rada(sloupecuk, i)
-                        vystup(3, j) = koncsouborRocni
+                        vystup(3, j) = textObdobi
                         vystup(4, j) = typobdR
                         vystup(5, j) = percentil(90, pocetRocni, rada, sloupechodnota, i)
                         vystup(6, j) = ""
@@ -117,7 +117,7 @@ Partial Public Class FrmMain
                                 vystup(0, j) = statKONCNULL
                                 vystup(1, j) = rada(sloupecid, i)
                                 vystup(2, j) = rada(sloupecuk, i)
-                                vystup(3, j) = koncsouborRocni
+                                vystup(3, j) = textObdobi
                                 vystup(4, j) = typobdR
                                 vystup(5, j) = 0
                                 vystup(6, j) = ""
@@ -130,9 +130,9 @@ Partial Public Class FrmMain
             Next
             ReDim Preserve vystup(UBound(vystup, 1), j)
 
-            raditRadu = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
+            vysledek = zapsatSoubor(vystup, vystupnisoubor(0), True, odd, "ALL", vystupnisoubor(1), vystupnisoubor(2), LblUkN)
             ReDim vystup(6, -1)
-            Return raditRadu
+            Return vysledek
         Catch ex As Exception
             ' Any failure, including a failed file write, is reported as -1.
             Return -1
@@ -159,7 +159,7 @@ Partial Public Class FrmMain
         End If
     End Function
     Sub CasoveRadyJakost(paramcrdt, paramjcrj, ukazatel)
-        Dim aktprof, uložprof, pocuk, pocparam As Object, prfcasraj(,), i, oo, koncsouborprf
+        Dim aktprof, uložprof, pocuk, pocparam As Object, prfcasraj(,), i, xpopis, vysledek
         aktprof = ""
         uložprof = 0
         pocuk = -1
@@ -175,9 +175,9 @@ Partial Public Class FrmMain
                 aktprof = prfcasj(0, i)
             End If
             uložprof = uložprof + 1
-            oo = uložprof
+            xpopis = uložprof
             ' Example: 3 in column 2 and 15 in column 1 give "03.15".
-            If paramcrdt = "Y" Then oo = Format(prfcasj(2, i), "00") & "." & prfcasj(1, i)
+            If paramcrdt = "Y" Then xpopis = Format(prfcasj(2, i), "00") & "." & prfcasj(1, i)
             For pocparam = 0 To 5
                 ' Each of the six flag characters selects one value column, 7 to 12. The sixth is
                 ' written as a concentration and the others as amounts.
@@ -197,7 +197,7 @@ Partial Public Class FrmMain
                     prfcasraj(2, pocuk) = ukazatel
                     prfcasraj(3, pocuk) = typobdR
                     prfcasraj(5, pocuk) = uložprof
-                    prfcasraj(6, pocuk) = oo
+                    prfcasraj(6, pocuk) = xpopis
                     If IsNumeric(prfcasj(pocparam + 7, i)) Then
                         prfcasraj(7, pocuk) = Format(CDbl(prfcasj(pocparam + 7, i)), "0.000")
                     Else
@@ -209,9 +209,9 @@ Partial Public Class FrmMain
             ' rows before it is written.
             If pocuk >= 10000 Or i = UBound(prfcasj, 2) Then
                 ReDim Preserve prfcasraj(8, pocuk)
-                koncsouborprf = zapsatSoubor(prfcasraj, souborgrafjprf(0), True, odd, "ALL", souborgrafjprf(1), souborgrafjprf(2), Nothing)
+                vysledek = zapsatSoubor(prfcasraj, souborgrafjprf(0), True, odd, "ALL", souborgrafjprf(1), souborgrafjprf(2), Nothing)
                 ' A failed write is raised to the caller as error 75.
-                If koncsouborprf = -1 Then Err.Raise(75)
+                If vysledek = -1 Then Err.Raise(75)
                 ReDim prfcasraj(8, -1)
                 pocuk = -1
             End If

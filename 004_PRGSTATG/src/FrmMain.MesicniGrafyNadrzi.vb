@@ -17,7 +17,7 @@ Partial Public Class FrmMain
         Dim pocstav As Object = -1, vysledek As Object
         Dim i As Object
         Dim zapisvys(7, -1) As Object
-        Dim checkalltime As Boolean
+        Dim konecskupiny As Boolean
         For i = 0 To UBound(prfvscas, 2)
             ' Only rows marked "N" in column 33 feed the minimum or can close a group.
             If prfvscas(33, i) = "N" Then
@@ -26,12 +26,12 @@ Partial Public Class FrmMain
 
                 ' AndAlso keeps i + 1 inside the array, and the last row always closes its group.
                 If i <> UBound(prfvscas, 2) AndAlso prfvscas(0, i + 1) = prfvscas(0, i) Then
-                    checkalltime = prfvscas(2, i + 1) <> prfvscas(2, i)
+                    konecskupiny = prfvscas(2, i + 1) <> prfvscas(2, i)
                 Else
-                    checkalltime = True
+                    konecskupiny = True
                 End If
 
-                If checkalltime Then
+                If konecskupiny Then
                     If pocstav + 1 > UBound(zapisvys, 2) Then
                         ReDim Preserve zapisvys(7, pocstav + 1000)
                     End If

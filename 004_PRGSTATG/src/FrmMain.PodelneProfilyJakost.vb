@@ -6,7 +6,7 @@ Partial Public Class FrmMain
 #Region "vytvoření grafů podélných profilů"
     Sub PodelneProfilyJakost(ByVal paramjppj As Object, ByVal paramjvzo As Object, ByVal pocetmesicu As Object, ByVal ukazatel As Object, ByVal postupzpracovani As Object)
         '3.2.2019 - vytvoření podélných profilů pro parametry jakosti
-        Dim p, i, j, k, mhodnota, l, popisj, maxlt, maxltokd, grukpopis, jednotka, prfcasjposun, prfjevid, zapsatSoubor As Object
+        Dim p, i, j, k, mhodnota, l, popisj, maxlt, maxltokd, grukpopis, jednotka, prfcasjposun, typobd, vysledek As Object
 
         Dim sumasch(13), sumsezvst(13), sumsezztr(13) As Double, mpoc(13) As Integer, idtoku As Object
 
@@ -121,17 +121,17 @@ Partial Public Class FrmMain
                                 End If
 
                                 If j <= 11 Then
-                                    prfjevid = Me.typobdM(j)
+                                    typobd = Me.typobdM(j)
                                 ElseIf j = 12 Then
-                                    prfjevid = Me.typobdR
+                                    typobd = Me.typobdR
                                 ElseIf j = 13 Then
-                                    prfjevid = Me.typobdL
+                                    typobd = Me.typobdL
                                 End If
 
                                 prfcasjposun(0, mhodnota) = maxltokd
                                 prfcasjposun(1, mhodnota) = idtoku
                                 prfcasjposun(2, mhodnota) = ukazatel
-                                prfcasjposun(3, mhodnota) = prfjevid
+                                prfcasjposun(3, mhodnota) = typobd
                                 prfcasjposun(4, mhodnota) = grukpopis
                                 prfcasjposun(5, mhodnota) = prfjev(8, i)
                                 prfcasjposun(6, mhodnota) = prfjev(2, i)
@@ -162,9 +162,9 @@ Partial Public Class FrmMain
         ' With no rows, mhodnota is -1 and the array ends up empty.
         ReDim Preserve prfcasjposun(8, mhodnota)
 
-        zapsatSoubor = DLLTOOLS.ClassIO.zapsatSoubor(prfcasjposun, Me.souborgrafjtok(0), True, Me.odd, "ALL", Me.souborgrafjtok(1), Me.souborgrafjtok(2), Nothing)
+        vysledek = DLLTOOLS.ClassIO.zapsatSoubor(prfcasjposun, Me.souborgrafjtok(0), True, Me.odd, "ALL", Me.souborgrafjtok(1), Me.souborgrafjtok(2), Nothing)
         ' Error 75 is the runtime's path/file access error.
-        If zapsatSoubor = -1 Then Err.Raise(75)
+        If vysledek = -1 Then Err.Raise(75)
 
         ReDim prfcasjposun(8, -1)
 

@@ -19,27 +19,27 @@ Partial Public Class FrmMain
 
         Dim i, j
         Dim nachodr, nachodp, prvep, kotaPt
-        Dim curDate = ""
-        Dim curTime
+        Dim aktprof = ""
+        Dim aktmesic
         Dim tvv = 0
         Dim trv = 1
         Dim pome = 0
         Dim Pt = 999
-        Dim caska = ""
+        Dim grukPt = ""
         Dim pokintx = -1
         ReDim kotyhraniczny(7, -1)
         For i = 0 To UBound(prfvscas, 2)
             If prfvscas(33, i) = "N" Then 'odektu jsou hladiny pocitany
-                If prfvscas(0, i) <> curDate Or prfvscas(2, i) <> curTime Then
+                If prfvscas(0, i) <> aktprof Or prfvscas(2, i) <> aktmesic Then
                     Pt = 10
-                    curDate = prfvscas(0, i)
-                    curTime = prfvscas(2, i)
+                    aktprof = prfvscas(0, i)
+                    aktmesic = prfvscas(2, i)
                     pome = 0
                     trv = 1
                     tvv = 0
 
-                    ' tvv is the number of consecutive rows from here that share this date and
-                    ' time. It is the denominator of the percentage.
+                    ' tvv is the number of consecutive rows from here that share this profile and
+                    ' month. It is the denominator of the percentage.
                     For j = i To UBound(prfvscas, 2)
                         If prfvscas(0, j) <> prfvscas(0, i) Or prfvscas(2, j) <> prfvscas(2, i) Then
                             Exit For
@@ -123,19 +123,19 @@ Partial Public Class FrmMain
 
                     If kotaPt <> -1 Then
                         If Pt = 10 Then
-                            caska = grukP10
+                            grukPt = grukP10
                         ElseIf Pt = 20 Then
-                            caska = grukP20
+                            grukPt = grukP20
                         ElseIf Pt = 40 Then
-                            caska = grukP40
+                            grukPt = grukP40
                         ElseIf Pt = 60 Then
-                            caska = grukP60
+                            grukPt = grukP60
                         ElseIf Pt = 80 Then
-                            caska = grukP80
+                            grukPt = grukP80
                         ElseIf Pt = 90 Then
-                            caska = grukP90
+                            grukPt = grukP90
                         ElseIf Pt = 100 Then
-                            caska = grukP100
+                            grukPt = grukP100
                         End If
 
                         pokintx = pokintx + 1
@@ -143,7 +143,7 @@ Partial Public Class FrmMain
                         kotyhraniczny(0, pokintx) = grafPKOTANA
                         kotyhraniczny(1, pokintx) = prfvscas(0, i)
                         kotyhraniczny(2, pokintx) = typobdR
-                        kotyhraniczny(3, pokintx) = caska
+                        kotyhraniczny(3, pokintx) = grukPt
                         kotyhraniczny(4, pokintx) = prfvscas(2, i)
                         kotyhraniczny(5, pokintx) = DLLTOOLS.ClassMath.rkodymesicu(prfvscas(2, i) - 1)
                         kotyhraniczny(6, pokintx) = Format(kotaPt, "0.000")
@@ -177,8 +177,8 @@ Partial Public Class FrmMain
                 ' pome is where the next interpolation interval starts.
                 pome = prvep
                 trv = trv + 1
-                curDate = prfvscas(0, i)
-                curTime = prfvscas(2, i)
+                aktprof = prfvscas(0, i)
+                aktmesic = prfvscas(2, i)
 
             End If
 
