@@ -1,7 +1,7 @@
 Public Class FrmParams
     Private souborcfg As String              ' soubor keonfigurace
     '
-    '   variables for mouseĂ­ dragĂ­ form
+    '   variables for mouse drag form
     Private drag As Boolean                  ' ano, do myši se zmáčkne
     Private mousex As Integer                ' x pos of mouse
     Private mousey As Integer                ' y pos of mouse
