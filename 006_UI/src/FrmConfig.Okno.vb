@@ -52,7 +52,7 @@ Partial Public Class FrmConfig
     End Sub
 
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmConfig_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         LblHead.Text = Me.Text
         ' Walks from the full title down to one character and keeps the longest prefix narrower
         ' than the label width minus 5. If even one character does not fit, the label keeps the
@@ -70,10 +70,10 @@ Partial Public Class FrmConfig
         Next
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub FrmConfig_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' Runs the title fitting again after any size change. It passes Nothing as e, so that
         ' handler must not read e.
-        FrmMain_TextChanged(Me, Nothing)
+        FrmConfig_TextChanged(Me, Nothing)
     End Sub
 
 End Class

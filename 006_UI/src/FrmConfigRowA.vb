@@ -53,7 +53,7 @@ Public Class FrmConfigRowA
     End Sub
 
     'LblHead zkratit 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
+    Private Sub FrmConfigRowA_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
         LblHead.Text = Me.Text
         ' Finds the longest prefix narrower than the label minus 5 px. If it had to shorten, its
         ' last 3 characters become "...", e.g. 20 fitting characters show 17 plus "...".
@@ -68,9 +68,9 @@ Public Class FrmConfigRowA
         Next
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
+    Private Sub FrmConfigRowA_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         ' The label width follows the form, so the title is fitted again.
-        FrmMain_TextChanged(Me, Nothing)
+        FrmConfigRowA_TextChanged(Me, Nothing)
     End Sub
 #End Region
 

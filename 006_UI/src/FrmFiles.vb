@@ -55,7 +55,7 @@ Public Class FrmFiles
         rs = False
     End Sub
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmFiles_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         Me.LblHead.Text = Me.Text
         ' Keeps the longest prefix that fits 5 px inside the title label. If it was cut and is
         ' over 3 chars, its last 3 chars become "...". If no prefix fits, the full text set above
@@ -72,8 +72,8 @@ Public Class FrmFiles
 
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
-        FrmMain_TextChanged(Me, Nothing)
+    Private Sub FrmFiles_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+        FrmFiles_TextChanged(Me, Nothing)
     End Sub
 
     Private Sub ChkLstBoxFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ChkLstBoxFiles.SelectedIndexChanged, ChkLstBoxFiles.ItemCheck

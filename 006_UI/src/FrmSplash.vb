@@ -36,7 +36,7 @@ Public Class FrmSplash
         Me.Hide()
     End Sub
 
-    Private Sub LblSplash2_Click(sender As Object, e As EventArgs) Handles LblSplashInfo.Click
+    Private Sub LblSplashInfo_Click(sender As Object, e As EventArgs) Handles LblSplashInfo.Click
         Me.Hide()
     End Sub
 End Class

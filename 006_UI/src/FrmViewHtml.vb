@@ -54,7 +54,7 @@ Public Class FrmViewHtml
         rs = False
     End Sub
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmViewHtml_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         Dim i
         LblHead.Text = Me.Text
         ' This finds the longest prefix that fits in the label width minus 5 pixels. A cut title
@@ -69,9 +69,9 @@ Public Class FrmViewHtml
         Next
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub FrmViewHtml_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' The label width changes with the form, so the title is trimmed again.
-        FrmMain_TextChanged(Me, Nothing)
+        FrmViewHtml_TextChanged(Me, Nothing)
     End Sub
 
     ' nabídka html
