@@ -5,13 +5,13 @@ Partial Public Class FrmConfig
     Private Sub DGSestaveni_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles DGSestaveni.UserDeletingRow
         'smazani radku Sestaveni
         If Not e.Row.Cells(0).Value Is Nothing Then
-            Dim oddpmorig As String = e.Row.Cells(0).Value
-            Dim nd = dgSestaveniPocetDefinic(oddpmorig)
+            Dim kodSestaveni As String = e.Row.Cells(0).Value
+            Dim nd = dgSestaveniPocetDefinic(kodSestaveni)
             ' Confirming also removes every linked setting row on all tabs. Declining cancels the
             ' row deletion.
-            Dim odp = FrmMsgBox.zprava(FrmMain.Text, "Sestavení """ & oddpmorig & """ bude odstraněno včetně všech souvisejích definic nastavení (nalezeno " & nd & " definic) !", False, True, "EXCLAMATION", "", "", "")
+            Dim odp = FrmMsgBox.zprava(FrmMain.Text, "Sestavení """ & kodSestaveni & """ bude odstraněno včetně všech souvisejích definic nastavení (nalezeno " & nd & " definic) !", False, True, "EXCLAMATION", "", "", "")
             If odp = "YES" Then    'odstranění sestavení
-                dgSestaveniOdstranit(oddpmorig)
+                dgSestaveniOdstranit(kodSestaveni)
             Else
                 e.Cancel = True
                 Exit Sub

@@ -8,50 +8,50 @@ Partial Public Class FrmConfig
 
     Private Sub TabsConfig_DoubleClick(sender As Object, e As EventArgs) Handles TabsConfig.DoubleClick
         'jednoduche třídění vybrané záložky podle daného sloupce
-        Dim cjxneprazdna As Object
+        Dim vysledekRazeni As Object
         Me.Cursor = Cursors.WaitCursor
 
         ' Each tab sorts its own grid by that table's key columns. The arguments are
         ' semicolon-separated lists with one entry per sort column.
         If TabsConfig.SelectedTab.Name = TabUISpravaUloh.Name Then
-            cjxneprazdna = raditDataGrid(DGUI, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGUI, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabSestaveni.Name Then
-            cjxneprazdna = raditDataGrid(DGSestaveni, "0", "C", "A")
+            vysledekRazeni = raditDataGrid(DGSestaveni, "0", "C", "A")
         ElseIf TabsConfig.SelectedTab.Name = TabFile.Name Then
-            cjxneprazdna = raditDataGrid(DGFile, "1;0", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGFile, "1;0", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabCodeDef.Name Then
-            cjxneprazdna = raditDataGrid(DGCodeDef, "0", "C", "A")
+            vysledekRazeni = raditDataGrid(DGCodeDef, "0", "C", "A")
         ElseIf TabsConfig.SelectedTab.Name = TabCode.Name Then
-            cjxneprazdna = raditDataGrid(DGCode, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGCode, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabGraf.Name Then
-            cjxneprazdna = raditDataGrid(DGGraf, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGGraf, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabGrafCode.Name Then
-            cjxneprazdna = raditDataGrid(DGGrafcode, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGGrafcode, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabStat.Name Then
-            cjxneprazdna = raditDataGrid(DGStat, "0", "C", "A")
+            vysledekRazeni = raditDataGrid(DGStat, "0", "C", "A")
         ElseIf TabsConfig.SelectedTab.Name = TabStatCode.Name Then
-            cjxneprazdna = raditDataGrid(DGStatcode, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGStatcode, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabUloha.Name Then
-            cjxneprazdna = raditDataGrid(DGUloha, "0", "C", "A")
+            vysledekRazeni = raditDataGrid(DGUloha, "0", "C", "A")
         ElseIf TabsConfig.SelectedTab.Name = TabUlohaMenu.Name Then
-            cjxneprazdna = raditDataGrid(DGUlohaMenu, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGUlohaMenu, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabUlohaEdit.Name Then
-            cjxneprazdna = raditDataGrid(DGUlohaEdit, "0;1", "C;N", "A;A")
+            vysledekRazeni = raditDataGrid(DGUlohaEdit, "0;1", "C;N", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabUlohaRun.Name Then
-            cjxneprazdna = raditDataGrid(DGUlohaRun, "0;1", "C;N", "A;A")
+            vysledekRazeni = raditDataGrid(DGUlohaRun, "0;1", "C;N", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabUlohaHelp.Name Then
-            cjxneprazdna = raditDataGrid(DGUlohaHelp, "0;1", "C;N", "A;A")
+            vysledekRazeni = raditDataGrid(DGUlohaHelp, "0;1", "C;N", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabUlohaCopycompare.Name Then
-            cjxneprazdna = raditDataGrid(DGUlohaCopycompare, "0;1", "C;C", "A;A")
+            vysledekRazeni = raditDataGrid(DGUlohaCopycompare, "0;1", "C;C", "A;A")
         ElseIf TabsConfig.SelectedTab.Name = TabProjektWebmap.Name Then
-            cjxneprazdna = raditDataGrid(DGProjektWebmap, "0", "C", "A")
+            vysledekRazeni = raditDataGrid(DGProjektWebmap, "0", "C", "A")
         End If
 
         DGProjektWebmap.Select()
         Me.Cursor = Cursors.Default
-        ' If no tab matched, cjxneprazdna stays Nothing, and Nothing = -1 is False, so no error is
+        ' If no tab matched, vysledekRazeni stays Nothing, and Nothing = -1 is False, so no error is
         ' shown.
-        If cjxneprazdna = -1 Then FrmMsgBox.zprava(Me.Text, "Chyba během řazení dat !", False, False, "CRITICAL", "", "", "")
+        If vysledekRazeni = -1 Then FrmMsgBox.zprava(Me.Text, "Chyba během řazení dat !", False, False, "CRITICAL", "", "", "")
     End Sub
 
     ''' <summary>

@@ -116,15 +116,15 @@ Public Class FrmFiles
         ' Without "]", the left part is empty and the whole item is edited.
         Dim tmpLeft As Object = Mid(LstBoxText.SelectedItem, 1, InStr(LstBoxText.SelectedItem, "]"))
         Dim tmpRight As Object = Trim(Mid(LstBoxText.SelectedItem, InStr(LstBoxText.SelectedItem, "]") + 1))
-        Dim tmpA As Object = InputBox("Položka: " & tmpLeft & vbNewLine & vbNewLine & "První znak určuje způsob načtení:" & vbNewLine & "+ ... text bude přidán" & vbNewLine & "@ ... text bude nahrazen", "Editace textu položky", tmpRight)
+        Dim zadanyText As Object = InputBox("Položka: " & tmpLeft & vbNewLine & vbNewLine & "První znak určuje způsob načtení:" & vbNewLine & "+ ... text bude přidán" & vbNewLine & "@ ... text bude nahrazen", "Editace textu položky", tmpRight)
         ' An empty answer or Cancel leaves the item unchanged.
-        If tmpA <> "" Then
+        If zadanyText <> "" Then
             ' Text without a "+" or "@" prefix defaults to appending.
-            If Mid(tmpA, 1, 1) <> "+" And Mid(tmpA, 1, 1) <> "@" Then tmpA = "+" & tmpA
+            If Mid(zadanyText, 1, 1) <> "+" And Mid(zadanyText, 1, 1) <> "@" Then zadanyText = "+" & zadanyText
             Dim tmpIndex As Object = LstBoxText.SelectedIndex
             ' Removing and inserting at the same index keeps the list order.
             LstBoxText.Items.RemoveAt(tmpIndex)
-            LstBoxText.Items.Insert(tmpIndex, tmpLeft & " " & tmpA)
+            LstBoxText.Items.Insert(tmpIndex, tmpLeft & " " & zadanyText)
         End If
     End Sub
 End Class

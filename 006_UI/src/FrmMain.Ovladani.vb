@@ -285,7 +285,7 @@ L0:     FrmMsgBox.zprava(MyBase.Text, "Export souboru nebylo možné provést!",
     Private Sub MenuAdminSettingsNet_Click(sender As Object, e As EventArgs) Handles MenuAdminSettingsNet.Click
         ' The command is built in three steps. Cancelling any step leaves without changing
         ' anything.
-        Dim i, j, k, l, m As Object
+        Dim i, cestaCaspol, slozkaAplikace, skupina, prikaz As Object
         FrmMsgBox.zprava(MyBase.Text, "Krok 1: Zadejte cestu k ""caspol.exe""...", False, False, "INFORMATION", "", "", "")
         With New OpenFileDialog
             .FileName = "caspol.exe"
@@ -297,7 +297,7 @@ L0:     FrmMsgBox.zprava(MyBase.Text, "Export souboru nebylo možné provést!",
             ' DialogResult.OK and MsgBoxResult.Ok both have the value 1, so this Object comparison
             ' detects OK.
             If i <> MsgBoxResult.Ok Then Exit Sub
-            j = .FileName
+            cestaCaspol = .FileName
         End With
         FrmMsgBox.zprava(MyBase.Text, "Krok 2: Zadejte cestu k umístění aplikace na síti...", False, False, "INFORMATION", "", "", "")
         With New FolderBrowserDialog
@@ -305,20 +305,20 @@ L0:     FrmMsgBox.zprava(MyBase.Text, "Export souboru nebylo možné provést!",
             .ShowNewFolderButton = False
             i = .ShowDialog()
             If i <> MsgBoxResult.Ok Then Exit Sub
-            k = .SelectedPath
+            slozkaAplikace = .SelectedPath
         End With
-        l = InputBox("Krok 3: Zadejte název skupiny nastavení:", "UI", "1", -1, -1)
+        skupina = InputBox("Krok 3: Zadejte název skupiny nastavení:", "UI", "1", -1, -1)
         ' InputBox returns "" both on cancel and on an empty entry, and either stops here.
-        If l = "" Then Exit Sub
-        m = j & " -m -ag """ & Replace(l, """", "") & """ -url ""file://" & k & "\*"" FullTrust"
+        If skupina = "" Then Exit Sub
+        prikaz = cestaCaspol & " -m -ag """ & Replace(skupina, """", "") & """ -url ""file://" & slozkaAplikace & "\*"" FullTrust"
         ' The full command is shown for confirmation, and only the answer "YES" runs it.
-        i = FrmMsgBox.zprava(MyBase.Text, "Nastavení oprávnění bude provedeno příkazem:" & vbNewLine & m, False, True, "INFORMATION", "", "", "")
+        i = FrmMsgBox.zprava(MyBase.Text, "Nastavení oprávnění bude provedeno příkazem:" & vbNewLine & prikaz, False, True, "INFORMATION", "", "", "")
         If i <> "YES" Then Exit Sub
         ' The error handler is armed only here, so it covers just the Shell call.
         On Error GoTo L0
         ' With Wait True and a timeout of -1, Shell blocks until the process exits. The following
         ' message therefore appears after it ends, and its exit code is not read.
-        Shell(m, AppWinStyle.NormalFocus, True, -1)
+        Shell(prikaz, AppWinStyle.NormalFocus, True, -1)
         FrmMsgBox.zprava(MyBase.Text, "Nastavení bylo dokončeno.", False, False, "INFORMATION", "", "", "")
         Exit Sub
 L0:     FrmMsgBox.zprava(MyBase.Text, "Příkaz se nepodařilo provést !", False, False, "CRITICAL", "", "", "")

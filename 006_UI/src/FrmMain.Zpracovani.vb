@@ -23,8 +23,8 @@ Partial Public Class FrmMain
         Dim indexPrvku As Object
         Dim stav As Object
         Dim infoMsg As Object
-        Dim porPrim As Object
-        Dim posunY As Object
+        Dim polohaX As Object
+        Dim polohaY As Object
         Dim DisplayScreen As Object
         Dim currentWindowState As Object
         Dim erralert As Object
@@ -121,8 +121,8 @@ Partial Public Class FrmMain
             '
             '   Start výpočtu
             '
-            porPrim = Format(Me.Left + Me.Width / 2, "#")
-            posunY = Format(Me.Top + Me.Height / 2, "#")
+            polohaX = Format(Me.Left + Me.Width / 2, "#")
+            polohaY = Format(Me.Top + Me.Height / 2, "#")
             DisplayScreen = Screen.FromControl(Me)
             currentWindowState = Me.WindowState
             ' The main window is minimised and hidden from the taskbar during the batch, then
@@ -149,7 +149,7 @@ Partial Public Class FrmMain
                     End If
                 Next
                 If statusSet = True Then
-                    msganswer = provedeniVypoctu(polozka(1), polozka(2), indexUlohy, pocetVariant, porPrim, posunY, DisplayScreen)
+                    msganswer = provedeniVypoctu(polozka(1), polozka(2), indexUlohy, pocetVariant, polohaX, polohaY, DisplayScreen)
                     ' "ERR" counts as failed and "OKMSG" as done with warnings. Any other result
                     ' is success and adds no line.
                     If msganswer = "ERR" Then
