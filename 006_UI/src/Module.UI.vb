@@ -23,11 +23,11 @@ Partial Module ModulePublic
         On Error GoTo ERR1
         Dim i As Object
         Dim j As Object
-        Dim slozkauloh1 As Object
-        Dim slozkauloh2 As Object
+        Dim slozkaUloh As Object
+        Dim nazevUlohy As Object
         Dim adrUloheNov, adrUloheSdilNova As Object
         Dim strCas, iul As Object
-        Dim sfullback As Object
+        Dim mezeWebmap As Object
 
         starttime = Now
         zpracProgress("1/1", 0, "", FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, FrmMain.Text)
@@ -36,14 +36,14 @@ Partial Module ModulePublic
         ulohaKopieDialog("NEW")
 
         'uživatel zadal parametry
-        slozkauloh1 = FrmKopieUlohy.CmbUloziste.Text
-        slozkauloh2 = FrmKopieUlohy.TextUloha.Text
-        sfullback = FrmKopieUlohy.CmbWebmap.Text
+        slozkaUloh = FrmKopieUlohy.CmbUloziste.Text
+        nazevUlohy = FrmKopieUlohy.TextUloha.Text
+        mezeWebmap = FrmKopieUlohy.CmbWebmap.Text
 
         ' With either field empty nothing is created and the progress bar is not reset.
-        If slozkauloh2 = "" Or slozkauloh1 = "" Then Exit Sub
-        adrUloheNov = slozkauloh1 & "\" & slozkauloh2
-        adrUloheSdilNova = slozkauloh1 & "\" & fslozkashared
+        If nazevUlohy = "" Or slozkaUloh = "" Then Exit Sub
+        adrUloheNov = slozkaUloh & "\" & nazevUlohy
+        adrUloheSdilNova = slozkaUloh & "\" & fslozkashared
 
         strCas = Now
         iul = FrmMain.LstUloziste.SelectedItems(0).Index
@@ -51,7 +51,7 @@ Partial Module ModulePublic
         ' Refusing an existing folder means every copy below writes into an empty folder, so the
         ' non-overwriting copies cannot collide with older files.
         If IO.Directory.Exists(adrUloheNov) Then
-            zprava(FrmMain.Text, "Úlohu " & slozkauloh2 & " nelze vytvořit, protože úloha s tímto označením již existuje!", False, False, "CRITICAL", "", "", "")
+            zprava(FrmMain.Text, "Úlohu " & nazevUlohy & " nelze vytvořit, protože úloha s tímto označením již existuje!", False, False, "CRITICAL", "", "", "")
             Exit Sub
         End If
 
@@ -96,7 +96,7 @@ Partial Module ModulePublic
         ' The flag is raised only for this save and cleared right after, so no pending change
         ' remains.
         zmenyinfo = True
-        infoUlozit(False, adrUloheNov & "\" & fsouborinfo, False, False, slozkauloh2, strCas, "NOVAULOHA", "", "", "", "", "", "")
+        infoUlozit(False, adrUloheNov & "\" & fsouborinfo, False, False, nazevUlohy, strCas, "NOVAULOHA", "", "", "", "", "", "")
         zmenyinfo = False
         Dim usestav
         Dim l
@@ -140,23 +140,23 @@ Partial Module ModulePublic
         End If
 
         'do složky úlohy webAPP WebMap
-        webmapMezeMap(adrUloheNov, sfullback)
+        webmapMezeMap(adrUloheNov, mezeWebmap)
         'Refresh listu uloh
-        ulohyRefresh(slozkauloh2)
+        ulohyRefresh(nazevUlohy)
         zpracProgress("1/1", 100, "úloha vytvořena", FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, FrmMain.Text)
 
         'zajištění toho, že existuje složka pro sdílenou úp a v případě, že neexistuje, je nabídnuto ji vytvořit
-        If IO.Directory.Exists(IO.Path.Combine(slozkauloh1, fslozkashared)) Then
-            zprava(FrmMain.Text, "Úloha """ & slozkauloh2 & """ byla vytvořena.", False, False, "OK", "", "", "")
+        If IO.Directory.Exists(IO.Path.Combine(slozkaUloh, fslozkashared)) Then
+            zprava(FrmMain.Text, "Úloha """ & nazevUlohy & """ byla vytvořena.", False, False, "OK", "", "", "")
         Else
-            Dim rz As Object = zprava(FrmMain.Text, "Úloha """ & slozkauloh2 & """ byla vytvořena." & vbNewLine & vbNewLine &
-                   "Chcete ve složce úloh """ & slozkauloh1 & """" & vbNewLine &
+            Dim rz As Object = zprava(FrmMain.Text, "Úloha """ & nazevUlohy & """ byla vytvořena." & vbNewLine & vbNewLine &
+                   "Chcete ve složce úloh """ & slozkaUloh & """" & vbNewLine &
                         "založit také složku pro sdílená data?" & vbNewLine & vbNewLine &
                         "Do sdílené složky budete následně moci přesunout" & vbNewLine &
                         "soubory úloh s možností sdílení.", True, False, "OK", "", "", "")
             ' Only a "YES" answer creates the shared folder.
             If rz = "YES" Then
-                sdilenaSlozkaVytvorit(slozkauloh1)
+                sdilenaSlozkaVytvorit(slozkaUloh)
             End If
         End If
         FrmMain.LstVarianta.Focus()
