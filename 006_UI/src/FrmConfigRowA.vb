@@ -83,7 +83,7 @@ Public Class FrmConfigRowA
             If IsNumeric(pocDef) AndAlso Val(pocDef) >= 0 Then
                 Dim defVal = InputBox("Předvyplnit prázdné hodnoty:", "Předvyplnění hodnot pole", "")
                 ' Setting RowCount resizes the grid; one extra row is kept as the empty new-entry
-                ' row that the count in 285 leaves out.
+                ' row that the count above leaves out.
                 DGRowA.RowCount = pocDef + 1
                 For index1 = 0 To DGRowA.RowCount - 1
                     ' Indices are zero-padded to two digits, e.g. 7 becomes "07"; 123 stays "123".
