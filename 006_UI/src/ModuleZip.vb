@@ -22,14 +22,14 @@ Module ModuleZip
 
         ' Progress is set halfway between ukod and ukdo before extracting. For example, ukod 20
         ' and ukdo 60 give 40.
-        ClassProgress.zpracProgress(CStr(0), (ukod + ((ukdo - ukod) * 0.5)), "analýza archivu zip",
+        ClassProgress.zpracProgress("0", (ukod + ((ukdo - ukod) * 0.5)), "analýza archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
 
         ' Extraction fails if files already exist in the target, so the working folder is cleared
         ' and recreated first.
         IO.Compression.ZipFile.ExtractToDirectory(zipfile, unzipfolder)
 
-        ClassProgress.zpracProgress(CStr(0), (ukdo), "analýza archivu zip",
+        ClassProgress.zpracProgress("0", (ukdo), "analýza archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
 
         'načtu všechny podadresáře z vybraného adresáře
@@ -68,14 +68,14 @@ ERRHAND:
             Exit Function
         End If
 
-        ClassProgress.zpracProgress(CStr(0), (ukod + ((ukdo - ukod) * 0.5)), "ukládání do archivu zip",
+        ClassProgress.zpracProgress("0", (ukod + ((ukdo - ukod) * 0.5)), "ukládání do archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
 
         ' Passing True puts the folder itself at the archive root, which is the single-folder
         ' layout unZip expects.
         IO.Compression.ZipFile.CreateFromDirectory(filefolder, zipfile, CompressionLevel.Optimal, True)
 
-        ClassProgress.zpracProgress(CStr(0), (ukdo), "ukládání do archivu zip",
+        ClassProgress.zpracProgress("0", (ukdo), "ukládání do archivu zip",
                       FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, uktext)
         doZip = zipfile
         Exit Function
