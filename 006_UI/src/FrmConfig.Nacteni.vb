@@ -54,25 +54,25 @@ Partial Public Class FrmConfig
             ' File number 1 is reused, so each file is closed before the next open.
             FileOpen(1, souboruicfg, OpenMode.Input)
             Do Until EOF(1)
-                Dim s1, s2
-                s1 = LineInput(1)
-                If s1 <> "" Then
-                    s2 = Split(s1, "#")
+                Dim radek, polozky
+                radek = LineInput(1)
+                If radek <> "" Then
+                    polozky = Split(radek, "#")
                     Dim dgv As DataGridView = Nothing
-                    If s2(0) = "UIMODE" Then
-                        CmbUIMode.Text = s2(1)
-                    ElseIf s2(0) = "UIADMIN" Then
-                        CmbUIAdmin.Text = s2(1)
-                    ElseIf s2(0) = "UIADMINR" Then
-                        CmbUIAdminR.Text = s2(1)
-                    ElseIf s2(0) = "UILOCKS" Then
-                        CmbUILocks.Text = s2(1)
-                    ElseIf s2(0) = "UISTARTDLG" Then
-                        CmbUIStartdlg.Text = s2(1)
-                    ElseIf s2(0) = "UICOLORVSU" Then
-                        CmbUlozisteDef.Text = s2(1)
-                    ElseIf s2(0) = "UICHECKWM3" Then
-                        CmbCheckWM3.Text = s2(1)
+                    If polozky(0) = "UIMODE" Then
+                        CmbUIMode.Text = polozky(1)
+                    ElseIf polozky(0) = "UIADMIN" Then
+                        CmbUIAdmin.Text = polozky(1)
+                    ElseIf polozky(0) = "UIADMINR" Then
+                        CmbUIAdminR.Text = polozky(1)
+                    ElseIf polozky(0) = "UILOCKS" Then
+                        CmbUILocks.Text = polozky(1)
+                    ElseIf polozky(0) = "UISTARTDLG" Then
+                        CmbUIStartdlg.Text = polozky(1)
+                    ElseIf polozky(0) = "UICOLORVSU" Then
+                        CmbUlozisteDef.Text = polozky(1)
+                    ElseIf polozky(0) = "UICHECKWM3" Then
+                        CmbCheckWM3.Text = polozky(1)
                     End If
                 End If
             Loop
@@ -81,14 +81,14 @@ Partial Public Class FrmConfig
         If File.Exists(souborprgcfg) Then
             FileOpen(1, souborprgcfg, OpenMode.Input)
             Do Until EOF(1)
-                Dim s1, s2, s3
-                s1 = LineInput(1)
-                If s1 <> "" Then
-                    s2 = Split(s1, "#")
-                    ' This guarantees s2(1) exists when a line has no "#", so reading s2(1) does
+                Dim radek, polozky, nazevSloupce
+                radek = LineInput(1)
+                If radek <> "" Then
+                    polozky = Split(radek, "#")
+                    ' This guarantees polozky(1) exists when a line has no "#", so reading polozky(1) does
                     ' not throw.
-                    ReDim Preserve s2(1)
-                    If s2(0) = "SESTAVENI" Then
+                    ReDim Preserve polozky(1)
+                    If polozky(0) = "SESTAVENI" Then
                         For Each tabpage As TabPage In TabsConfig.TabPages
                             For Each ctrl As Control In tabpage.Controls
                                 If ctrl.GetType = GetType(DataGridView) Then
@@ -96,7 +96,7 @@ Partial Public Class FrmConfig
                                     For Each cc As DataGridViewColumn In dg.Columns
                                         If cc.GetType = GetType(DataGridViewComboBoxColumn) And cc.HeaderText = "Sestavení" Then
                                             Dim cb As DataGridViewComboBoxColumn = cc
-                                            cb.Items.Add(s2(1))
+                                            cb.Items.Add(polozky(1))
                                         End If
                                     Next
                                 End If
@@ -110,65 +110,65 @@ Partial Public Class FrmConfig
             ' column, so row values in those columns can pass the Contains check below.
             FileOpen(1, souborprgcfg, OpenMode.Input)
             Do Until EOF(1)
-                Dim s1, s2, s3
-                s1 = LineInput(1)
-                If s1 <> "" Then
-                    s2 = Split(s1, "#")
+                Dim radek, polozky, nazevSloupce
+                radek = LineInput(1)
+                If radek <> "" Then
+                    polozky = Split(radek, "#")
                     Dim dgv As DataGridView = Nothing
-                    If s2(0) = "SEPARATOR" Then
-                        TxtUISeparator.Text = s2(1)
-                    ElseIf s2(0) = "UI" Then
+                    If polozky(0) = "SEPARATOR" Then
+                        TxtUISeparator.Text = polozky(1)
+                    ElseIf polozky(0) = "UI" Then
                         dgv = DGUI
-                    ElseIf s2(0) = "SESTAVENI" Then
+                    ElseIf polozky(0) = "SESTAVENI" Then
                         dgv = DGSestaveni
-                        CmbUIMode.Items.Add(s2(1))
-                        uimode &= ";" & s2(1)
-                    ElseIf s2(0) = "FILE" Then
+                        CmbUIMode.Items.Add(polozky(1))
+                        uimode &= ";" & polozky(1)
+                    ElseIf polozky(0) = "FILE" Then
                         dgv = DGFile
-                    ElseIf s2(0) = "CODEDEF" Then
+                    ElseIf polozky(0) = "CODEDEF" Then
                         dgv = DGCodeDef
-                    ElseIf s2(0) = "CODE" Then
+                    ElseIf polozky(0) = "CODE" Then
                         dgv = DGCode
-                    ElseIf s2(0) = "GRAF" Then
+                    ElseIf polozky(0) = "GRAF" Then
                         dgv = DGGraf
-                    ElseIf s2(0) = "GRAFCODE" Then
+                    ElseIf polozky(0) = "GRAFCODE" Then
                         dgv = DGGrafcode
-                    ElseIf s2(0) = "STAT" Then
+                    ElseIf polozky(0) = "STAT" Then
                         dgv = DGStat
-                    ElseIf s2(0) = "STATCODE" Then
+                    ElseIf polozky(0) = "STATCODE" Then
                         dgv = DGStatcode
-                    ElseIf s2(0) = "ULOHA" Then
+                    ElseIf polozky(0) = "ULOHA" Then
                         dgv = DGUloha
-                    ElseIf s2(0) = "ULOHAMENU" Then
+                    ElseIf polozky(0) = "ULOHAMENU" Then
                         dgv = DGUlohaMenu
-                    ElseIf s2(0) = "ULOHARUN" Then
+                    ElseIf polozky(0) = "ULOHARUN" Then
                         dgv = DGUlohaRun
-                    ElseIf s2(0) = "ULOHAEDIT" Then
+                    ElseIf polozky(0) = "ULOHAEDIT" Then
                         dgv = DGUlohaEdit
-                    ElseIf s2(0) = "ULOHAHELP" Then
+                    ElseIf polozky(0) = "ULOHAHELP" Then
                         dgv = DGUlohaHelp
-                    ElseIf s2(0) = "ULOHACOPYCOMPARE" Then
+                    ElseIf polozky(0) = "ULOHACOPYCOMPARE" Then
                         dgv = DGUlohaCopycompare
-                    ElseIf s2(0) = "PROJEKTWEBMAP" Then
+                    ElseIf polozky(0) = "PROJEKTWEBMAP" Then
                         dgv = DGProjektWebmap
                     End If
                     If dgv IsNot Nothing Then
                         ' Row 0 serves as the template for every new row, so each listed grid must
                         ' still hold a row after Rows.Clear.
                         Dim newrow As DataGridViewRow = dgv.Rows(0).Clone
-                        For i = 1 To UBound(s2)
+                        For i = 1 To UBound(polozky)
                             ' Fields beyond the grid's column count are dropped.
                             If i > dgv.ColumnCount Then
                                 Exit For
                             End If
                             ' Columns must be named grid name + "Col" + position. For example, the
                             ' line "UI#a#b" puts "a" in DGUICol1 and "b" in DGUICol2.
-                            s3 = dgv.Name & "Col" & i
-                            Dim colindex = dgv.Columns.Item(s3).index
+                            nazevSloupce = dgv.Name & "Col" & i
+                            Dim colindex = dgv.Columns.Item(nazevSloupce).index
                             If dgv.Columns.Item(colindex).GetType = GetType(DataGridViewComboBoxColumn) Then
                                 Dim combex As DataGridViewComboBoxColumn = dgv.Columns.Item(colindex)
-                                If combex.Items.Contains(s2(i)) Then
-                                    newrow.Cells.Item(dgv.Columns.Item(colindex).index).Value = s2(i)
+                                If combex.Items.Contains(polozky(i)) Then
+                                    newrow.Cells.Item(dgv.Columns.Item(colindex).index).Value = polozky(i)
                                 Else
                                     ' A value missing from a combo column's list stops filling
                                     ' this row. The row is still added, with the remaining cells
@@ -176,7 +176,7 @@ Partial Public Class FrmConfig
                                     Exit For
                                 End If
                             Else
-                                newrow.Cells.Item(dgv.Columns.Item(colindex).index).Value = s2(i)
+                                newrow.Cells.Item(dgv.Columns.Item(colindex).index).Value = polozky(i)
                             End If
                         Next
                         dgv.Rows.Add(newrow)
