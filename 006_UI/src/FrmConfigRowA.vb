@@ -53,7 +53,7 @@ Public Class FrmConfigRowA
     End Sub
 
     'LblHead zkratit 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
+    Private Sub FrmConfigRowA_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
         LblHead.Text = Me.Text
         ' Finds the longest prefix narrower than the label minus 5 px. If it had to shorten, its
         ' last 3 characters become "...", e.g. 20 fitting characters show 17 plus "...".
@@ -68,9 +68,9 @@ Public Class FrmConfigRowA
         Next
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
+    Private Sub FrmConfigRowA_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         ' The label width follows the form, so the title is fitted again.
-        FrmMain_TextChanged(Me, Nothing)
+        FrmConfigRowA_TextChanged(Me, Nothing)
     End Sub
 #End Region
 
@@ -83,7 +83,7 @@ Public Class FrmConfigRowA
             If IsNumeric(pocDef) AndAlso Val(pocDef) >= 0 Then
                 Dim defVal = InputBox("Předvyplnit prázdné hodnoty:", "Předvyplnění hodnot pole", "")
                 ' Setting RowCount resizes the grid; one extra row is kept as the empty new-entry
-                ' row that the count in 285 leaves out.
+                ' row that the count above leaves out.
                 DGRowA.RowCount = pocDef + 1
                 For index1 = 0 To DGRowA.RowCount - 1
                     ' Indices are zero-padded to two digits, e.g. 7 becomes "07"; 123 stays "123".

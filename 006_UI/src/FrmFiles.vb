@@ -55,7 +55,7 @@ Public Class FrmFiles
         rs = False
     End Sub
 
-    Private Sub FrmMain_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+    Private Sub FrmFiles_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
         Me.LblHead.Text = Me.Text
         ' Keeps the longest prefix that fits 5 px inside the title label. If it was cut and is
         ' over 3 chars, its last 3 chars become "...". If no prefix fits, the full text set above
@@ -72,8 +72,8 @@ Public Class FrmFiles
 
     End Sub
 
-    Private Sub FrmMain_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
-        FrmMain_TextChanged(Me, Nothing)
+    Private Sub FrmFiles_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+        FrmFiles_TextChanged(Me, Nothing)
     End Sub
 
     Private Sub ChkLstBoxFiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ChkLstBoxFiles.SelectedIndexChanged, ChkLstBoxFiles.ItemCheck
@@ -116,15 +116,15 @@ Public Class FrmFiles
         ' Without "]", the left part is empty and the whole item is edited.
         Dim tmpLeft As Object = Mid(LstBoxText.SelectedItem, 1, InStr(LstBoxText.SelectedItem, "]"))
         Dim tmpRight As Object = Trim(Mid(LstBoxText.SelectedItem, InStr(LstBoxText.SelectedItem, "]") + 1))
-        Dim tmpA As Object = InputBox("Položka: " & tmpLeft & vbNewLine & vbNewLine & "První znak určuje způsob načtení:" & vbNewLine & "+ ... text bude přidán" & vbNewLine & "@ ... text bude nahrazen", "Editace textu položky", tmpRight)
+        Dim zadanyText As Object = InputBox("Položka: " & tmpLeft & vbNewLine & vbNewLine & "První znak určuje způsob načtení:" & vbNewLine & "+ ... text bude přidán" & vbNewLine & "@ ... text bude nahrazen", "Editace textu položky", tmpRight)
         ' An empty answer or Cancel leaves the item unchanged.
-        If tmpA <> "" Then
+        If zadanyText <> "" Then
             ' Text without a "+" or "@" prefix defaults to appending.
-            If Mid(tmpA, 1, 1) <> "+" And Mid(tmpA, 1, 1) <> "@" Then tmpA = "+" & tmpA
+            If Mid(zadanyText, 1, 1) <> "+" And Mid(zadanyText, 1, 1) <> "@" Then zadanyText = "+" & zadanyText
             Dim tmpIndex As Object = LstBoxText.SelectedIndex
             ' Removing and inserting at the same index keeps the list order.
             LstBoxText.Items.RemoveAt(tmpIndex)
-            LstBoxText.Items.Insert(tmpIndex, tmpLeft & " " & tmpA)
+            LstBoxText.Items.Insert(tmpIndex, tmpLeft & " " & zadanyText)
         End If
     End Sub
 End Class
