@@ -10,7 +10,7 @@ Partial Module ModulePublic
 
         Dim html As Object
         Dim typ, ii, iii As Object
-        Dim copysign, copychar As Object
+        Dim sloupce_znacky, sloupce_povinne As Object
         Dim polozky As Object
         Dim findcodedef, findgrafdef As Object
 
@@ -269,14 +269,14 @@ Partial Module ModulePublic
             Dim html_o As Object = "font-family: Arial; border-style: none; background-color: #F18181; color: #000000;"
             Dim html_g As Object = "font-family: Arial; border-style: none; background-color: #A7A9FF; color: #000000;"
             Dim html_v As Object = "font-family: Arial; border-style: none; background-color: #ECC06C; color: #000000;"
-            Dim html_density_show As Object = "font-family: Arial; border-style: none; background-color: #FFFFFF; color: #F9A401;"
-            Dim html_density_hide As Object = "font-family: Arial; border-style: none; background-color: #FFFFFF; color: #808080;"
+            Dim html_shared_show As Object = "font-family: Arial; border-style: none; background-color: #FFFFFF; color: #F9A401;"
+            Dim html_shared_hide As Object = "font-family: Arial; border-style: none; background-color: #FFFFFF; color: #808080;"
 
             Dim barva, popisek, orez As Object
             Dim stylpopisek, stylbunky, sehide, sehidebunky, radek, splt As Object
-            Dim sloupce, dbcode, sloupce_price, sloupce_info, sloupce_reference As Object
-            Dim sloupce_cpovinne, sloupce_ckey, sloupce_database As Object
-            Dim copyleft, copyhidinfo, copycolumnname, navaz As Object
+            Dim sloupce, sloupce_nazvy, sloupce_typ, sloupce_info, sloupce_klic As Object
+            Dim sloupce_reference, sloupce_ckey, sloupce_poznamka As Object
+            Dim vypsattabulku, textreference, textciselniku, navaz As Object
 
             For typ = 1 To Len(typ_ALL)                   ' cyklus postupně kontroluje jaké typy sestav
                 Dim totyp As Object = Mid(typ_ALL, typ, 1)
@@ -321,18 +321,18 @@ Partial Module ModulePublic
                                     ' A FILE line with fewer than 12 fields fails here and ends in
                                     ' CHYBA.
                                     sloupce = Split(splt(3), ";")
-                                    dbcode = Split(splt(7), ";")
-                                    sloupce_price = Split(splt(4), ";")
+                                    sloupce_nazvy = Split(splt(7), ";")
+                                    sloupce_typ = Split(splt(4), ";")
                                     sloupce_info = Split(splt(3), ";")
-                                    sloupce_reference = Split(splt(8), ";")
-                                    sloupce_cpovinne = Split(splt(9), ";")
+                                    sloupce_klic = Split(splt(8), ";")
+                                    sloupce_reference = Split(splt(9), ";")
                                     sloupce_ckey = Split(splt(10), ";")
-                                    sloupce_database = Split(splt(11), ";")
+                                    sloupce_poznamka = Split(splt(11), ";")
                                     ' Only these three are padded to the column count. The other
                                     ' per-column lists can be shorter, which is why their uses
                                     ' check ii <= UBound first.
-                                    ReDim Preserve dbcode(UBound(sloupce))
-                                    ReDim Preserve sloupce_price(UBound(sloupce))
+                                    ReDim Preserve sloupce_nazvy(UBound(sloupce))
+                                    ReDim Preserve sloupce_typ(UBound(sloupce))
                                     ReDim Preserve sloupce_info(UBound(sloupce))
 
                                     ' Defaults apply to a table that has no matching build record:
@@ -343,7 +343,7 @@ Partial Module ModulePublic
                                     stylpopisek = ""
                                     stylbunky = ""
                                     sehide = html_style_folder_hide
-                                    sehidebunky = html_density_hide
+                                    sehidebunky = html_shared_hide
 
                                     If uid_ALL = True Then
                                         For ii = 0 To UBound(POZNAMKY_CODE, 2)
@@ -373,14 +373,14 @@ Partial Module ModulePublic
                                                     popisek = "I/O"
                                                     sehide = html_v
                                                 End If
-                                                copysign = Split(POZNAMKY_CODE(2, ii), ";")
-                                                copychar = Split(POZNAMKY_CODE(3, ii), ";")
+                                                sloupce_znacky = Split(POZNAMKY_CODE(2, ii), ";")
+                                                sloupce_povinne = Split(POZNAMKY_CODE(3, ii), ";")
                                                 ' Field 5 = "Y" highlights the "$" shared marker
                                                 ' cell. Otherwise it is drawn greyed out.
                                                 If POZNAMKY_CODE(5, ii) = "Y" Then
-                                                    sehidebunky = html_density_show
+                                                    sehidebunky = html_shared_show
                                                 Else
-                                                    sehidebunky = html_density_hide
+                                                    sehidebunky = html_shared_hide
                                                 End If
                                                 Exit For
                                             End If
@@ -405,8 +405,8 @@ Partial Module ModulePublic
                                     ' The sign and flag lists are padded to the column count. A
                                     ' missing entry is Nothing, which compares equal to "" in the
                                     ' checks below, so such a column gets the neutral style.
-                                    ReDim Preserve copysign(UBound(sloupce))
-                                    ReDim Preserve copychar(UBound(sloupce))
+                                    ReDim Preserve sloupce_znacky(UBound(sloupce))
+                                    ReDim Preserve sloupce_povinne(UBound(sloupce))
                                     If barva = True Then
                                         stylpopisek = html_style_head_show
                                         stylbunky = html_style_folder_show
@@ -418,16 +418,16 @@ Partial Module ModulePublic
                                     ' vmVSECHNYTABULKY asks for unused tables too. G tables are
                                     ' still hidden unless graph data is switched on.
                                     If barva = True Or jen_povinna_all = True Then
-                                        copyleft = True
+                                        vypsattabulku = True
                                     Else
-                                        copyleft = False
+                                        vypsattabulku = False
                                     End If
                                     If show_graf_data_ALL = False And popisek = "G" Then
-                                        copyleft = False
+                                        vypsattabulku = False
                                     End If
                                     ' T mode writes every listed table. The data view writes only
                                     ' the table whose key equals vmTABLE.
-                                    If (copyleft = True) And ((totyp = "T") Or ((totyp = "D") And (splt(1) = table_exact_ALL))) Then
+                                    If (vypsattabulku = True) And ((totyp = "T") Or ((totyp = "D") And (splt(1) = table_exact_ALL))) Then
                                         html = html & "<TABLE WIDTH=""100%"">" & vbCrLf
                                         html = html & "<TR STYLE=""" & sehide & """><TD><B><BIG><BIG>" & splt(6) & "</BIG></BIG>&nbsp;&nbsp;" & splt(5) & "</B>"
                                         If pozn_ALL = True Then html = html & "<BR><B>[" & splt(1) & "]</B>"
@@ -455,17 +455,17 @@ Partial Module ModulePublic
                                                 dflt_barva = html_i
                                                 stylbunky = html_style_folder_show
                                                 If uid_ALL = True Then
-                                                    If copysign(ii) = "G" Then
+                                                    If sloupce_znacky(ii) = "G" Then
                                                         dflt_barva = html_g
-                                                    ElseIf copysign(ii) = "I" Then
+                                                    ElseIf sloupce_znacky(ii) = "I" Then
                                                         dflt_barva = html_i
-                                                    ElseIf copysign(ii) = "P" Then
+                                                    ElseIf sloupce_znacky(ii) = "P" Then
                                                         dflt_barva = html_io
-                                                    ElseIf copysign(ii) = "V" Then
+                                                    ElseIf sloupce_znacky(ii) = "V" Then
                                                         dflt_barva = html_p
-                                                    ElseIf copysign(ii) = "O" Then
+                                                    ElseIf sloupce_znacky(ii) = "O" Then
                                                         dflt_barva = html_o
-                                                    ElseIf copysign(ii) = "" Then
+                                                    ElseIf sloupce_znacky(ii) = "" Then
                                                         dflt_barva = html_style_folder_show
                                                     Else
                                                         dflt_barva = html_x
@@ -483,17 +483,17 @@ Partial Module ModulePublic
                                                 ' only build columns are shown under the filter.
                                                 If jens_all = False Or uid_ALL = False Then html = html & Format(ii, "00")
                                                 If jens_all = False And (show_column_name_ALL = True And uid_ALL = True) Then html = html & ":&nbsp;"
-                                                If show_column_name_ALL = True And uid_ALL = True Then html = html & copysign(ii)
+                                                If show_column_name_ALL = True And uid_ALL = True Then html = html & sloupce_znacky(ii)
                                                 html = html & "<TD WIDTH=""150"">" & sloupce(ii)
-                                                If ii <= UBound(dbcode) Then html = html & "<TD>" & dbcode(ii) Else html = html & "<TD>&nbsp;"
+                                                If ii <= UBound(sloupce_nazvy) Then html = html & "<TD>" & sloupce_nazvy(ii) Else html = html & "<TD>&nbsp;"
                                                 If cd_ALL = True Then
-                                                    html = html & "<TD WIDTH=""70"">" & sloupce_price(ii)
-                                                    If ii <= UBound(sloupce_price) Then
-                                                        If sloupce_price(ii) = "C" Then
+                                                    html = html & "<TD WIDTH=""70"">" & sloupce_typ(ii)
+                                                    If ii <= UBound(sloupce_typ) Then
+                                                        If sloupce_typ(ii) = "C" Then
                                                             html = html & " (text)"
-                                                        ElseIf sloupce_price(ii) = "N" Then
+                                                        ElseIf sloupce_typ(ii) = "N" Then
                                                             html = html & " (číslo)"
-                                                        ElseIf sloupce_price(ii) = "D" Then
+                                                        ElseIf sloupce_typ(ii) = "D" Then
                                                             html = html & " (datum)"
                                                         Else
                                                             html = html & "&nbsp;"
@@ -504,11 +504,11 @@ Partial Module ModulePublic
                                                 End If
                                                 If cx_ALL = True Then
                                                     html = html & "<TD WIDTH=""50"">"
-                                                    If copychar(ii) = "Y" Then
+                                                    If sloupce_povinne(ii) = "Y" Then
                                                         html = html & "Ano"
-                                                    ElseIf copychar(ii) = "N" Then
+                                                    ElseIf sloupce_povinne(ii) = "N" Then
                                                         html = html & "Ne"
-                                                    ElseIf copychar(ii) = "P" Then
+                                                    ElseIf sloupce_povinne(ii) = "P" Then
                                                         html = html & "Podmíněně"
                                                     Else
                                                         html = html & "&nbsp;"
@@ -516,10 +516,10 @@ Partial Module ModulePublic
                                                 End If
                                                 If ck_ALL = True Then
                                                     html = html & "<TD WIDTH=""50"">"
-                                                    If ii <= UBound(sloupce_reference) Then
-                                                        If sloupce_reference(ii) = "Y" Then
+                                                    If ii <= UBound(sloupce_klic) Then
+                                                        If sloupce_klic(ii) = "Y" Then
                                                             html = html & "Ano"
-                                                        ElseIf sloupce_reference(ii) = "N" Then
+                                                        ElseIf sloupce_klic(ii) = "N" Then
                                                             html = html & "Ne"
                                                         Else
                                                             html = html & "&nbsp;"
@@ -530,15 +530,15 @@ Partial Module ModulePublic
                                                 End If
                                                 If cr_ALL = True Then
                                                     html = html & "<TD WIDTH=""120"">"
-                                                    copyhidinfo = "&nbsp;"
-                                                    If ii <= UBound(sloupce_cpovinne) Then
-                                                        If sloupce_cpovinne(ii) <> "" Then
-                                                            copyhidinfo = "chybějící nebo chybná definice relace [? " & sloupce_cpovinne(ii) & " ?]"
+                                                    textreference = "&nbsp;"
+                                                    If ii <= UBound(sloupce_reference) Then
+                                                        If sloupce_reference(ii) <> "" Then
+                                                            textreference = "chybějící nebo chybná definice relace [? " & sloupce_reference(ii) & " ?]"
                                                             ' A reference has the form "KEY:N". N is a
                                                             ' zero-based index into the referenced table's
                                                             ' column list. Example: "ADR:2" with FILEDEF columns
                                                             ' "A;B;C" prints "<display name>.C".
-                                                            Dim subsplit As Object = Split(sloupce_cpovinne(ii), ":")
+                                                            Dim subsplit As Object = Split(sloupce_reference(ii), ":")
                                                             ReDim Preserve subsplit(1)
                                                             ' There is no Exit For, so the last FILEDEF record
                                                             ' with this key wins. A non-numeric N or an unknown
@@ -547,36 +547,36 @@ Partial Module ModulePublic
                                                             For iii = 0 To UBound(FILEDEF, 2)
                                                                 If FILEDEF(0, iii) = subsplit(0) And IsNumeric(subsplit(1)) Then
                                                                     Dim subsplit2 As Object = Split(FILEDEF(2, iii), ";")
-                                                                    copyhidinfo = FILEDEF(1, iii) & "." & subsplit2(subsplit(1))
+                                                                    textreference = FILEDEF(1, iii) & "." & subsplit2(subsplit(1))
                                                                 End If
                                                             Next
                                                         End If
                                                     End If
-                                                    html = html & copyhidinfo
+                                                    html = html & textreference
                                                 End If
                                                 If cc_ALL = True Then
                                                     html = html & "<TD WIDTH=""80"">"
-                                                    copycolumnname = "&nbsp;"
+                                                    textciselniku = "&nbsp;"
                                                     If ii <= UBound(sloupce_ckey) Then
                                                         If sloupce_ckey(ii) <> "" Then
-                                                            copycolumnname = "chybějící nebo chybná definice číselníku [? " & sloupce_ckey(ii) & " ?]"
+                                                            textciselniku = "chybějící nebo chybná definice číselníku [? " & sloupce_ckey(ii) & " ?]"
                                                             ' The first CODEDEF record with this key wins. If
                                                             ' there is none, the error text stays.
                                                             For iii = 0 To UBound(CODEDEF, 2)
                                                                 If CODEDEF(0, iii) = sloupce_ckey(ii) Then
-                                                                    copycolumnname = CODEDEF(1, iii)
+                                                                    textciselniku = CODEDEF(1, iii)
                                                                     Exit For
                                                                 End If
                                                             Next
                                                         End If
                                                     End If
-                                                    html = html & copycolumnname
+                                                    html = html & textciselniku
                                                 End If
                                                 If cp_ALL = True Then
                                                     html = html & "<TD WIDTH=""100"">"
-                                                    If ii <= UBound(sloupce_database) Then
-                                                        If sloupce_database(ii) <> "" Then
-                                                            html = html & sloupce_database(ii)
+                                                    If ii <= UBound(sloupce_poznamka) Then
+                                                        If sloupce_poznamka(ii) <> "" Then
+                                                            html = html & sloupce_poznamka(ii)
                                                         Else
                                                             html = html & "&nbsp;"
                                                         End If
@@ -593,8 +593,8 @@ Partial Module ModulePublic
                                                 sloupce_info(ii) = "<TH style=""" & dflt_barva & """ VALIGN=TOP>" & sloupce(ii) & "<BR>"
                                                 If jens_all = False Then sloupce_info(ii) = sloupce_info(ii) & Format(ii, "00")
                                                 If jens_all = False And show_column_name_ALL = True Then sloupce_info(ii) = sloupce_info(ii) & ":&nbsp;"
-                                                If show_column_name_ALL = True Then sloupce_info(ii) = sloupce_info(ii) & copysign(ii)
-                                                sloupce_info(ii) = sloupce_info(ii) & "<BR><SMALL>" & dbcode(ii) & "</SMALL>"
+                                                If show_column_name_ALL = True Then sloupce_info(ii) = sloupce_info(ii) & sloupce_znacky(ii)
+                                                sloupce_info(ii) = sloupce_info(ii) & "<BR><SMALL>" & sloupce_nazvy(ii) & "</SMALL>"
                                             End If
 
                                         Next
@@ -725,7 +725,7 @@ Partial Module ModulePublic
                                             Next
                                         End If
                                         html = html & "<P>" & vbCrLf
-                                    ElseIf (copyleft = True) And ((totyp = "S") Or ((totyp = "D") And (table_exact_ALL = ""))) Then
+                                    ElseIf (vypsattabulku = True) And ((totyp = "S") Or ((totyp = "D") And (table_exact_ALL = ""))) Then
                                         ii_page = ii_page + 1
                                         ' A new grid row starts before cards 1, pocet_ALL+1,
                                         ' 2*pocet_ALL+1 and so on. With vmPOCETSLOUPCU = 3 that is
@@ -762,7 +762,7 @@ Partial Module ModulePublic
                                     ' One list item is added per listed table, and only on a full
                                     ' rebuild. The Tag holds the table key (field 1), which
                                     ' the data view compares with vmTABLE.
-                                    If copyleft = True And vmLISTOVANIDATY = False Then
+                                    If vypsattabulku = True And vmLISTOVANIDATY = False Then
                                         Dim polozka As New ListViewItem
                                         polozka.Text = splt(6) & vbCrLf & splt(5) & Space(100)
                                         polozka.Tag = splt(1)
@@ -920,7 +920,7 @@ Partial Module ModulePublic
                 End If
                 ' Legenda indikátoru "Shared file" - možnost sdílení datové tabulky více úlohami
                 If uid_ALL = True And (totyp = "T" Or totyp = "S" Or totyp = "D") Then
-                    html = html & "<BR>Indikace možnosti sdílení tabulky více úlohami prostřednictvím sdílené složky v aktuálním sestavení """ & uimode & """: <SPAN STYLE=""" & html_density_show & """>&nbsp;ano ($)&nbsp;</SPAN><SPAN STYLE=""" & html_density_hide & """>&nbsp;ne ($)&nbsp;</SPAN>"
+                    html = html & "<BR>Indikace možnosti sdílení tabulky více úlohami prostřednictvím sdílené složky v aktuálním sestavení """ & uimode & """: <SPAN STYLE=""" & html_shared_show & """>&nbsp;ano ($)&nbsp;</SPAN><SPAN STYLE=""" & html_shared_hide & """>&nbsp;ne ($)&nbsp;</SPAN>"
                 End If
                 If ts_ALL = True And totyp = "S" Then html = html & "<BR>Údaj pod čarou obsahuje seznam sestavení, v nichž je tabulka využívána. "
                 If ts_ALL = True Then html = html & "<BR>Příznak ""($)"" ve výpisu sestavení indikuje pro dané sestavení možnost sdílení dat více úlohami prostřednictvím sdílené složky."
