@@ -21,7 +21,7 @@ Partial Module ModulePublic
         Dim soubslozka As String
         Dim okopirovano As Integer = 0
         Dim sdilenych As Integer = 0
-        Dim opozragovano As Integer = 0
+        Dim existujicich As Integer = 0
         ' Only top-level files are counted. A folder that holds only subfolders is deleted without
         ' asking.
         If Directory.GetFiles(slozkasdileneho).Length > 0 Then
@@ -56,13 +56,13 @@ Partial Module ModulePublic
                         Else
                             ' The shared folder is also visited, and there soubslozka equals soub.
                             ' Only files in other task folders are counted as already present.
-                            If soubslozka <> soub Then opozragovano += 1
+                            If soubslozka <> soub Then existujicich += 1
                         End If
                     Next
                 Next
                 FrmMsgBox.zprava(FrmMain.Text,
                                  "Soubory ze sdílené složky (" & sdilenych & " sdílených souborů) byly doplněny do jednotlivých úloh (vytvořeno " & okopirovano & " souborů)." & vbNewLine &
-                                 "Již existující soubory ve složkách úloh nebyly přepsány (" & opozragovano & " existujících souborů).",
+                                 "Již existující soubory ve složkách úloh nebyly přepsány (" & existujicich & " existujících souborů).",
                                  0, 0, "INFORMATION", "", "", "")
             End If
         End If
@@ -84,7 +84,7 @@ Partial Module ModulePublic
     End Sub
 
     Public Sub sdilenaSlozkaOptimalizovat(slozkauloh As String)
-        Dim jesh
+        Dim j
         Dim slozkasdileneho = Path.Combine(slozkauloh, fslozkashared)
         Dim soub As String
         Dim slozka As String
@@ -104,7 +104,7 @@ Partial Module ModulePublic
                                    "u nichž se shoduje název, velikost a datum poslední změny souboru.",
                                    0, 1, "EXCLAMATION", "", "", "")
         If odpoved = "CANCEL" Then Exit Sub
-        Dim pozragovano As Integer = 0
+        Dim odstranenych As Integer = 0
         Dim okopirovano As Integer
         Dim nepresunutych As Integer = 0
         okopirovano = 0
@@ -115,9 +115,9 @@ Partial Module ModulePublic
         For coll = 0 To UBound(ulohacopycompare, 2)
             If ulohacopycompare(7, coll) = "Y" Then
                 soubor = ""
-                For jesh = 0 To UBound(ulohasoubory, 2)
-                    If ulohasoubory(1, jesh) = ulohacopycompare(2, coll) Then
-                        soubor = Path.Combine(slozkasdileneho, ulohasoubory(2, jesh))
+                For j = 0 To UBound(ulohasoubory, 2)
+                    If ulohasoubory(1, j) = ulohacopycompare(2, coll) Then
+                        soubor = Path.Combine(slozkasdileneho, ulohasoubory(2, j))
                         Exit For
                     End If
                 Next
@@ -131,7 +131,7 @@ Partial Module ModulePublic
                                     ' folder and as a file removed from task data.
                                     File.Move(soubslozka, soubor)
                                     okopirovano += 1
-                                    pozragovano += 1
+                                    odstranenych += 1
                                 Catch ex As Exception
                                     ' If the move fails, the next task folder that holds a copy is
                                     ' tried.
@@ -169,7 +169,7 @@ Partial Module ModulePublic
                             If vobjs.Length = vobj.Length And vobjs.LastWriteTime <= vobj.LastWriteTime.AddSeconds(2) And vobjs.LastWriteTime >= vobj.LastWriteTime.AddSeconds(-2) Then
                                 Try
                                     File.Delete(soubslozka)
-                                    pozragovano += 1
+                                    odstranenych += 1
                                     uspora += CDbl(vobjs.Length)
                                 Catch ex As Exception
                                     nepresunutych += 1
@@ -184,7 +184,7 @@ Partial Module ModulePublic
         FrmMsgBox.zprava(FrmMain.Text,
                          "Optimalizace složky úloh byla dokončena." & vbNewLine &
                          "Do sdílené složky bylo doplněno " & okopirovano & " souborů." & vbNewLine &
-                         "Z dat úloh bylo odstraněno celkem " & pozragovano & " souborů (" & nepresunutych & " souborů se nepodařilo odstranit)." & vbNewLine &
+                         "Z dat úloh bylo odstraněno celkem " & odstranenych & " souborů (" & nepresunutych & " souborů se nepodařilo odstranit)." & vbNewLine &
                          "Dosažená úspora místa je " & ClassProgress.formatovatVelikost(uspora) & ".",
                          0, 0, "OK", "", "", "")
 
@@ -200,9 +200,9 @@ Partial Module ModulePublic
         Dim sourcefold As String
         Dim targetfold As String
         Dim soubor As String
-        Dim sobsahuje As Integer
+        Dim zkopirovano As Integer
         Dim errcopy As Integer
-        Dim finished As Integer
+        Dim nezkopirovano As Integer
         Dim start As String = ""
         ' The two leading blank lines let the message be appended after other text.
         If zpravaodsadit Then start = vbNewLine & vbNewLine
@@ -218,8 +218,8 @@ Partial Module ModulePublic
         Else
             targetfold = Path.Combine(cestacil, fslozkashared)
         End If
-        sobsahuje = 0
-        finished = 0
+        zkopirovano = 0
+        nezkopirovano = 0
         errcopy = 0
         ' The result is "" when source and target are the same folder (ignoring case) or when the
         ' source has no shared folder.
@@ -234,30 +234,30 @@ Partial Module ModulePublic
             End If
             For Each soubor In Directory.GetFiles(sourcefold)
                 z = Path.Combine(targetfold, Path.GetFileName(soubor))
-                ' Existing target files are never overwritten. They are counted in finished, and
+                ' Existing target files are never overwritten. They are counted in nezkopirovano, and
                 ' copy errors do not stop the loop.
                 If Not File.Exists(z) Then
                     Try
                         File.Copy(soubor, z)
-                        sobsahuje += 1
+                        zkopirovano += 1
                     Catch ex As Exception
                         errcopy += 1
                     End Try
                 Else
-                    finished += 1
+                    nezkopirovano += 1
                 End If
             Next
             If ciljeuloha = True Then
                 vystup = start & "Do dat úlohy byla doplněna data ze složky sdílených dat """ & fslozkashared & """." & vbNewLine &
-                                       sobsahuje & " souborů zkopírováno (soubory doplněné do dat úlohy)" & vbNewLine &
-                                       finished & " souborů nezkopírováno (soubory se stejným názvem již v úloze existují)" & vbNewLine &
+                                       zkopirovano & " souborů zkopírováno (soubory doplněné do dat úlohy)" & vbNewLine &
+                                       nezkopirovano & " souborů nezkopírováno (soubory se stejným názvem již v úloze existují)" & vbNewLine &
                                        errcopy & " chyb kopírování souborů"
             Else
                 vystup = start & "Upozornění:" & vbNewLine &
                                     "Původní umístění úlohy obsahuje složku sdílených dat """ & fslozkashared & """." & vbNewLine &
                                     "Sdílená data byla přenesena do cílové složky úloh:" & vbNewLine &
-                                    sobsahuje & " souborů zkopírováno (nové sdílené soubory v cílové složce)" & vbNewLine &
-                                    finished & " souborů nezkopírováno (sdílené soubory se stejným názvem již existují)" & vbNewLine &
+                                    zkopirovano & " souborů zkopírováno (nové sdílené soubory v cílové složce)" & vbNewLine &
+                                    nezkopirovano & " souborů nezkopírováno (sdílené soubory se stejným názvem již existují)" & vbNewLine &
                                     errcopy & " chyb kopírování souborů"
             End If
         Else
@@ -280,7 +280,7 @@ Partial Module ModulePublic
         Dim i
         Dim mez() As Object = Split(kod, "/")
         Dim lastsave
-        Dim ffound
+        Dim vuzlu
         Dim typmez
         Dim puvmez
         ' The code writes only when the file exists and kod yields exactly four numeric parts.
@@ -292,16 +292,16 @@ Partial Module ModulePublic
                 ' The file is read and written with the same system default encoding, so its bytes
                 ' are written back unchanged.
                 Dim lines() As String = File.ReadAllLines(soubor, System.Text.Encoding.Default)
-                ffound = False
+                vuzlu = False
                 For i = 0 To UBound(lines)
                     ' Only key lines between "node {" and "} // node" are changed. Every such
                     ' block receives the same four values.
                     If Mid(Trim(lines(i)), 1, 6) = "node {" Then
-                        ffound = True
+                        vuzlu = True
                     ElseIf Mid(Trim(lines(i)), 1, 9) = "} // node" Then
-                        ffound = False
+                        vuzlu = False
                     End If
-                    If ffound = True Then
+                    If vuzlu = True Then
                         typmez = Mid(Trim(lines(i)), 1, 6)
                         ' This keeps the line's original indentation plus the 6-character key,
                         ' then appends the new value. For example, "   x_min 10" has the key at
@@ -331,7 +331,7 @@ Partial Module ModulePublic
         Dim i
         If File.Exists(soubor) Then
             Dim lines() As String = File.ReadAllLines(soubor, System.Text.Encoding.Default)
-            Dim ffound As Boolean = False
+            Dim vuzlu As Boolean = False
             Dim typmez As String
             Dim hodnota As String
             Dim minx As Double
@@ -341,11 +341,11 @@ Partial Module ModulePublic
             Dim fminx, fminy, fmaxx, fmaxy As Boolean
             For i = 0 To UBound(lines)
                 If Mid(Trim(lines(i)), 1, 6) = "node {" Then
-                    ffound = True
+                    vuzlu = True
                 ElseIf Mid(Trim(lines(i)), 1, 9) = "} // node" Then
-                    ffound = False
+                    vuzlu = False
                 End If
-                If ffound = True Then
+                If vuzlu = True Then
                     typmez = Mid(Trim(lines(i)), 1, 6)
                     If typmez = "x_min " Or typmez = "y_min " Or typmez = "x_max " Or typmez = "y_max " Then
                         hodnota = Trim(Replace(lines(i), typmez, ""))
