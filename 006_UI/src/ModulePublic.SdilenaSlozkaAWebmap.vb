@@ -279,7 +279,6 @@ Partial Module ModulePublic
         kod = Replace(kod, "Y: ", "")
         Dim i
         Dim mez() As Object = Split(kod, "/")
-        Dim lastsave
         Dim vuzlu
         Dim typmez
         Dim puvmez
@@ -287,7 +286,6 @@ Partial Module ModulePublic
         ' Otherwise the file is left untouched.
         If File.Exists(soubor) AndAlso UBound(mez) = 3 Then
             If IsNumeric(mez(0)) AndAlso IsNumeric(mez(1)) AndAlso IsNumeric(mez(2)) AndAlso IsNumeric(mez(3)) Then
-                lastsave = -1
                 Dim pos As Date = File.GetLastWriteTime(soubor)
                 ' The file is read and written with the same system default encoding, so its bytes
                 ' are written back unchanged.
