@@ -82,7 +82,7 @@ Partial Module ModulePublic
     End Sub
 
     Public Sub ulozisteAdd()
-        Dim i0, i1, dirres, dirold, dirnew
+        Dim i0, dirres, dirnew
         Dim itm As ListViewItem
 
         Do
@@ -129,8 +129,7 @@ Partial Module ModulePublic
     End Sub
 
     Public Sub ulozisteDel()
-        Dim fstatus, fzaloha, dirold
-        Dim i0, i1, dirres, dirnew, dirdata, itm
+        Dim dirres, dirnew
 
         If FrmMain.LstUloziste.SelectedItems.Count = 0 Then Exit Sub
         If FrmMain.LstUloziste.SelectedItems.Count < 1 Then
@@ -196,7 +195,7 @@ Partial Module ModulePublic
     End Sub
 
     Public Sub ulozisteSel(uloziste)
-        Dim i0, i1
+        Dim i0
 
         FrmMain.LstUloziste.SelectedItems.Clear()
 
