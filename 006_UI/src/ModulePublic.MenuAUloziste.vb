@@ -129,7 +129,7 @@ Partial Module ModulePublic
     End Sub
 
     Public Sub ulozisteDel()
-        Dim dirres, dirnew
+        Dim dirres, dirdel
 
         If FrmMain.LstUloziste.SelectedItems.Count = 0 Then Exit Sub
         If FrmMain.LstUloziste.SelectedItems.Count < 1 Then
@@ -148,13 +148,13 @@ Partial Module ModulePublic
         'Výmaz složky ze seznamu
         '-----------------------
         dirres = FrmMain.LstUloziste.SelectedItems(0).Index
-        dirnew = FrmMain.LstUloziste.SelectedItems(0).Text
+        dirdel = FrmMain.LstUloziste.SelectedItems(0).Text
         ' The item leaves the list before any disk check, so the disk outcome does not affect the
         ' removal.
         FrmMain.LstUloziste.Items.RemoveAt(dirres)
 
-        If Not IO.Directory.Exists(dirnew) Then
-            FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
+        If Not IO.Directory.Exists(dirdel) Then
+            FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirdel & """" & vbCrLf &
                              "byla odstraněna ze seznamu složek úloh.", False, False, "OK", "", "", "")
             setUlozit()
             Exit Sub
@@ -162,27 +162,27 @@ Partial Module ModulePublic
 
         ' UBound of an empty array is -1, so this is true only when the folder has no subfolders
         ' and no files.
-        If UBound(IO.Directory.GetDirectories(dirnew)) < 0 And UBound(IO.Directory.GetFiles(dirnew)) < 0 Then
-            dirres = FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
+        If UBound(IO.Directory.GetDirectories(dirdel)) < 0 And UBound(IO.Directory.GetFiles(dirdel)) < 0 Then
+            dirres = FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirdel & """" & vbCrLf &
                         "byla odstraněna ze seznamu složek úloh." & vbCrLf & vbCrLf &
                         "Složka neobsahuje žádné úlohy ani soubory." & vbCrLf &
                         "Chcete tuto složku odstranit také z disku?", True, False, "QUESTION", "", "", "")
             If dirres = "YES" Then
                 ' A non-recursive delete removes only an empty folder.
                 Try
-                    IO.Directory.Delete(dirnew, False)
+                    IO.Directory.Delete(dirdel, False)
                 Catch
                 End Try
-                If Not IO.Directory.Exists(dirnew) Then
-                    FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
+                If Not IO.Directory.Exists(dirdel) Then
+                    FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirdel & """" & vbCrLf &
                                      "byla z disku odstaněna.", False, False, "OK", "", "", "")
                 Else
-                    FrmMsgBox.zprava(FrmMain.Text, "Složku """ & dirnew & """" & vbCrLf &
+                    FrmMsgBox.zprava(FrmMain.Text, "Složku """ & dirdel & """" & vbCrLf &
                                      "se nepodařilo z disku odstranit.", False, False, "CRITICAL", "", "", "")
                 End If
             End If
         Else
-            FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirnew & """" & vbCrLf &
+            FrmMsgBox.zprava(FrmMain.Text, "Složka """ & dirdel & """" & vbCrLf &
                 "stále obsahuje úlohy nebo soubory." & vbCrLf & vbCrLf &
                 "Složka byla odstraněna ze seznamu složek úloh," & vbCrLf &
                 "data na disku byla zachována.", False, False, "OK", "", "", "")
