@@ -125,7 +125,7 @@ Partial Module ModulePublic
         On Error GoTo 0
         Dim podularsel = ulSelText & "\" & varSelText
         Dim podulanoveulsel = noveulsel & "\" & novevarsel
-        Dim sdiarsel, sdildue
+        Dim zpravasdileni, odpoved
         ' The same storage and name would move the folder onto itself.
         If podularsel = podulanoveulsel Then
             DLLTOOLS.FrmMsgBox.zprava(FrmMain.Text, "Úlohu """ & varSelText & """ nelze přejmenovat/přesunout!" & vbCrLf & "Nový a starý název/umístění úlohy jsou shodné.", , , "EXCLAMATION")
@@ -165,13 +165,13 @@ Partial Module ModulePublic
             DLLTOOLS.ClassProgress.zpracProgress("1/1", 70, "kopírování sdílených dat", FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, , starttime, FrmMain.Text)
             ' Shared data is copied only when the target storage differs. The returned text is
             ' appended to the result message.
-            sdiarsel = sdilenaSlozkaKopirovat(ulSelText, noveulsel, False, True)
+            zpravasdileni = sdilenaSlozkaKopirovat(ulSelText, noveulsel, False, True)
             If duplikovat Then
-                sdildue = DLLTOOLS.FrmMsgBox.zprava(FrmMain.Text, "Úloha """ & varSelText & """ byla duplikována." & vbCrLf & "Název duplikátu úlohy je """ & novevarsel & """" & vbCrLf & "(složka úloh """ & noveulsel & """)." & sdiarsel & vbCrLf & vbCrLf & "Chcete přejít do cílové složky úloh?", True)
+                odpoved = DLLTOOLS.FrmMsgBox.zprava(FrmMain.Text, "Úloha """ & varSelText & """ byla duplikována." & vbCrLf & "Název duplikátu úlohy je """ & novevarsel & """" & vbCrLf & "(složka úloh """ & noveulsel & """)." & zpravasdileni & vbCrLf & vbCrLf & "Chcete přejít do cílové složky úloh?", True)
             Else
-                sdildue = DLLTOOLS.FrmMsgBox.zprava(FrmMain.Text, "Úloha """ & varSelText & """ byla přesunuta." & vbCrLf & "Nový název úlohy je """ & novevarsel & """" & vbCrLf & "(složka úloh """ & noveulsel & """)." & sdiarsel & vbCrLf & vbCrLf & "Chcete přejít do cílové složky úloh?", True)
+                odpoved = DLLTOOLS.FrmMsgBox.zprava(FrmMain.Text, "Úloha """ & varSelText & """ byla přesunuta." & vbCrLf & "Nový název úlohy je """ & novevarsel & """" & vbCrLf & "(složka úloh """ & noveulsel & """)." & zpravasdileni & vbCrLf & vbCrLf & "Chcete přejít do cílové složky úloh?", True)
             End If
-            If sdildue = "YES" Then
+            If odpoved = "YES" Then
                 ulozisteSel(noveulsel)
                 ulohyRefresh(novevarsel)
             Else
