@@ -615,29 +615,29 @@ dalsisoubor:
                     ' checking.
                     If ulohacopycompare(1, i) = uimode And ulohacopycompare(8, i) <> "Y" And ulohacopycompare(2, i) = ulohasoubory(1, ulohasoubory_i) And InStr(ulohacopycompare(3, i), "G") = 0 Then
                         'načtení atributu souboru
-                        Dim sourceblock As Object = adrfiletarget & "\" & ulohasoubory(2, ulohasoubory_i)
+                        Dim soubortabulky As Object = adrfiletarget & "\" & ulohasoubory(2, ulohasoubory_i)
 
-                        If File.Exists(sourceblock) Then
+                        If File.Exists(soubortabulky) Then
 
                             'načtení soubor obsah.txt obsahu / hlavičky / popisků obsahu
-                            Dim ss3 As Object = Split(ClassIO.nacistHlavicku(sourceblock), odd)
-                            Dim ss4 As Object = Split(ulohasoubory(3, ulohasoubory_i), ";")
-                            Dim ss2 As Object = Split(ulohacopycompare(3, i), ";")
+                            Dim sloupcesouboru As Object = Split(ClassIO.nacistHlavicku(soubortabulky), odd)
+                            Dim sloupcemodelu As Object = Split(ulohasoubory(3, ulohasoubory_i), ";")
+                            Dim znackysloupcu As Object = Split(ulohacopycompare(3, i), ";")
                             Dim ok As Object = True
                             'do obsahu tabulky doplnění sloupců z vzoru podle zadaných podmínek
-                            For jjsloupec = 0 To UBound(ss2)
-                                If ss2(jjsloupec) <> "X" Then
-                                    Dim odstraneni As Object = False
-                                    For jjtab = 0 To UBound(ss3)
+                            For jjsloupec = 0 To UBound(znackysloupcu)
+                                If znackysloupcu(jjsloupec) <> "X" Then
+                                    Dim nalezen As Object = False
+                                    For jjtab = 0 To UBound(sloupcesouboru)
                                         ' Column names are compared exactly, case included, with
                                         ' the file header read using the separator odd.
-                                        If ss3(jjtab) = ss4(jjsloupec) Then
-                                            odstraneni = True
+                                        If sloupcesouboru(jjtab) = sloupcemodelu(jjsloupec) Then
+                                            nalezen = True
                                             Exit For
                                         End If
                                     Next
-                                    If odstraneni = False Then
-                                        log(adrfiletarget & "\" & fsouborlog, True, False, "! upozornění: tabulka: " & ulohasoubory(1, ulohasoubory_i) & ", chybějící sloupec k doplnění: " & ss4(jjsloupec) & " !")
+                                    If nalezen = False Then
+                                        log(adrfiletarget & "\" & fsouborlog, True, False, "! upozornění: tabulka: " & ulohasoubory(1, ulohasoubory_i) & ", chybějící sloupec k doplnění: " & sloupcemodelu(jjsloupec) & " !")
                                         ok = False
                                         chyb = chyb + 1
                                         varovani = True
@@ -646,18 +646,18 @@ dalsisoubor:
                             Next
 
                             'z obsahu tabulky odebrání sloupců podle zadaných podmínek
-                            For jjtab = 0 To UBound(ss3)
+                            For jjtab = 0 To UBound(sloupcesouboru)
                                 ' Every file column not in the model header counts as an error and
                                 ' is logged for removal.
-                                Dim odstraneni As Object = False
-                                For jjsloupec = 0 To UBound(ss4)
-                                    If ss3(jjtab) = ss4(jjsloupec) Then
-                                        odstraneni = True
+                                Dim nalezen As Object = False
+                                For jjsloupec = 0 To UBound(sloupcemodelu)
+                                    If sloupcesouboru(jjtab) = sloupcemodelu(jjsloupec) Then
+                                        nalezen = True
                                         Exit For
                                     End If
                                 Next
-                                If odstraneni = False Then
-                                    log(adrfiletarget & "\" & fsouborlog, True, False, "! upozornění: tabulka: " & ulohasoubory(1, ulohasoubory_i) & ", nedefinovaný sloupec k odstranění: " & ss3(jjtab) & " !")
+                                If nalezen = False Then
+                                    log(adrfiletarget & "\" & fsouborlog, True, False, "! upozornění: tabulka: " & ulohasoubory(1, ulohasoubory_i) & ", nedefinovaný sloupec k odstranění: " & sloupcesouboru(jjtab) & " !")
                                     ok = False
                                     chyb = chyb + 1
                                     varovani = True
@@ -671,8 +671,8 @@ dalsisoubor:
                             Dim odstchar As Object = ""
                             'aktualizace obsahu tabulky
                             If (typ = "COPY" Or typ = "EXPUPD") And InStr(ulohacopycompare(3, i), "O") > 0 Then
-                                For jjodst = 0 To UBound(ss2)
-                                    If ss2(jjodst) = "O" Or ss2(jjodst) = "X" Then
+                                For jjodst = 0 To UBound(znackysloupcu)
+                                    If znackysloupcu(jjodst) = "O" Or znackysloupcu(jjodst) = "X" Then
                                         If odstchar = "" Then
                                             odstchar = CStr(jjodst)
                                         Else
@@ -689,10 +689,10 @@ dalsisoubor:
                                 'progress bar
                                 ClassProgress.zpracProgress("1/1", timepp, "kontrola tabulky " & ulohasoubory(1, ulohasoubory_i), FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, volanifunkce)
 
-                                Dim s11 As Object = ClassIO.nacistSouborF(sourceblock, ulohasoubory(3, ulohasoubory_i), "", odd, -1, "", odstchar, FrmMain.LblUkN)
+                                Dim datatabulky As Object = ClassIO.nacistSouborF(soubortabulky, ulohasoubory(3, ulohasoubory_i), "", odd, -1, "", odstchar, FrmMain.LblUkN)
                                 ' An empty first dimension marks a read failure; it is only logged
                                 ' as a warning.
-                                If UBound(s11, 1) = -1 Then
+                                If UBound(datatabulky, 1) = -1 Then
                                     log(adrfiletarget & "\" & fsouborlog, True, False, "! chyba při pokusu o načtení tabulky " & ulohasoubory(1, ulohasoubory_i) & " (soubor " & ulohasoubory(2, ulohasoubory_i) & "), obsah tabulky nebylo možné opravit !")
                                     varovani = True
                                 End If
@@ -701,7 +701,7 @@ dalsisoubor:
                                 ClassProgress.zpracProgress("1/1", timepp, "zápis změn do tabulky " & ulohasoubory(1, ulohasoubory_i), FrmMain.ProgressUk, FrmMain.LblUk, FrmMain.LblUkT, "", starttime, volanifunkce)
 
                                 ' zapsatSoubor returns -1 when the write fails.
-                                If ClassIO.zapsatSoubor(s11, sourceblock, False, odd, "ALL", ulohasoubory(3, ulohasoubory_i), ulohasoubory(4, ulohasoubory_i), FrmMain.LblUkN) = -1 Then
+                                If ClassIO.zapsatSoubor(datatabulky, soubortabulky, False, odd, "ALL", ulohasoubory(3, ulohasoubory_i), ulohasoubory(4, ulohasoubory_i), FrmMain.LblUkN) = -1 Then
                                     log(adrfiletarget & "\" & fsouborlog, True, False, "! chyba při pokusu o uložení tabulky " & ulohasoubory(1, ulohasoubory_i) & " (soubor " & ulohasoubory(2, ulohasoubory_i) & "), opravy tabulky nebylo možné uložit !")
                                     varovani = True
                                 End If
@@ -730,7 +730,7 @@ dalsisoubor:
                             ' single problems and chybkontroly affected tables; both appear in the
                             ' closing log line.
                             If typ = "COPY" Or typ = "SESTAV" Or typ = "STD" Then
-                                ClassIO.zapsatHlavicku(sourceblock, odd, ulohasoubory(3, ulohasoubory_i))
+                                ClassIO.zapsatHlavicku(soubortabulky, odd, ulohasoubory(3, ulohasoubory_i))
                                 log(adrfiletarget & "\" & fsouborlog, True, False, "! upozornění: doplnění chybějící tabulky - tabulka " & ulohasoubory(1, ulohasoubory_i) & " (soubor " & ulohasoubory(2, ulohasoubory_i) & ") !")
                                 chyb = chyb + 1
                                 chybkontroly = chybkontroly + 1
