@@ -19,8 +19,8 @@ Partial Module ModulePublic
         Dim i
         Dim ulohaX
         Dim line
-        Dim ulohaoznaceni, ulohatyp
-        Dim ulohapopis As ListViewItem
+        Dim ulohadatum, ulohatyp
+        Dim ulohapolozka As ListViewItem
 
         If FrmMain.LstUloziste.SelectedItems.Count > 0 Then
             If IO.Directory.Exists(FrmMain.LstUloziste.SelectedItems(0).Text) Then
@@ -31,12 +31,12 @@ Partial Module ModulePublic
                 For i = 0 To UBound(adresare)
                     ulohaX = Dir(adresare(i), FileAttribute.Directory)
                     If File.Exists(adresare(i) & "\" & fsouborinfo) Then
-                        ulohapopis = New ListViewItem
-                        ulohapopis = FrmMain.LstVarianta.Items.Add(ulohaX)
-                        ulohapopis.ForeColor = Color.Black
-                        ulohapopis.Tag = ""
+                        ulohapolozka = New ListViewItem
+                        ulohapolozka = FrmMain.LstVarianta.Items.Add(ulohaX)
+                        ulohapolozka.ForeColor = Color.Black
+                        ulohapolozka.Tag = ""
 
-                        ulohaoznaceni = "----"
+                        ulohadatum = "----"
                         ulohatyp = "----"
                         ' File number 1 is opened shared and read-only, so files held open
                         ' elsewhere with read sharing do not block reading.
@@ -48,32 +48,32 @@ Partial Module ModulePublic
                             ' build name in Tag. An empty Tag means the build matches.
                             If line(0) = "SESTAVENI" Then
                                 If line(1) <> uimode Then
-                                    ulohapopis.ForeColor = Color.Gray
-                                    ulohapopis.Tag = line(1)
+                                    ulohapolozka.ForeColor = Color.Gray
+                                    ulohapolozka.Tag = line(1)
                                 End If
                                 ulohatyp = line(1)
                             End If
 
-                            If line(0) = "DATUM" Then ulohaoznaceni = line(1)
+                            If line(0) = "DATUM" Then ulohadatum = line(1)
 
                         Loop
                         FileClose(1) 'fsouborinfo
 
-                        ulohapopis.ToolTipText = "Úloha: " & ulohapopis.Text & vbNewLine & "Typ úlohy/sestavení: " & ulohatyp & vbNewLine & "Datum řešení: " & ulohaoznaceni
+                        ulohapolozka.ToolTipText = "Úloha: " & ulohapolozka.Text & vbNewLine & "Typ úlohy/sestavení: " & ulohatyp & vbNewLine & "Datum řešení: " & ulohadatum
 
                     End If
                 Next i
                 FrmMain.LstVarianta.Enabled = True
 
-                Dim dir_uloha
-                dir_uloha = Path.Combine(FrmMain.LstUloziste.SelectedItems(0).Text, fslozkashared)
-                If IO.Directory.Exists(dir_uloha) Then
+                Dim dir_sdilena
+                dir_sdilena = Path.Combine(FrmMain.LstUloziste.SelectedItems(0).Text, fslozkashared)
+                If IO.Directory.Exists(dir_sdilena) Then
 
                     ' Image 2 means shared files exist, image 1 means the shared folder is empty,
                     ' and image 0 means there is no shared folder.
-                    If IO.Directory.GetFiles(dir_uloha).Length > 0 Then
+                    If IO.Directory.GetFiles(dir_sdilena).Length > 0 Then
                         FrmMain.LblVarianta.Image = FrmMain.ImageListLblVarianta.Images(2)
-                        FrmMain.ToolTip.SetToolTip(FrmMain.LblVarianta, "Informace:" & vbNewLine & "Úlohy ve složce sdílejí společná data (celkem " & IO.Directory.GetFiles(dir_uloha).Length & " souborů)." & vbNewLine & "Sdílená data jsou uložena ve složce """ & fslozkashared & """:" & vbNewLine & Join(IO.Directory.GetFiles(dir_uloha), vbNewLine))
+                        FrmMain.ToolTip.SetToolTip(FrmMain.LblVarianta, "Informace:" & vbNewLine & "Úlohy ve složce sdílejí společná data (celkem " & IO.Directory.GetFiles(dir_sdilena).Length & " souborů)." & vbNewLine & "Sdílená data jsou uložena ve složce """ & fslozkashared & """:" & vbNewLine & Join(IO.Directory.GetFiles(dir_sdilena), vbNewLine))
                     Else
                         FrmMain.LblVarianta.Image = FrmMain.ImageListLblVarianta.Images(1)
                         FrmMain.ToolTip.SetToolTip(FrmMain.LblVarianta, "Informace:" & vbNewLine & "Úlohy ve složce mohou sdílet společná data (žádná data ale aktuálně nesdílejí)." & vbNewLine & "Sdílená data lze vložit do složky """ & fslozkashared & """.")
