@@ -31,7 +31,6 @@ Partial Module ModulePublic
                 For i = 0 To UBound(adresare)
                     ulohaX = Dir(adresare(i), FileAttribute.Directory)
                     If File.Exists(adresare(i) & "\" & fsouborinfo) Then
-                        ulohapolozka = New ListViewItem
                         ulohapolozka = FrmMain.LstVarianta.Items.Add(ulohaX)
                         ulohapolozka.ForeColor = Color.Black
                         ulohapolozka.Tag = ""
