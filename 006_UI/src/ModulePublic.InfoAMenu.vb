@@ -3,14 +3,13 @@ Imports DLLTOOLS.FrmMsgBox
 
 Partial Module ModulePublic
     Public Sub infoNacist(msg As Boolean)
-        Dim x, typhel, zadufti, souborinfo, reckey, recdata
+        Dim souborinfo, recdata
         Dim objMain As FrmMain
         objMain = FrmMain
         ' Runs before infoVycistit clears the fields and the new variant refills them.
         Call infoUlozit(True)
         Call ulohaAktivace("D", False)
         zmenyrec = False
-        x = False : typhel = False : zadufti = False
         Call infoVycistit()
         If objMain.LstVarianta.SelectedItems.Count = 1 Then
             objMain.TxtUlohaID.Text = objMain.LstVarianta.SelectedItems(0).Text
@@ -26,7 +25,6 @@ Partial Module ModulePublic
             Else
                 FileOpen(1, CStr(souborinfo), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
                 Try
-                reckey = 0
                 zmenyrec = True
                 Do While Not EOF(1)
                     'nabindovani infa o ulohe
@@ -59,13 +57,12 @@ Partial Module ModulePublic
                             ' A variant whose SESTAVENI differs from uimode is greyed; a matching
                             ' one is reset to black.
                             If recdata(1) <> uimode Then
-                                typhel = True : .LstVarianta.SelectedItems(0).ForeColor = Color.Gray
+                                .LstVarianta.SelectedItems(0).ForeColor = Color.Gray
                             Else
                                 .LstVarianta.SelectedItems(0).ForeColor = Color.Black
                             End If
                         End If
                     End With
-                    reckey = reckey + 1
                 Loop
                 Finally
                     FileClose(1)
