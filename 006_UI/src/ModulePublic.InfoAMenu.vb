@@ -17,13 +17,13 @@ Partial Module ModulePublic
             souborinfo = adresarvar & "\" & fsouborinfo
             souborerr = adresarvar & "\" & fsouborerr
             soubormsg = adresarvar & "\" & fsoubormsg
-            If Not System.IO.File.Exists(CStr(souborinfo)) Then
+            If Not System.IO.File.Exists(souborinfo) Then
                 If msg And adresarvar <> "" Then zprava(My.Forms.FrmMain.Text, "Nebyl nalezen definiční soubor úlohy " & souborinfo & " !", False, False, "CRITICAL")
                 ' Leaving here skips the closing ulohaAktivace, so task menus stay in the "D"
                 ' state set above.
                 Exit Sub
             Else
-                FileOpen(1, CStr(souborinfo), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+                FileOpen(1, souborinfo, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
                 Try
                 zmenyrec = True
                 Do While Not EOF(1)
