@@ -107,35 +107,35 @@ Partial Module ModulePublic
         If ctrl.GetType Is GetType(ToolStripMenuItem) Then
             'nacteni pole
             idx = UBound(ulohamenudefault, 2) + 1
-            ReDim Preserve ulohamenudefault(5, CInt(idx))
-            ulohamenudefault(0, CInt(idx)) = ""
-            ulohamenudefault(1, CInt(idx)) = ""
-            ulohamenudefault(2, CInt(idx)) = UCase(ctrl.Name)
+            ReDim Preserve ulohamenudefault(5, idx)
+            ulohamenudefault(0, idx) = ""
+            ulohamenudefault(1, idx) = ""
+            ulohamenudefault(2, idx) = UCase(ctrl.Name)
             ' Only this item gets "A" in row 3; all others get "Y".
-            If ulohamenudefault(2, CInt(idx)) = "MENUULOHAEXPIMPUPDEXP" Then
-                ulohamenudefault(3, CInt(idx)) = "A"
+            If ulohamenudefault(2, idx) = "MENUULOHAEXPIMPUPDEXP" Then
+                ulohamenudefault(3, idx) = "A"
             Else
-                ulohamenudefault(3, CInt(idx)) = "Y"
+                ulohamenudefault(3, idx) = "Y"
             End If
-            ulohamenudefault(4, CInt(idx)) = ctrl.Text
-            ulohamenudefault(5, CInt(idx)) = ""
+            ulohamenudefault(4, idx) = ctrl.Text
+            ulohamenudefault(5, idx) = ""
         ElseIf ctrl.GetType Is GetType(Button) Then
             'nacteni pole
             idx = UBound(ulohamenudefault, 2) + 1
-            ReDim Preserve ulohamenudefault(5, CInt(idx))
-            ulohamenudefault(0, CInt(idx)) = ""
-            ulohamenudefault(1, CInt(idx)) = ""
-            ulohamenudefault(2, CInt(idx)) = UCase(ctrl.Name)
-            ulohamenudefault(3, CInt(idx)) = "Y"
+            ReDim Preserve ulohamenudefault(5, idx)
+            ulohamenudefault(0, idx) = ""
+            ulohamenudefault(1, idx) = ""
+            ulohamenudefault(2, idx) = UCase(ctrl.Name)
+            ulohamenudefault(3, idx) = "Y"
             ' Semicolon-separated list: a title, then four lock-state texts.
-            If ulohamenudefault(2, CInt(idx)) = "BTNULOHAAKT" Then
+            If ulohamenudefault(2, idx) = "BTNULOHAAKT" Then
                 'ponechani standardního tooltipu
-                ulohamenudefault(4, CInt(idx)) = "Zámek úlohy;Úloha je odemknuta pro editaci a výpočty;Úloha je zamknuta;Úloha je zamknuta (nerelevantní sestavení);Úloha je zamknuta (úloha je otevřena jiným uživatelem)"
+                ulohamenudefault(4, idx) = "Zámek úlohy;Úloha je odemknuta pro editaci a výpočty;Úloha je zamknuta;Úloha je zamknuta (nerelevantní sestavení);Úloha je zamknuta (úloha je otevřena jiným uživatelem)"
             Else
                 'skopirování jiného tooltipu
-                ulohamenudefault(4, CInt(idx)) = My.Forms.FrmMain.ToolTip.GetToolTip(ctrl)
+                ulohamenudefault(4, idx) = My.Forms.FrmMain.ToolTip.GetToolTip(ctrl)
             End If
-            ulohamenudefault(5, CInt(idx)) = ""
+            ulohamenudefault(5, idx) = ""
         End If
         ' Exact type match: subclasses are neither stored nor searched.
         If ctrl.GetType.Name = "ToolStripMenuItem" Then
