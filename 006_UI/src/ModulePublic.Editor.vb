@@ -16,15 +16,15 @@ Partial Module ModulePublic
         Dim Values = Split(editor, ";")
         Dim ValuesStavUlohy = Split(stavulohy, ";")
         Dim program As Object
-        Dim navod As Object
+        Dim parametry As Object
         Dim j, n
 
         Dim mapadata As String = ""
 
 
         'vypočtení a uložení pozice okna, aby pozice sousedních editorů a aplikací na sobě nezávisela
-        Dim sirka = Format(FrmMain.Left + FrmMain.Width / 2, "#")
-        Dim vyska = Format(FrmMain.Top + FrmMain.Height / 2, "#")
+        Dim polohax = Format(FrmMain.Left + FrmMain.Width / 2, "#")
+        Dim polohay = Format(FrmMain.Top + FrmMain.Height / 2, "#")
         Dim obrazovka = Screen.FromControl(FrmMain)
 
         Dim dokonceno As Boolean
@@ -39,8 +39,8 @@ Partial Module ModulePublic
 
                 program = runString(Values(n))
                 If program = "ERR" Then GoTo Error_Renamed
-                navod = paramString(Values(n), "", "", sirka, vyska, obrazovka)
-                If navod = "ERR" Then GoTo Error_Renamed
+                parametry = paramString(Values(n), "", "", polohax, polohay, obrazovka)
+                If parametry = "ERR" Then GoTo Error_Renamed
 
                 Exit For
 
@@ -218,7 +218,7 @@ Partial Module ModulePublic
 
                 ' The argument string without quotes is used as the path of the task's project
                 ' file.
-                projektulohy = Replace(navod, Chr(34), "")
+                projektulohy = Replace(parametry, Chr(34), "")
 
                 'vyřešení chybějícího souboru projektu
                 If InStr(editor, "webmap.exe", CompareMethod.Text) = 1 Then
@@ -287,7 +287,7 @@ Partial Module ModulePublic
 
                 End If
 
-                spustitAplikaci(program, navod, True, True, True)
+                spustitAplikaci(program, parametry, True, True, True)
 
                 If InStr(editor, "vhbeditor.exe", CompareMethod.Text) > 0 And InStr(editor, "mode=check", CompareMethod.Text) > 0 Then
 
@@ -369,7 +369,7 @@ Partial Module ModulePublic
                         webmapMezeMap(souborwm3src, wmmeze)
 
                         zprava(FrmMain.Text, "Systémový projekt WebMap byl upraven, zároveň byl upraven také projekt v aktuální úloze." & vbNewLine & vbNewLine & "Poslední změna systémového souboru projektu: " & File.GetLastWriteTime(souborwm3src).ToString _
-                               & vbNewLine & "Poslední změna souboru projektu aktuální úlohy: " & File.GetLastWriteTime(Replace(navod, Chr(34), "")).ToString, False, False, "OK")
+                               & vbNewLine & "Poslední změna souboru projektu aktuální úlohy: " & File.GetLastWriteTime(Replace(parametry, Chr(34), "")).ToString, False, False, "OK")
 
                     Else
                         'oznámení o dokončení
