@@ -334,33 +334,33 @@ Partial Module ModulePublic
                         ' passed.
                         If UBound(projektwebmap, 2) > -1 Then
 
-                            Dim y1 As Double
-                            Dim x1 As Double
-                            Dim x2 As Double
-                            Dim y2 As Double
+                            Dim maxx As Double
+                            Dim maxy As Double
+                            Dim miny As Double
+                            Dim minx As Double
 
                             ' Builds the union of all extents: the minimum of columns 2 and 3 and
                             ' the maximum of columns 4 and 5. For example, X 10/20 and 5/15 give X
                             ' 5/20.
                             For j = 0 To UBound(projektwebmap, 2)
 
-                                If y2 = Nothing OrElse CDbl(projektwebmap(2, j)) < y2 Then
-                                    y2 = projektwebmap(2, j)
+                                If minx = Nothing OrElse CDbl(projektwebmap(2, j)) < minx Then
+                                    minx = projektwebmap(2, j)
                                 End If
-                                If x2 = Nothing OrElse CDbl(projektwebmap(3, j)) < x2 Then
-                                    x2 = projektwebmap(3, j)
+                                If miny = Nothing OrElse CDbl(projektwebmap(3, j)) < miny Then
+                                    miny = projektwebmap(3, j)
                                 End If
-                                If y1 = Nothing OrElse CDbl(projektwebmap(4, j)) > y1 Then
-                                    y1 = projektwebmap(4, j)
+                                If maxx = Nothing OrElse CDbl(projektwebmap(4, j)) > maxx Then
+                                    maxx = projektwebmap(4, j)
                                 End If
-                                If x1 = Nothing OrElse CDbl(projektwebmap(5, j)) > x1 Then
-                                    x1 = projektwebmap(5, j)
+                                If maxy = Nothing OrElse CDbl(projektwebmap(5, j)) > maxy Then
+                                    maxy = projektwebmap(5, j)
                                 End If
 
                             Next
 
                             ' The result reads "wm [X: min col2/max col4, Y: min col3/max col5]".
-                            wmmeze = "wm [X: " & y2 & "/" & y1 & ", Y: " & x2 & "/" & x1 & "]"
+                            wmmeze = "wm [X: " & minx & "/" & maxx & ", Y: " & miny & "/" & maxy & "]"
                         Else
                             wmmeze = ""
                         End If
