@@ -3,14 +3,13 @@ Imports DLLTOOLS.FrmMsgBox
 
 Partial Module ModulePublic
     Public Sub infoNacist(msg As Boolean)
-        Dim x, typhel, zadufti, souborinfo, reckey, recdata
+        Dim souborinfo, recdata
         Dim objMain As FrmMain
         objMain = FrmMain
         ' Runs before infoVycistit clears the fields and the new variant refills them.
         Call infoUlozit(True)
         Call ulohaAktivace("D", False)
         zmenyrec = False
-        x = False : typhel = False : zadufti = False
         Call infoVycistit()
         If objMain.LstVarianta.SelectedItems.Count = 1 Then
             objMain.TxtUlohaID.Text = objMain.LstVarianta.SelectedItems(0).Text
@@ -18,15 +17,14 @@ Partial Module ModulePublic
             souborinfo = adresarvar & "\" & fsouborinfo
             souborerr = adresarvar & "\" & fsouborerr
             soubormsg = adresarvar & "\" & fsoubormsg
-            If Not System.IO.File.Exists(CStr(souborinfo)) Then
+            If Not System.IO.File.Exists(souborinfo) Then
                 If msg And adresarvar <> "" Then zprava(My.Forms.FrmMain.Text, "Nebyl nalezen definiční soubor úlohy " & souborinfo & " !", False, False, "CRITICAL")
                 ' Leaving here skips the closing ulohaAktivace, so task menus stay in the "D"
                 ' state set above.
                 Exit Sub
             Else
-                FileOpen(1, CStr(souborinfo), OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+                FileOpen(1, souborinfo, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
                 Try
-                reckey = 0
                 zmenyrec = True
                 Do While Not EOF(1)
                     'nabindovani infa o ulohe
@@ -59,13 +57,12 @@ Partial Module ModulePublic
                             ' A variant whose SESTAVENI differs from uimode is greyed; a matching
                             ' one is reset to black.
                             If recdata(1) <> uimode Then
-                                typhel = True : .LstVarianta.SelectedItems(0).ForeColor = Color.Gray
+                                .LstVarianta.SelectedItems(0).ForeColor = Color.Gray
                             Else
                                 .LstVarianta.SelectedItems(0).ForeColor = Color.Black
                             End If
                         End If
                     End With
-                    reckey = reckey + 1
                 Loop
                 Finally
                     FileClose(1)
@@ -110,35 +107,35 @@ Partial Module ModulePublic
         If ctrl.GetType Is GetType(ToolStripMenuItem) Then
             'nacteni pole
             idx = UBound(ulohamenudefault, 2) + 1
-            ReDim Preserve ulohamenudefault(5, CInt(idx))
-            ulohamenudefault(0, CInt(idx)) = ""
-            ulohamenudefault(1, CInt(idx)) = ""
-            ulohamenudefault(2, CInt(idx)) = UCase(ctrl.Name)
+            ReDim Preserve ulohamenudefault(5, idx)
+            ulohamenudefault(0, idx) = ""
+            ulohamenudefault(1, idx) = ""
+            ulohamenudefault(2, idx) = UCase(ctrl.Name)
             ' Only this item gets "A" in row 3; all others get "Y".
-            If ulohamenudefault(2, CInt(idx)) = "MENUULOHAEXPIMPUPDEXP" Then
-                ulohamenudefault(3, CInt(idx)) = "A"
+            If ulohamenudefault(2, idx) = "MENUULOHAEXPIMPUPDEXP" Then
+                ulohamenudefault(3, idx) = "A"
             Else
-                ulohamenudefault(3, CInt(idx)) = "Y"
+                ulohamenudefault(3, idx) = "Y"
             End If
-            ulohamenudefault(4, CInt(idx)) = ctrl.Text
-            ulohamenudefault(5, CInt(idx)) = ""
+            ulohamenudefault(4, idx) = ctrl.Text
+            ulohamenudefault(5, idx) = ""
         ElseIf ctrl.GetType Is GetType(Button) Then
             'nacteni pole
             idx = UBound(ulohamenudefault, 2) + 1
-            ReDim Preserve ulohamenudefault(5, CInt(idx))
-            ulohamenudefault(0, CInt(idx)) = ""
-            ulohamenudefault(1, CInt(idx)) = ""
-            ulohamenudefault(2, CInt(idx)) = UCase(ctrl.Name)
-            ulohamenudefault(3, CInt(idx)) = "Y"
+            ReDim Preserve ulohamenudefault(5, idx)
+            ulohamenudefault(0, idx) = ""
+            ulohamenudefault(1, idx) = ""
+            ulohamenudefault(2, idx) = UCase(ctrl.Name)
+            ulohamenudefault(3, idx) = "Y"
             ' Semicolon-separated list: a title, then four lock-state texts.
-            If ulohamenudefault(2, CInt(idx)) = "BTNULOHAAKT" Then
+            If ulohamenudefault(2, idx) = "BTNULOHAAKT" Then
                 'ponechani standardního tooltipu
-                ulohamenudefault(4, CInt(idx)) = "Zámek úlohy;Úloha je odemknuta pro editaci a výpočty;Úloha je zamknuta;Úloha je zamknuta (nerelevantní sestavení);Úloha je zamknuta (úloha je otevřena jiným uživatelem)"
+                ulohamenudefault(4, idx) = "Zámek úlohy;Úloha je odemknuta pro editaci a výpočty;Úloha je zamknuta;Úloha je zamknuta (nerelevantní sestavení);Úloha je zamknuta (úloha je otevřena jiným uživatelem)"
             Else
                 'skopirování jiného tooltipu
-                ulohamenudefault(4, CInt(idx)) = My.Forms.FrmMain.ToolTip.GetToolTip(ctrl)
+                ulohamenudefault(4, idx) = My.Forms.FrmMain.ToolTip.GetToolTip(ctrl)
             End If
-            ulohamenudefault(5, CInt(idx)) = ""
+            ulohamenudefault(5, idx) = ""
         End If
         ' Exact type match: subclasses are neither stored nor searched.
         If ctrl.GetType.Name = "ToolStripMenuItem" Then

@@ -16,15 +16,15 @@ Partial Module ModulePublic
         Dim Values = Split(editor, ";")
         Dim ValuesStavUlohy = Split(stavulohy, ";")
         Dim program As Object
-        Dim navod As Object
+        Dim parametry As Object
         Dim j, n
 
         Dim mapadata As String = ""
 
 
         'vypočtení a uložení pozice okna, aby pozice sousedních editorů a aplikací na sobě nezávisela
-        Dim sirka = Format(FrmMain.Left + FrmMain.Width / 2, "#")
-        Dim vyska = Format(FrmMain.Top + FrmMain.Height / 2, "#")
+        Dim polohax = Format(FrmMain.Left + FrmMain.Width / 2, "#")
+        Dim polohay = Format(FrmMain.Top + FrmMain.Height / 2, "#")
         Dim obrazovka = Screen.FromControl(FrmMain)
 
         Dim dokonceno As Boolean
@@ -39,8 +39,8 @@ Partial Module ModulePublic
 
                 program = runString(Values(n))
                 If program = "ERR" Then GoTo Error_Renamed
-                navod = paramString(Values(n), "", "", sirka, vyska, obrazovka)
-                If navod = "ERR" Then GoTo Error_Renamed
+                parametry = paramString(Values(n), "", "", polohax, polohay, obrazovka)
+                If parametry = "ERR" Then GoTo Error_Renamed
 
                 Exit For
 
@@ -218,7 +218,7 @@ Partial Module ModulePublic
 
                 ' The argument string without quotes is used as the path of the task's project
                 ' file.
-                projektulohy = Replace(navod, Chr(34), "")
+                projektulohy = Replace(parametry, Chr(34), "")
 
                 'vyřešení chybějícího souboru projektu
                 If InStr(editor, "webmap.exe", CompareMethod.Text) = 1 Then
@@ -287,7 +287,7 @@ Partial Module ModulePublic
 
                 End If
 
-                spustitAplikaci(program, navod, True, True, True)
+                spustitAplikaci(program, parametry, True, True, True)
 
                 If InStr(editor, "vhbeditor.exe", CompareMethod.Text) > 0 And InStr(editor, "mode=check", CompareMethod.Text) > 0 Then
 
@@ -334,33 +334,33 @@ Partial Module ModulePublic
                         ' passed.
                         If UBound(projektwebmap, 2) > -1 Then
 
-                            Dim y1 As Double
-                            Dim x1 As Double
-                            Dim x2 As Double
-                            Dim y2 As Double
+                            Dim maxx As Double
+                            Dim maxy As Double
+                            Dim miny As Double
+                            Dim minx As Double
 
                             ' Builds the union of all extents: the minimum of columns 2 and 3 and
                             ' the maximum of columns 4 and 5. For example, X 10/20 and 5/15 give X
                             ' 5/20.
                             For j = 0 To UBound(projektwebmap, 2)
 
-                                If y2 = Nothing OrElse CDbl(projektwebmap(2, j)) < y2 Then
-                                    y2 = projektwebmap(2, j)
+                                If minx = Nothing OrElse CDbl(projektwebmap(2, j)) < minx Then
+                                    minx = projektwebmap(2, j)
                                 End If
-                                If x2 = Nothing OrElse CDbl(projektwebmap(3, j)) < x2 Then
-                                    x2 = projektwebmap(3, j)
+                                If miny = Nothing OrElse CDbl(projektwebmap(3, j)) < miny Then
+                                    miny = projektwebmap(3, j)
                                 End If
-                                If y1 = Nothing OrElse CDbl(projektwebmap(4, j)) > y1 Then
-                                    y1 = projektwebmap(4, j)
+                                If maxx = Nothing OrElse CDbl(projektwebmap(4, j)) > maxx Then
+                                    maxx = projektwebmap(4, j)
                                 End If
-                                If x1 = Nothing OrElse CDbl(projektwebmap(5, j)) > x1 Then
-                                    x1 = projektwebmap(5, j)
+                                If maxy = Nothing OrElse CDbl(projektwebmap(5, j)) > maxy Then
+                                    maxy = projektwebmap(5, j)
                                 End If
 
                             Next
 
                             ' The result reads "wm [X: min col2/max col4, Y: min col3/max col5]".
-                            wmmeze = "wm [X: " & y2 & "/" & y1 & ", Y: " & x2 & "/" & x1 & "]"
+                            wmmeze = "wm [X: " & minx & "/" & maxx & ", Y: " & miny & "/" & maxy & "]"
                         Else
                             wmmeze = ""
                         End If
@@ -369,7 +369,7 @@ Partial Module ModulePublic
                         webmapMezeMap(souborwm3src, wmmeze)
 
                         zprava(FrmMain.Text, "Systémový projekt WebMap byl upraven, zároveň byl upraven také projekt v aktuální úloze." & vbNewLine & vbNewLine & "Poslední změna systémového souboru projektu: " & File.GetLastWriteTime(souborwm3src).ToString _
-                               & vbNewLine & "Poslední změna souboru projektu aktuální úlohy: " & File.GetLastWriteTime(Replace(navod, Chr(34), "")).ToString, False, False, "OK")
+                               & vbNewLine & "Poslední změna souboru projektu aktuální úlohy: " & File.GetLastWriteTime(Replace(parametry, Chr(34), "")).ToString, False, False, "OK")
 
                     Else
                         'oznámení o dokončení
