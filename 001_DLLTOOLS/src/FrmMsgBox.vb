@@ -63,15 +63,20 @@ Public Class FrmMsgBox
     ''' The result is the button word followed by any entered value, as in "YESjohn". Callers must
     ''' strip the prefix themselves.
     ''' </summary>
+    ''' <summary>
+    ''' A zero-padded index of vratitidx digits, put in front of the list text by every button. With
+    ''' Tag = 2 and index 7 on "Beta", Yes gives "YES07Beta". Tag 0 adds no index.
+    ''' </summary>
+    Private Function indexPolozky() As String
+        If CmbMsg.Tag = 0 Then Return ""
+        Return (Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag))).Substring(0, CmbMsg.Tag)
+    End Function
+
     Private Sub BtnYes_Click(sender As Object, e As EventArgs) Handles BtnYes.Click
         If TxtMsg.Visible Then
             Me.Tag = "YES" & TxtMsg.Text
         ElseIf CmbMsg.Visible Then
-            Dim pfx As String
-            ' Puts a zero-padded index of vratitidx digits in front of the text. With Tag = 2 and
-            ' index 7 on "Beta", the result is "YES07Beta". Tag 0 adds no index.
-            If CmbMsg.Tag = 0 Then pfx = "" Else pfx = (Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag))).Substring(0, CmbMsg.Tag)
-            Me.Tag = "YES" & pfx & CmbMsg.Text
+            Me.Tag = "YES" & indexPolozky() & CmbMsg.Text
         Else
             Me.Tag = "YES"
         End If
@@ -82,7 +87,7 @@ Public Class FrmMsgBox
         If TxtMsg.Visible Then
             Me.Tag = "NO" & TxtMsg.Text
         ElseIf CmbMsg.Visible Then
-            Me.Tag = "NO" & If(CmbMsg.Tag = 0, "", Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)).Substring(0, CmbMsg.Tag)) & CmbMsg.Text
+            Me.Tag = "NO" & indexPolozky() & CmbMsg.Text
         Else
             Me.Tag = "NO"
         End If
@@ -93,7 +98,7 @@ Public Class FrmMsgBox
         If TxtMsg.Visible Then
             Me.Tag = "CANCEL" & TxtMsg.Text
         ElseIf CmbMsg.Visible Then
-            Me.Tag = "CANCEL" & If(CmbMsg.Tag = 0, "", Format(CmbMsg.SelectedIndex, New String("0", CmbMsg.Tag)).Substring(0, CmbMsg.Tag)) & CmbMsg.Text
+            Me.Tag = "CANCEL" & indexPolozky() & CmbMsg.Text
         Else
             Me.Tag = "CANCEL"
         End If
