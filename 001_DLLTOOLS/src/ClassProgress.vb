@@ -31,7 +31,7 @@ Public Class ClassProgress
                 pozicex0 = (CInt(Mid(pozicex, 2)) / 2) + sirkaoknaukazatele / 2
             Else
                 'pouze stred
-                pozicex0 = ((obrazovka.WorkingArea.Width + 2 * obrazovka.WorkingArea.Left) / 2) - sirkaoknaukazatele / 2
+                pozicex0 = obrazovka.WorkingArea.Left + obrazovka.WorkingArea.Width / 2 - sirkaoknaukazatele / 2
             End If
         ElseIf IsNumeric(pozicex) Then
             'cisclo - pozice v pixelech
@@ -67,7 +67,7 @@ Public Class ClassProgress
                 pozicey0 = (CInt(Mid(pozicey, 2)) / 2) + vyskaoknaukazatele / 2
             Else
                 'pouze stred
-                pozicey0 = ((obrazovka.WorkingArea.Height + 2 * obrazovka.WorkingArea.Top) / 2) - vyskaoknaukazatele / 2
+                pozicey0 = obrazovka.WorkingArea.Top + obrazovka.WorkingArea.Height / 2 - vyskaoknaukazatele / 2
             End If
         ElseIf IsNumeric(pozicey) Then
             'cisclo - pozice v pixelech
