@@ -20,6 +20,7 @@ Partial Public Class FrmMain
         Dim redm As Double
         Dim hledani As Double
         Dim bezi As Boolean
+        Dim zapisovat As Boolean
         ' The thread number is also the first profile column this thread handles.
         Dim vl As Integer = vlaknovlp(0)
         Dim vj As Integer = vlaknovlp(0)
@@ -182,9 +183,16 @@ Partial Public Class FrmMain
             End If
 
             ' When the buffer reaches 1,000,000 records, the thread that sets vlaknovlzapis pauses
-            ' the others. It waits until no thread is in state 1.
-            If idxprfcasjv >= 1000000 And Not vlaknovlzapis Then
-                vlaknovlzapis = True
+            ' the others. It waits until no thread is in state 1. The test and the set run under
+            ' the lock, so two threads never flush at once.
+            zapisovat = False
+            SyncLock vlaknozamek
+                If idxprfcasjv >= 1000000 And Not vlaknovlzapis Then
+                    vlaknovlzapis = True
+                    zapisovat = True
+                End If
+            End SyncLock
+            If zapisovat Then
                 vlaknovls(vl) = 0
                 Do
                     bezi = False

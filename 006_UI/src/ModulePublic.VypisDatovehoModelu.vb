@@ -336,8 +336,11 @@ Partial Module ModulePublic
                                     ReDim Preserve sloupce_info(UBound(sloupce))
 
                                     ' Defaults apply to a table that has no matching build record:
-                                    ' not coloured, label "X", grey header.
+                                    ' not coloured, label "X", grey header, no column signs or
+                                    ' required flags (not those of the table before).
                                     barva = False
+                                    sloupce_znacky = Nothing
+                                    sloupce_povinne = Nothing
                                     popisek = "X"
                                     orez = "$"
                                     stylpopisek = ""
